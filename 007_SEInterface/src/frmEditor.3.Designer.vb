@@ -1,0 +1,56 @@
+Partial Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents mnuShortcut5 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RefreshHighlightingToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents InsertConstraintToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents KeywordsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents EditorShortcutsToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents ToolStripContainer1 As ToolStripContainer
+    Friend WithEvents ToolStrip2 As ToolStrip
+    Friend WithEvents ToolStripLabel1 As ToolStripLabel
+    Friend WithEvents ToolStripSeparator18 As ToolStripSeparator
+    Friend WithEvents btnWordWrap As ToolStripButton
+    Friend WithEvents ToolStripSeparator15 As ToolStripSeparator
+    Friend WithEvents ToolStripLabel3 As ToolStripLabel
+    Friend WithEvents InfoLine As ToolStripLabel
+    Friend WithEvents tslColumn As ToolStripLabel
+    Friend WithEvents InfoCol As ToolStripLabel
+    Friend WithEvents ToolStripSeparator11 As ToolStripSeparator
+    Friend WithEvents TabControl2 As TabControl
+    Friend WithEvents tsEditorMain As ToolStrip
+    Friend WithEvents tsbNewSES As ToolStripButton
+    Friend WithEvents tsbNewFE As ToolStripButton
+    Friend WithEvents tsbFileOpen As ToolStripButton
+    Friend WithEvents tsbFileSave As ToolStripButton
+    Friend WithEvents ToolStripSeparator1 As ToolStripSeparator
+    Friend WithEvents PrintToolStripButton As ToolStripButton
+    Friend WithEvents PrintPreviewToolStripButton As ToolStripButton
+    Friend WithEvents ToolStripSeparator2 As ToolStripSeparator
+    Friend WithEvents tsbLoad As ToolStripButton
+    Friend WithEvents tsbUndo As ToolStripButton
+    Friend WithEvents tsbRedo As ToolStripButton
+    Friend WithEvents tsbNextPause As ToolStripButton
+    Friend WithEvents tsbPreviousPause As ToolStripButton
+    Friend WithEvents ToolStripSeparator14 As ToolStripSeparator
+    Friend WithEvents tscBoxFontSize As ToolStripComboBox
+    Friend WithEvents ToolStripSeparator16 As ToolStripSeparator
+    Friend WithEvents tsbCommentSelection As ToolStripButton
+    Friend WithEvents tsbUncommentSelection As ToolStripButton
+    Friend WithEvents ToolStripSeparator9 As ToolStripSeparator
+    Friend WithEvents tsbIndentAdd As ToolStripButton
+    Friend WithEvents tsbIndentRemove As ToolStripButton
+    Friend WithEvents btnExplore As ToolStripButton
+    Friend WithEvents tsbCloseTab As ToolStripButton
+    Friend WithEvents NewtxtToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents CloseAllFilesToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents AddToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents tsQuantityXmc As ToolStripMenuItem
+    Friend WithEvents tsQuantityYmc As ToolStripMenuItem
+    Friend WithEvents tsQuantityZmc As ToolStripMenuItem
+    Friend WithEvents tsQuantityGravitational As ToolStripMenuItem
+    Friend WithEvents tsConstraint As ToolStripMenuItem
+    Friend WithEvents InsertColorToolStripMenuItem As ToolStripMenuItem
+    Friend WithEvents tsbMoveTabToTheRight As ToolStripButton
+    Friend WithEvents tsQuantity As ToolStripMenuItem
+End Class

@@ -1,0 +1,29 @@
+Imports FastColoredTextBoxNS
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+<System.CLSCompliant(True)> _
+Partial Public Class frmEditor
+    Inherits System.Windows.Forms.Form
+
+    Private components As System.ComponentModel.IContainer
+
+    Public HighlightColor As Color
+    Public HighlightColor_1 As Color
+
+    Private IgnoreChanges As Boolean
+
+    Private SameWordsStyle As MarkerStyle
+
+    ''' <summary>
+    ''' RichTextEdits is Public and its element type comes from FastColoredTextBox, so this
+    ''' attribute exempts the member from the class-level CLSCompliant(True) check. Without it the
+    ''' compiler warns if that type is not marked CLS compliant.
+    ''' </summary>
+    <System.CLSCompliant(False)> _
+    Public RichTextEdits() As FastColoredTextBox
+    Private TopPage As Integer
+    Private InitialSelectionLength As Integer
+    Private InitialSelectionStart As Integer
+    Dim openedfilehistory As String
+
+End Class

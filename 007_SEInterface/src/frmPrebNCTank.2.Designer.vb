@@ -1,0 +1,56 @@
+Partial Class frmPrebNCTank
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents PB_preb_cyl As System.Windows.Forms.PictureBox
+    Friend WithEvents PB_preb_ellip_cap As System.Windows.Forms.PictureBox
+    Friend WithEvents tbRad_a As System.Windows.Forms.TextBox
+    Friend WithEvents labSemiMajor As System.Windows.Forms.Label
+    Friend WithEvents tbLength As System.Windows.Forms.TextBox
+    Friend WithEvents Label2 As System.Windows.Forms.Label
+    Friend WithEvents tbSemiMajorUp As System.Windows.Forms.TextBox
+    Friend WithEvents tbSemiMajorLow As System.Windows.Forms.TextBox
+    Friend WithEvents btnPrevew As System.Windows.Forms.Button
+    Friend WithEvents dlgSaveDMPFile As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents PictureBox1 As System.Windows.Forms.PictureBox
+    Friend WithEvents tabCylTank As System.Windows.Forms.TabControl
+    Friend WithEvents tabPageMain As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageRingBaf As System.Windows.Forms.TabPage
+    Friend WithEvents tabPageCenterPost As System.Windows.Forms.TabPage
+    Friend WithEvents btnRemove As System.Windows.Forms.Button
+    Friend WithEvents tbInnerRad_1 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_1 As System.Windows.Forms.TextBox
+    Friend WithEvents btnPrev As System.Windows.Forms.Button
+    Friend WithEvents tbZLocation As System.Windows.Forms.TextBox
+    Friend WithEvents tbRBSpacing As System.Windows.Forms.TextBox
+    Friend WithEvents tbNumberRingBaf As System.Windows.Forms.TextBox
+    Friend WithEvents Label9 As System.Windows.Forms.Label
+    Friend WithEvents Label10 As System.Windows.Forms.Label
+    Friend WithEvents Label11 As System.Windows.Forms.Label
+    Friend WithEvents tabPageFreeSurf As System.Windows.Forms.TabPage
+    Friend WithEvents tbFillRatio As System.Windows.Forms.TextBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents btnFreeSurfPrev As System.Windows.Forms.Button
+    Friend WithEvents btnCancel As System.Windows.Forms.Button
+    Friend WithEvents btnRingBafAdd As System.Windows.Forms.Button
+    Friend WithEvents tbInnerRad_5 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_5 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_4 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_4 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_3 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_3 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_2 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_2 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_8 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_7 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_8 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_7 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_6 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_6 As System.Windows.Forms.TextBox
+    Friend WithEvents Panel1 As System.Windows.Forms.Panel
+    Friend WithEvents tbInnerRad_12 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_11 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_12 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_11 As System.Windows.Forms.TextBox
+    Friend WithEvents tbInnerRad_10 As System.Windows.Forms.TextBox
+    Friend WithEvents tbMultipZLoc_9 As System.Windows.Forms.TextBox
+End Class

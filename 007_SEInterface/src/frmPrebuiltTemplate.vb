@@ -1,0 +1,4 @@
+Partial Public Class frmPrebuiltTemplate
+    Inherits System.Windows.Forms.Form
+
+End Class
