@@ -48,7 +48,7 @@ Partial Public Class Plugin
         PlugInimg = New Bitmap(img)
     End Sub
     '---------------------------------------------------------------------------------------------
-    Sub loadFEDMP(ByRef F As String, FRead As Boolean) Implements SEFITPlugInAPI.IPlugin.loadFEDMP
+    Sub loadFEDMP(ByRef F As String, FRead As Boolean)
         objHost.PlugInLoadFEDMP(F, FRead)
         ' This keeps the plug-in window above the host after the load.
         Me.BringToFront()

@@ -51,7 +51,7 @@ Partial Public Class Plugin
         PlugInimg = New System.Drawing.Bitmap(CType(img, System.Drawing.Image))
     End Sub
 
-    Public Sub loadFEDMP(ByRef F As String, ByVal FRead As Boolean) Implements SEFITPlugInAPI.IPlugin.loadFEDMP
+    Public Sub loadFEDMP(ByRef F As String, ByVal FRead As Boolean)
         objHost.PlugInLoadFEDMP(F, FRead)
         ' Raised again after the host's load, so this window stays in front.
         Me.BringToFront()

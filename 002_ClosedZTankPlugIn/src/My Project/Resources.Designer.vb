@@ -1,0 +1,21 @@
+Namespace My.Resources
+    ''' <summary>The project's resources (My Project\Resources.resx).</summary>
+    Friend Module Resources
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If resourceMan Is Nothing Then
+                    resourceMan = New Global.System.Resources.ResourceManager("ClosedZTankPlugIn.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property cyl_tank_sample() As Global.System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("cyl_tank_sample"), Global.System.Drawing.Bitmap)
+            End Get
+        End Property
+    End Module
+End Namespace
