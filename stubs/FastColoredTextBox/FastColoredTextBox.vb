@@ -1,0 +1,3 @@
+' Stand-in for the FastColoredTextBox editor control (namespace FastColoredTextBoxNS), written from 007's callers.
+Namespace FastColoredTextBoxNS
+End Namespace
