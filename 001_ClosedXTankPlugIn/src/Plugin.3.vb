@@ -22,7 +22,7 @@ Partial Public Class Plugin
     ''' <summary>
     ''' Reloads the snapshot that btnRingBafAdd_Click writes to the same path.
     ''' </summary>
-    Private Sub btnRemove_Click(sender As Object, e As EventArgs)
+    Private Sub btnRemove_Click(sender As Object, e As EventArgs) Handles btnRemove.Click
         objHost.PlugInSendCommand("quietload on ")
         objHost.PlugInSendCommand("load " & Chr(34) & fwdPath + "prebuilt/cyl_section_ellip_cone_dome/Preb_fueltank_tmp.dmp" & Chr(34))
         objHost.PlugInSendCommand("quietload off ")
@@ -32,11 +32,11 @@ Partial Public Class Plugin
     ''' Saves the current geometry as the base that the tube and free-surface previews load when no
     ''' baffle dump is used.
     ''' </summary>
-    Private Sub btnRingBafAdd_Click(sender As Object, e As EventArgs)
+    Private Sub btnRingBafAdd_Click(sender As Object, e As EventArgs) Handles btnRingBafAdd.Click
         objHost.PlugInSendCommand("dump " & Chr(34) & fwdPath + "prebuilt/cyl_section_ellip_cone_dome/Preb_fueltank_tmp.dmp" & Chr(34))
     End Sub
     
-    Private Sub btnCylTubePrev_Click(sender As Object, e As EventArgs)
+    Private Sub btnCylTubePrev_Click(sender As Object, e As EventArgs) Handles btnCylTubePrev.Click
         ' Set before the fields are checked, so the contact-line option becomes available even if
         ' validation then stops this preview.
         gIniSurfCL = True
@@ -73,7 +73,7 @@ Partial Public Class Plugin
         objHost.PlugInSendCommand("dump " & Chr(34) & fwdPath + "prebuilt/cyl_section_ellip_cone_dome/Preb_fueltank_w_ct.dmp" & Chr(34))
     End Sub
     
-    Private Sub btnFreeSurfPrev_Click(sender As Object, e As EventArgs)
+    Private Sub btnFreeSurfPrev_Click(sender As Object, e As EventArgs) Handles btnFreeSurfPrev.Click
         If tbFillRatio.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for Fill Ratio!", "Prebuilt Closed Container")
             Exit Sub
@@ -166,15 +166,15 @@ Partial Public Class Plugin
         End If
     End Sub
     
-    Private Sub btnSave_Click(sender As Object, e As EventArgs)
+    Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click
 
     End Sub
     
-    Private Sub btnCancel_Click_1(sender As Object, e As EventArgs)
+    Private Sub btnCancel_Click_1(sender As Object, e As EventArgs) Handles btnCancel.Click
         Me.Hide()
     End Sub
     
-    Private Sub btnOK_Click(sender As Object, e As EventArgs)
+    Private Sub btnOK_Click(sender As Object, e As EventArgs) Handles btnInitialize.Click
         Dim intWeberX As Integer = 0
         Dim intWeberY As Integer = 0
         Dim intWeberZ As Integer = 0
@@ -318,7 +318,7 @@ Partial Public Class Plugin
         
     End Sub
     
-    Private Sub chbConAdjRingBaf_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub chbConAdjRingBaf_CheckedChanged(sender As Object, e As EventArgs) Handles chbConAdjRingBaf.CheckedChanged
         If chbConAdjRingBaf.Checked = True Then
             objHost.PlugInSendCommand("cons_adj_ringbaf_cl_idx := 1")
         End If
@@ -327,11 +327,11 @@ Partial Public Class Plugin
         End If
     End Sub
     
-    Private Sub btnGetProperty_Click(sender As Object, e As EventArgs)
+    Private Sub btnGetProperty_Click(sender As Object, e As EventArgs) Handles btnGetProperty.Click
         objHost.PlugInShowBodyEnergySetup()
     End Sub
     
-    Private Sub btnShowPic_Click(sender As Object, e As EventArgs)
+    Private Sub btnShowPic_Click(sender As Object, e As EventArgs) Handles btnShowPic.Click
         ' The button caption holds the toggle state, so changing the caption text means changing
         ' both strings here.
         If btnShowPic.Text = "Show Picture" Then
@@ -644,7 +644,7 @@ Partial Public Class Plugin
     ''' labPosition names what tbFSCent holds: a contact angle for the contact-line and hybrid
     ''' interfaces, the interface center otherwise.
     ''' </summary>
-    Private Sub rbCLInterface_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rbCLInterface_CheckedChanged(sender As Object, e As EventArgs) Handles rbCLInterface.CheckedChanged
         If rbCLInterface.Checked Then
             labPosition.Text = "Contact angle on the walls"
         End If
@@ -653,7 +653,7 @@ Partial Public Class Plugin
         End If
     End Sub
     
-    Private Sub rbHybridInterface_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rbHybridInterface_CheckedChanged(sender As Object, e As EventArgs) Handles rbHybridInterface.CheckedChanged
         If rbHybridInterface.Checked Then
             labPosition.Text = "Contact angle on the walls"
         End If
@@ -662,13 +662,13 @@ Partial Public Class Plugin
         End If
     End Sub
     
-    Private Sub btnMA07_Click(sender As Object, e As EventArgs)
+    Private Sub btnMA07_Click(sender As Object, e As EventArgs) Handles btnMA07.Click
         tbCTRad.Text = "0.333"
         tbCTLen.Text = "1.052"
         tbCTZLoc.Text = "-0.9"
     End Sub
     
-    Private Sub tbCTZLoc_TextChanged(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub tbCTZLoc_TextChanged(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles tbCTZLoc.MouseClick
         Dim val As String
         Dim k As Double
         ' k is the squared tank radius minus the squared outer edge of the tube (tube radius plus
@@ -693,7 +693,7 @@ Partial Public Class Plugin
         End If
     End Sub
     
-    Private Sub tabPageFreeSurf_Click(sender As Object, e As EventArgs)
+    Private Sub tabPageFreeSurf_Click(sender As Object, e As EventArgs) Handles tabPageFreeSurf.Click
         ' The contact-line option is available only after a tube preview and until the next OK.
         If gIniSurfCL = True Then
             rbCLInterface.Enabled = True

@@ -13,6 +13,7 @@ namespace SEFITPlugInAPI
         /// Shaped like an EventHandler so it can be attached directly to a control's event.
         /// </summary>
         void PlugInClosedZTankShowHelp(object sender, System.EventArgs e);
+        void PlugInSurfDropShowHelp(object sender, System.EventArgs e);
         void PlugInConstraintAdd(geoConstraint nam);
         void PlugInControlPanelCleanUp();
         void PlugInConvergenceRun();

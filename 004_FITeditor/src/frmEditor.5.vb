@@ -198,7 +198,7 @@ Partial Public Class frmEditor
         End If
     End Sub
 
-    Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click
+    Private Sub CloseToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CloseToolStripMenuItem.Click, tsbCloseTab.Click
         ' CloseTab rewrites the Rtf of the remaining boxes, and that raises TextChanged on each of
         ' them.
         IgnoreChanges = True

@@ -102,7 +102,7 @@ Partial Public Class frmEditor
     ''' Same install folder as fwdpath but with backslash separators. Both end in a separator so a
     ''' file name can be appended directly, and they must be changed together to stay in step.
     ''' </summary>
-    Public bwdpath As String = "C:\evolver\"
+    Public bwdpath As String = Environment.CurrentDirectory & "\"
 
     ''' <summary>
     ''' InitializeComponent creates the designer controls and must run before any of them are

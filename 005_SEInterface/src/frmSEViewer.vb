@@ -138,9 +138,9 @@ Public Class frmSEViewer
             Try
                 Dim temp As String
                 temp = Argument.TrimEnd
-                ' An argument with no backslash makes Substring throw, and the catch then leaves
+                ' An argument with no directory separator makes Substring throw, and the catch then leaves
                 ' the whole Load handler.
-                Me.txtBoxPath.Text = temp.Substring(0, temp.LastIndexOf("\"))
+                Me.txtBoxPath.Text = temp.Substring(0, temp.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 ' Only a lower-case ".dmp" ending counts as a dump; any other ending ticks the fe
                 ' box. Either change runs feCheck_CheckedChanged, which refreshes the list.
                 If temp.Substring(temp.Length - 4) = ".dmp" Then
@@ -407,7 +407,7 @@ Public Class frmSEViewer
             .CreateNoWindow = True
             .RedirectStandardError = True
             .RedirectStandardInput = True
-            .WorkingDirectory = bwdpath
+            .WorkingDirectory = fwdpath
             .WindowStyle = ProcessWindowStyle.Hidden
             .RedirectStandardOutput = False
 
@@ -488,6 +488,7 @@ Public Class frmSEViewer
 
         ' Every process with a titled main window is checked, but only the one titled exactly
         ' LayerID is shown or minimized.
+        Try
         For Each myp As Process In System.Diagnostics.Process.GetProcesses()
             If Not String.IsNullOrEmpty(myp.MainWindowTitle) Then
                 windowPtr = myp.MainWindowHandle
@@ -501,6 +502,8 @@ Public Class frmSEViewer
 
             End If
         Next
+        Catch ex As TypeLoadException ' no user32 (Mono): no graphics window to place
+        End Try
 
     End Sub
 
@@ -609,7 +612,7 @@ Public Class frmSEViewer
 
         If dr = Windows.Forms.DialogResult.OK Then
             file = dlgOpenFile.FileName.TrimEnd
-            indw = file.LastIndexOf("\")
+            indw = file.LastIndexOf(IO.Path.DirectorySeparatorChar)
             ' Removes the backslash and the name after it, e.g. "C:\evolver\fe\cube.fe" becomes
             ' "C:\evolver\fe" (indw 13, 8 characters removed).
             Me.txtBoxPath.Text = file.Remove(indw, file.Remove(0, indw + 1).Length + 1)

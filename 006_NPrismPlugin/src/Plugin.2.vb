@@ -2,6 +2,32 @@ Partial Public Class Plugin
     Inherits System.Windows.Forms.Form
     Implements SEFITPlugInAPI.IPlugin
 
+    Public ReadOnly Property ActionName() As String Implements SEFITPlugInAPI.IPlugin.ActionName
+        Get
+            Return Me.Text
+        End Get
+    End Property
+
+    Public Sub SetSEFITPath(ByVal path1 As String, ByVal path2 As String) Implements SEFITPlugInAPI.IPlugin.SetSEFITPath
+        ' Show() raises Load, which names the generated files from bwdpath: the paths are set first.
+        Dim dlg As New Plugin
+        dlg.plugIn = Me
+        dlg.bwdpath = path1
+        dlg.fwdPath = dlg.bwdpath.Replace("\", "/")
+        dlg.Show()
+    End Sub
+
+    Public Sub Initialize(ByRef obj As SEFITPlugInAPI.IHost, ByRef PlugInimg As System.Drawing.Bitmap) Implements SEFITPlugInAPI.IPlugin.Initialize
+        objHost = obj
+        ' The plug-in has no picture: the host then labels its button with ActionName.
+        PlugInimg = img
+    End Sub
+
+    Public Sub loadFEDMP(ByRef F As String, ByVal FRead As Boolean)
+        objHost.PlugInLoadFEDMP(F, FRead)
+        Me.BringToFront()
+    End Sub
+
     Public Function PolygonArea(ByRef x As Double(), ByRef y As Double(), ByRef edgeCount As Integer) As Double
 
         Dim area As Double = 0

@@ -130,6 +130,10 @@ Class clsHost
         show_help(0, gPrebuiltNCTankID, sender, e)
     End Sub
 
+    Public Sub PlugInSurfDropShowHelp(ByVal sender As Object, ByVal e As System.EventArgs) Implements IHost.PlugInSurfDropShowHelp
+        show_help(0, gPrebuiltSurfDropID, sender, e)
+    End Sub
+
     Public Sub PlugInParNameSizReset() Implements IHost.PlugInParNameSizReset
         ' Only the count is zeroed here.
         gParNameSiz = 0

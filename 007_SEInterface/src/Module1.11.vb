@@ -9,9 +9,6 @@ Imports SE_Interface.Form1
 
 Partial Module Module1
 
-    Public constrNameLine, constrOneSidenessLine, constrFormulaLine,
-        constrE1Line, constrE2Line, constrE3Line,
-        constrC1Line, constrC2Line, constrC3Line As String
 
 
     ''' <summary>

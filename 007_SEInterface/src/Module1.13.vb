@@ -193,7 +193,6 @@ Partial Friend Module Module1
         SendCommand(Statement, gSEProcess)
     End Sub
 
-    Public openGL_h_margin As Int32
 
     ''' <summary>
     ''' Filled by GetWindowRect, so fields must stay in left, top, right, bottom order.
@@ -238,8 +237,9 @@ Partial Friend Module Module1
         Dim hWnd As IntPtr = New IntPtr(0)
         Dim CVFindWindowPtr As IntPtr
         Dim aNullString As String = Nothing
-        ' Passing Nothing for the class name matches by title alone.
-        CVFindWindowPtr = FindWindow(aNullString, LayerID)
+        ' Passing Nothing for the class name matches by title alone. Without user32 (Mono) there is
+        ' no graphics window.
+        Try : CVFindWindowPtr = FindWindow(aNullString, LayerID) : Catch ex As Exception : End Try
         If (CVFindWindowPtr <> hWnd) Then
             gRequestMoveOpenGLWindow = False
             ' Applies fixed offsets to the requested bounds: x=0, y=0, 600x400 becomes x=12, y=0,
@@ -258,7 +258,7 @@ Partial Friend Module Module1
         Dim CVFindWindowPtr As IntPtr
         Dim ARect As RECT
         Dim aNullString As String = Nothing
-        CVFindWindowPtr = FindWindow(aNullString, LayerID)
+        Try : CVFindWindowPtr = FindWindow(aNullString, LayerID) : Catch ex As Exception : End Try
         If (CVFindWindowPtr <> hWnd) Then
             GetWindowRect(CVFindWindowPtr, ARect)
             height = ARect.Height - openGL_h_margin

@@ -420,7 +420,7 @@ Partial Module Module1
     Public gfrmConstraintSetup As New frmConstraintSetup
     Public gfrmUserDefPostProcess As New frmUserDefPostProcess ' to Post Process Data 
 
-    Public gfrmSEInterface As New frmSEInterface ' main menu 
+    Public gfrmSEInterface As frmSEInterface ' main menu: the default instance, set in its Load
     Public gfrmAboutFIT As New frmAboutFIT
 
     Public gfrmParIncRun As New frmParIncRun

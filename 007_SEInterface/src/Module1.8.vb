@@ -235,7 +235,6 @@ Partial Module Module1
 
 #Region "PCVS"
 
-    Public gPCVS_XYZ_limit_comp_CSV As String       'Filepath of limit file comparing file
     '2015-10-15 bis zur Karlsruher Sitzung sollen nur Kurven geprintet werden, die null durchfahren
     '                ---> XYZ_linit_out = 'varstudy/param'+str(count)+'lim_out.csv'
 

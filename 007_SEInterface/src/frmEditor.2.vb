@@ -201,6 +201,7 @@ Partial Public Class frmEditor
 
     Public Sub New()
         InitializeComponent()
+        FastColoredTextBox.FindReplaceDialog = New frmEditorFind
     End Sub
 
     'Form overrides dispose to clean up the component list.

@@ -132,6 +132,43 @@ Partial Public Class frmEditor
         RichTextEdits(TabControl2.SelectedIndex).DecreaseIndent()
     End Sub
 
+    Private Sub tsbMoveTabToTheRight_Click(sender As Object, e As EventArgs) Handles tsbMoveTabToTheRight.Click
+        Dim i As Integer = TabControl2.SelectedIndex
+        If (TopPage < 0 OrElse i >= TopPage) Then Exit Sub
+        ' As in CloseTab the editors and pages keep their slots: the contents of tab i and tab i + 1
+        ' are swapped, and the moved file stays selected.
+        Dim text As String = RichTextEdits(i).Text
+        Dim selStart As Integer = RichTextEdits(i).SelectionStart
+        RichTextEdits(i).Text = RichTextEdits(i + 1).Text
+        RichTextEdits(i).SelectionStart = RichTextEdits(i + 1).SelectionStart
+        RichTextEdits(i + 1).Text = text
+        RichTextEdits(i + 1).SelectionStart = selStart
+        Dim title As String = TabPages(i).Text
+        TabPages(i).Text = TabPages(i + 1).Text
+        TabPages(i + 1).Text = title
+        Dim tip As String = TabPages(i).ToolTipText
+        TabPages(i).ToolTipText = TabPages(i + 1).ToolTipText
+        TabPages(i + 1).ToolTipText = tip
+        Dim flag As Boolean = HighlightFlags(i)
+        HighlightFlags(i) = HighlightFlags(i + 1)
+        HighlightFlags(i + 1) = flag
+        flag = changed(i)
+        changed(i) = changed(i + 1)
+        changed(i + 1) = flag
+        Dim d As DateTime = filedate(i)
+        filedate(i) = filedate(i + 1)
+        filedate(i + 1) = d
+        d = filedate2(i)
+        filedate2(i) = filedate2(i + 1)
+        filedate2(i + 1) = d
+        TabControl2.SelectedIndex = i + 1
+        myHighlightVisibleRange()
+        ' The history keeps the new tab order; the flag is handled as in CloseTab.
+        initializing = False
+        Update_openedfilehistory()
+        initializing = True
+    End Sub
+
 
     Private Sub TabControl2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl2.SelectedIndexChanged
         ' Copy the per-tab state into the controls the tabs share: highlight toggle, window title

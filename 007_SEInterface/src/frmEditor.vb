@@ -14,13 +14,6 @@ Partial Public Class frmEditor
 
     Private SameWordsStyle As MarkerStyle
 
-    ''' <summary>
-    ''' RichTextEdits is Public and its element type comes from FastColoredTextBox, so this
-    ''' attribute exempts the member from the class-level CLSCompliant(True) check. Without it the
-    ''' compiler warns if that type is not marked CLS compliant.
-    ''' </summary>
-    <System.CLSCompliant(False)> _
-    Public RichTextEdits() As FastColoredTextBox
     Private TopPage As Integer
     Private InitialSelectionLength As Integer
     Private InitialSelectionStart As Integer

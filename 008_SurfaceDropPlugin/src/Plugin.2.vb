@@ -46,6 +46,7 @@ Partial Public Class Plugin
 
     Public Sub Initialize(ByRef obj As IHost, ByRef PlugInimg As System.Drawing.Bitmap) Implements SEFITPlugInAPI.IPlugin.Initialize
         objHost = obj
+        img = PictureBox1.Image
         ' PlugInimg is ByRef, so the host receives this new bitmap. Because it is a copy, the
         ' host's image does not share the bitmap held in img.
         PlugInimg = New System.Drawing.Bitmap(CType(img, System.Drawing.Image))
@@ -55,6 +56,24 @@ Partial Public Class Plugin
         objHost.PlugInLoadFEDMP(F, FRead)
         ' Raised again after the host's load, so this window stays in front.
         Me.BringToFront()
+    End Sub
+
+    Private Sub frmPrebSurfDrop_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        ' These calls run the count handlers once on load, passing the load event's arguments,
+        ' because no text change has fired yet.
+        tbNumberSolidDrop_TextChanged(sender, e)
+        tbNumberLiquidDrop_TextChanged(sender, e)
+    End Sub
+
+    ''' <summary>
+    ''' Closing only hides this panel and shows the host's graph and parameter panels again.
+    ''' </summary>
+    Private Sub frmPrebSurfDrop_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+        objHost.PlugInActivateControlPanel(True)
+        ' Cancelling the close keeps this form and its entered values alive, so the next Show
+        ' reuses the same instance. Removing this line disposes the form.
+        e.Cancel = True
+        Me.Hide()
     End Sub
 
 End Class

@@ -1,0 +1,2 @@
+Public Class frmIntegerInput
+End Class

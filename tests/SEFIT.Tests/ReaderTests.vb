@@ -1,0 +1,154 @@
+Imports System.IO
+Imports SE_Interface
+Imports Xunit
+
+' The engine output reader and the engine queries (jobs 4-6), through the program's own code: the
+' main window's timer reads the engine's out-file and Module1.ReadOutputLine parses each line.
+Public Class ReaderTests
+    Private Shared Function Work() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-reader-" & Process.GetCurrentProcess().Id.ToString())
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Private Shared Function LoadCube(f As frmSEInterface) As String
+        Dim fe As String = Path.Combine(Work(), "cube.fe")
+        File.WriteAllText(fe, MainWindowTests.CubeFe)
+        MainWindowTests.OpenFromFileList(f, fe)
+        MainWindowTests.WaitOutput(f, "loadFEDMPComplete")
+        Return fe
+    End Function
+
+    Private Shared Sub Wait(done As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Not done() AndAlso Now < until
+            UiThread.Pump(100)
+        End While
+    End Sub
+
+    Private Shared Sub SetG(name As String, value As Object)
+        UiThread.Module1.GetField(name).SetValue(Nothing, value)
+    End Sub
+
+    Private Shared Function Line(text As String) As Boolean
+        Return CBool(UiThread.Module1.GetMethod("ReadOutputLine").Invoke(Nothing, New Object() {text}))
+    End Function
+
+    <Fact>
+    Public Sub Job4_ParametersWindowListsParametersTargetsAndHistogram()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                LoadCube(f)
+                f.tsbParList_Click(Nothing, EventArgs.Empty)
+                Dim p As Form = CType(MainWindowTests.G("gfrmParameters"), Form)
+                Dim plist As ListBox = CType(UiThread.Member(p, "plist"), ListBox)
+                Dim hist As ListBox = CType(UiThread.Member(p, "ListBox1"), ListBox)
+                Wait(Function() hist.Items.Count > 3 AndAlso Not CBool(MainWindowTests.G("hiRequestFlag")) OrElse hist.Items.Count > 22)
+                Assert.True(p.Visible)
+                Assert.StartsWith("Body", plist.Items(0).ToString.Trim)
+                Assert.Equal("1", plist.Items(1).ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(1))
+                Assert.Contains(plist.Items.Cast(Of Object), Function(o) o.ToString.Contains("bond") AndAlso o.ToString.Contains("0.5"))
+                ' Choosing a parameter row fills the name and value boxes the way the window reads them.
+                plist.SelectedIndex = plist.Items.IndexOf(plist.Items.Cast(Of Object).First(Function(o) o.ToString.Contains(" bond ")))
+                Assert.Equal("bond", CType(UiThread.Member(p, "txtName"), TextBox).Text)
+                Assert.Equal("0.5", CType(UiThread.Member(p, "txtValue"), TextBox).Text)
+                Assert.Equal("histogram(edge where not fixed, length)", hist.Items(0).ToString)
+                Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString.Trim.EndsWith(" 24"))
+                Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString = "histogram(facet where not fixed, area)")
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job5_ConvergenceRunSetupShowsTheVertexCount()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                LoadCube(f)
+                SetG("gVertNumber", "")
+                ' The query waits for the engine's answer: the caller reads the global on the next line.
+                UiThread.Module1.GetMethod("get_nonfixed_vertex_number").Invoke(Nothing, Nothing)
+                Assert.Equal("14", MainWindowTests.G("gVertNumber"))
+                UiThread.Module1.GetMethod("get_computation_tolerance").Invoke(Nothing, Nothing)
+                Dim tol As Integer
+                Assert.True(Integer.TryParse(CStr(MainWindowTests.G("gCompTol")), tol) AndAlso tol < 0)
+                Dim hist As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "communication", "history", "Conv_Run_Setup.ses")
+                If File.Exists(hist) Then File.Delete(hist)
+                Dim setup As Form = CType(MainWindowTests.G("gfrmConvRunSetup"), Form)
+                f.GetType().GetMethod("mnuConvRunSetup_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
+                Assert.True(CBool(MainWindowTests.G("gIsolatedConvergenceRun")))
+                Assert.Equal("14", CType(UiThread.Member(setup, "tbVertNumberC"), TextBox).Text)
+                setup.Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_ShortSweepAdvancesByItself()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                LoadCube(f)
+                Dim folder As String = "h5sweep" & Process.GetCurrentProcess().Id.ToString()
+                Directory.CreateDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", folder))
+                Dim par As String = Path.Combine(Work(), "sweep.txt")
+                File.WriteAllText(par, "bond" & vbLf & "0.1 0.1 0.3" & vbLf)
+                SetG("gParStudyFolderName", folder)
+                SetG("ParIncMachineFilename", par)
+                SetG("gSwpParCnt", 1)
+                SetG("gSelectParCnt", 0)
+                SetG("gParStudyID", 1)
+                ' As the sweep dialog's parSorting leaves them: unused slots empty.
+                Dim lines As String() = CType(MainWindowTests.G("ParIncMachineLine"), String())
+                For i As Integer = 0 To 4
+                    lines(i) = ""
+                Next
+                UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+                Assert.True(CBool(MainWindowTests.G("gParIncMachineRunning")))
+                ' Each "Parameter Sweep Function Complete" from the engine moves the sweep to its next point.
+                Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
+                Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
+                Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
+                Assert.Equal(3, (MainWindowTests.Output(f).Length - MainWindowTests.Output(f).Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ReaderRules_StabilityLineDumpQueueAndSweepErrors()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                ' Stability result of the convergence scripts (runtime contract, item 1).
+                SetG("gParIncMachineRunning", False)
+                Line("sefit_stability: unstable -0.25")
+                Assert.False(CBool(MainWindowTests.G("stable")))
+                Assert.True(CBool(MainWindowTests.G("gLowestEigenValid")))
+                Assert.Equal(-0.25, CDbl(MainWindowTests.G("gLowestEigen")))
+                Line("sefit_stability: stable none")
+                Assert.True(CBool(MainWindowTests.G("stable")))
+                Assert.False(CBool(MainWindowTests.G("gLowestEigenValid")))
+                Dim actions As Queue(Of Action) = CType(MainWindowTests.G("gReaderActions"), Queue(Of Action))
+                Assert.Empty(actions)
+
+                ' A dump the engine has taken (its echo matches the queue) gets its energy file.
+                Dim te As String = Path.Combine(Work(), "undo1.te")
+                SetG("gSavete", True)
+                CType(MainWindowTests.G("queue_dump"), Queue(Of String)).Enqueue("Enter command: dump ""x1.dmp""")
+                CType(MainWindowTests.G("queue_fname"), Queue(Of String)).Enqueue(te)
+                Line("Enter command: dump ""x0.dmp""")
+                Assert.False(File.Exists(te))
+                Line("Enter command: dump ""x1.dmp""")
+                Assert.True(File.Exists(te))
+                SetG("gSavete", False)
+
+                ' ERROR lines count as sweep errors only while a sweep runs.
+                SetG("gPSFerrorcount", 0)
+                Line("ERROR 2381: Syntax error: Unexpected new identifier 'foo'.")
+                Assert.Equal(0, CInt(MainWindowTests.G("gPSFerrorcount")))
+                SetG("gParIncMachineRunning", True)
+                Line("ERROR 2381: Syntax error: Unexpected new identifier 'foo'.")
+                SetG("gParIncMachineRunning", False)
+                Assert.Equal(1, CInt(MainWindowTests.G("gPSFerrorcount")))
+                Assert.Contains("ERROR 2381", CType(UiThread.Member(f, "tbPSFerrorInfo"), TextBox).Text)
+            End Sub)
+    End Sub
+End Class
