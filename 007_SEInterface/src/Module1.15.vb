@@ -27,12 +27,6 @@ Partial Module Module1
 
     Public gfrmParametersOpened As Boolean = False
     Public gfrmtegraphOpened As Boolean = False
-    Public gfrmPrebClosedTanksOpened As Boolean = False
-    Public gfrmPrebClosedTanksLoaded As Boolean = False
-    Public gfrmPrebNCTankOpened As Boolean = False
-    Public gfrmPrebNCTankLoaded As Boolean = False
-    Public gfrmPrebSurfDropOpened As Boolean = False
-    Public frmParametersShow As Boolean = True
     ''' <summary>
     ''' While False, real_time_update leaves the parameter and histogram lists alone, e.g. while a
     ''' tank loads its first stage.

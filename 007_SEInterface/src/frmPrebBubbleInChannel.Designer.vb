@@ -61,8 +61,6 @@ Partial Class frmPrebBubbleInChannel
         Me.Controls.Add(Me.btnHelp)
         Me.Controls.Add(Me.btnCreate)
         Me.Controls.Add(Me.labNotes)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
         Me.Name = "frmPrebBubbleInChannel"
         Me.Text = "Bubble in Channel"
         Me.ResumeLayout(False)

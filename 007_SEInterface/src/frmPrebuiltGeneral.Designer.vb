@@ -61,8 +61,6 @@ Partial Class frmPrebuiltGeneral
         Me.Controls.Add(Me.btnHelp)
         Me.Controls.Add(Me.btnCreate)
         Me.Controls.Add(Me.labNotes)
-        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
-        Me.MaximizeBox = False
         Me.Name = "frmPrebuiltGeneral"
         Me.Text = "Prebuilt Geometry"
         Me.ResumeLayout(False)

@@ -7,7 +7,7 @@ Imports Xunit
 ' Plugins\*Plugin.DLL, type <AssemblyName>.Plugin, Initialize and SetSEFITPath through IPlugin.
 ' The engine lines a plug-in hands to its host are fed to Debian's evolver in the install folder.
 Public Class PluginTests
-    Private Shared ReadOnly InstallDir As String = AppDomain.CurrentDomain.BaseDirectory
+    Private Shared ReadOnly InstallDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
 
     ' Test host: keeps the engine lines in the order the host would send them.
     Private Class EngineLines

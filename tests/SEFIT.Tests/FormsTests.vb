@@ -1,0 +1,125 @@
+Imports System.IO
+Imports SE_Interface
+Imports Xunit
+Imports M = SEFIT.Tests.MainWindowTests
+
+' The windows Module1 creates and their callers open (jobs 8, 13, 16), from the program's start.
+Public Class FormsTests
+
+    Private Shared Function Form(name As String) As Form
+        Return CType(M.G(name), Form)
+    End Function
+
+    ''' <summary>Presses a button of the prebuilt geometry picker as the user does.</summary>
+    Private Shared Sub PickGeometry(button As String)
+        Dim picker As Form = Form("gfrmPrebGeoms")
+        picker.Show()
+        CType(UiThread.Member(picker, button), Button).PerformClick()
+        Assert.False(picker.Visible)
+    End Sub
+
+    ''' <summary>Create on a prebuilt window loads its own file, with its parameters in the control panel.</summary>
+    Private Shared Sub CreateLoads(f As frmSEInterface, window As Form, file As String)
+        Assert.True(window.Visible)
+        CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
+        M.Invoke(window, "btnCreate_Click", Nothing, EventArgs.Empty)
+        M.WaitOutput(f, "loadFEDMPComplete", 60)
+        Assert.Contains(file & """", M.Output(f))
+        Assert.EndsWith(file.Replace("/", "\"), CStr(M.G("gOriginalFilename")))
+        Dim panel As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing).frmPrebuiltTemplate, Form)
+        Assert.True(panel.Visible)
+        Assert.NotEqual("", CType(UiThread.Member(panel, "labPar01"), Label).Text)
+    End Sub
+
+    <Fact>
+    Public Sub Job16_EachPrebuiltWindowLoadsItsOwnGeometry()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = ModuleTests.Started()
+                PickGeometry("btnBubbleTriangFeature")
+                Dim triangle As Form = Form("gfrmPrebBubbleInTriangFeature")
+                Assert.Equal("Bubble in Channel with Triangular Feature", triangle.Text)
+                CreateLoads(f, triangle, "prebuilt/bubble_in_channel/triangular_feature.fe")
+
+                ' The second instance of the same class is the rectangular feature.
+                UiThread.Module1.GetMethod("prebuilt_bubble_in_rectangle_feature").Invoke(Nothing, New Object() {Nothing, EventArgs.Empty})
+                Dim rectangle As Form = Form("gfrmPrebBubbleInRectFeature")
+                Assert.False(triangle.Visible)
+                Assert.Equal("Bubble in Channel with Rectangular Feature", rectangle.Text)
+                CreateLoads(f, rectangle, "prebuilt/bubble_in_channel/rectangular_feature.fe")
+
+                PickGeometry("btnBubbleInWedge")
+                Assert.Equal("Drop in Wedge", Form("gfrmBubbleInWedge").Text)
+                CreateLoads(f, Form("gfrmBubbleInWedge"), "prebuilt/bubble_in_wedge/bubble_in_wedge.fe")
+
+                PickGeometry("btnDropChannel")
+                CreateLoads(f, Form("gfrmPrebDropInChannel"), "prebuilt/drop_in_channel/drop_in_channel.fe")
+
+                PickGeometry("btnDrops")
+                CreateLoads(f, Form("gfrmPrebuiltTheDrops"), "prebuilt/the_drops/the_drops.fe")
+                Form("gfrmPrebuiltTheDrops").Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job13_SelectFramesKeepsOnlyTheTickedPngs()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-frames-" & Process.GetCurrentProcess().Id.ToString())
+                Directory.CreateDirectory(dir)
+                For Each name As String In {"b.png", "a.png", "c.png"}
+                    Using frame As New Bitmap(2, 2)
+                        frame.Save(Path.Combine(dir, name), Drawing.Imaging.ImageFormat.Png)
+                    End Using
+                Next
+                Dim animation As Form = Form("gfrmAnimation")
+                animation.Show()
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = dir
+                M.Invoke(animation, "btnSelectFrames_Click", Nothing, EventArgs.Empty)
+                Dim frames As Form = Form("gfrmAnimation2")
+                Assert.True(frames.Visible)
+                Dim list As CheckedListBox = CType(UiThread.Member(frames, "clbFrames"), CheckedListBox)
+                Assert.Equal({"a.png", "b.png", "c.png"}, list.Items.Cast(Of String)().ToArray())
+                list.SetItemChecked(1, False)
+                M.Invoke(frames, "btnOK_Click", Nothing, EventArgs.Empty)
+                Assert.False(frames.Visible)
+                Assert.Equal({"a.png", "c.png"}, Directory.GetFiles(dir, "*.png").Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p).ToArray())
+                Assert.True(File.Exists(Path.Combine(dir, "unselected", "b.png")))
+
+                ' A folder without frames opens no selection.
+                Dim empty As String = Path.Combine(dir, "empty")
+                Directory.CreateDirectory(empty)
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = empty
+                M.Invoke(animation, "btnSelectFrames_Click", Nothing, EventArgs.Empty)
+                Assert.False(frames.Visible)
+                animation.Hide()
+                Form("gfrmMessageBox").Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job8_GraphingWindowsOpenWithTheirSixPlots()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = ModuleTests.Started()
+                For Each pair As String() In {New String() {"mnuShowGraphingVariablesWindow", "gfrmGraphingVarParentWin", "gfrmGraphingVar"},
+                                               New String() {"mnuShow2DGraphingVariablesWindow", "gfrm2DGraphingVarParentWin", "gfrm2DGraphingVar"}}
+                    Dim item As ToolStripMenuItem = CType(UiThread.Member(f, pair(0)), ToolStripMenuItem)
+                    If Not item.Checked Then item.PerformClick()
+                    UiThread.Pump(300)
+                    Dim parent As Form = Form(pair(1))
+                    Assert.True(parent.Visible)
+                    Dim plots As Array = CType(M.G(pair(2)), Array)
+                    For i As Integer = 1 To 6
+                        Dim plot As Form = CType(plots.GetValue(i), Form)
+                        Assert.Same(parent, plot.MdiParent)
+                        Assert.True(plot.Visible)
+                    Next
+                    item.PerformClick()
+                    UiThread.Pump(300)
+                    Assert.False(parent.Visible)
+                Next
+            End Sub)
+    End Sub
+End Class
