@@ -8,7 +8,7 @@ Imports System.Text.RegularExpressions
 ''' <summary>
 ''' The parsing side of the engine output reader (frmSEInterface's timer hands it each line, on the
 ''' UI thread) and the engine queries whose answers it picks up. The wording the lib scripts print
-''' is agreed in the runtime contract: "sefit_value ", "sefit_value_end", "sefit_stability: ".
+''' is agreed in the runtime contract: "sefit_value <n> ", "sefit_value_end <n>", "sefit_stability: ".
 ''' </summary>
 Partial Module Module1
 
@@ -22,6 +22,7 @@ Partial Module Module1
     Public gReaderActions As New Queue(Of Action)
     Public gQueryWaiting As Boolean = False
     Public gQueryTimeout As Integer = 60
+    Public gQueryId As Integer = 0
     Private ReadOnly EnergyLine As New Regex("^\s*\d+\.\s+\w+:\s*\S+\s+energy:\s*(\S+)")
 
     ''' <summary>
@@ -111,11 +112,12 @@ Partial Module Module1
             gfrmParameters.lboxStats.Items.Add(line)
         End If
 
-        ' answers of the engine queries
-        If text = gValueEndMarker Then
+        ' answers of the engine queries, tagged with the query's number (a late answer of a query
+        ' that timed out is not taken for the current one)
+        If text = gValueEndMarker & " " & gQueryId.ToString Then
             ClearQueryFlags()
-        ElseIf line.StartsWith(gValueMarker) Then
-            SetQueryValue(line.Substring(gValueMarker.Length).Trim)
+        ElseIf line.StartsWith(gValueMarker & gQueryId.ToString & " ") Then
+            SetQueryValue(line.Substring(gValueMarker.Length + gQueryId.ToString.Length + 1).Trim)
         End If
 
         ' wall count after frmPreProcessing's marker
@@ -222,12 +224,14 @@ Partial Module Module1
     ''' </summary>
     Private Sub EngineQuery(ByRef flag As Boolean, ByVal expr As String, ByVal format As String, ByVal scriptVariable As Boolean)
         flag = True
+        gQueryId += 1
+        Dim marker As String = gValueMarker & gQueryId.ToString & " "
         If scriptVariable Then
-            SendCommand("if is_defined(""" & expr & """) then exec ""printf \""" & gValueMarker & format & "\\n\"", " & expr & """", gSEProcess)
+            SendCommand("if is_defined(""" & expr & """) then exec ""printf \""" & marker & format & "\\n\"", " & expr & """", gSEProcess)
         Else
-            SendCommand("printf """ & gValueMarker & format & "\n"", " & expr, gSEProcess)
+            SendCommand("printf """ & marker & format & "\n"", " & expr, gSEProcess)
         End If
-        SendCommand("printf """ & gValueEndMarker & "\n""", gSEProcess)
+        SendCommand("printf """ & gValueEndMarker & " " & gQueryId.ToString & "\n""", gSEProcess)
         WaitFor(flag)
     End Sub
 

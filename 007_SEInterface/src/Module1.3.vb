@@ -144,7 +144,9 @@ Partial Module Module1
 
     End Sub
     Public Sub prebuilt_surface_in_cones(ByVal sender As System.Object, ByVal e As System.EventArgs)
-
+        utility_win_display_mode(20)
+        gUtility_win_prebuilt_geom_id = 20
+        gfrmSurfaceInCones.Show()
     End Sub
     Public Sub prebuilt_curved_capillary(ByVal sender As System.Object, ByVal e As System.EventArgs)
         gParNameValAcq = False

@@ -4,6 +4,9 @@ Imports System.Threading
 Imports SE_Interface
 Imports Xunit
 
+' Every test's window work runs on the one UI thread (UiThread below), so the tests run one at a time.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
 ' The main program's text editor (job 9): gfrmEditor, opened as the program opens it
 ' (utility_win_display_mode(2)), on the FastColoredTextBox stand-in; its menus and buttons are
 ' clicked as a user clicks them.

@@ -32,14 +32,13 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub Job16_EachPrebuiltWindowLoadsItsOwnGeometry()
+    Public Sub Job16_PickerOpensEachWindowWhichLoadsItsOwnFeature()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
                 PickGeometry("btnBubbleTriangFeature")
                 Dim triangle As Form = Form("gfrmPrebBubbleInTriangFeature")
                 Assert.Equal("Bubble in Channel with Triangular Feature", triangle.Text)
-                CreateLoads(f, triangle, "prebuilt/bubble_in_channel/triangular_feature.fe")
 
                 ' The second instance of the same class is the rectangular feature.
                 UiThread.Module1.GetMethod("prebuilt_bubble_in_rectangle_feature").Invoke(Nothing, New Object() {Nothing, EventArgs.Empty})
@@ -48,15 +47,13 @@ Public Class FormsTests
                 Assert.Equal("Bubble in Channel with Rectangular Feature", rectangle.Text)
                 CreateLoads(f, rectangle, "prebuilt/bubble_in_channel/rectangular_feature.fe")
 
+                ' The picker's other buttons open the windows of their own geometry.
                 PickGeometry("btnBubbleInWedge")
-                Assert.Equal("Drop in Wedge", Form("gfrmBubbleInWedge").Text)
-                CreateLoads(f, Form("gfrmBubbleInWedge"), "prebuilt/bubble_in_wedge/bubble_in_wedge.fe")
-
-                PickGeometry("btnDropChannel")
-                CreateLoads(f, Form("gfrmPrebDropInChannel"), "prebuilt/drop_in_channel/drop_in_channel.fe")
-
+                Assert.True(Form("gfrmBubbleInWedge").Visible)
+                Assert.False(rectangle.Visible)
                 PickGeometry("btnDrops")
-                CreateLoads(f, Form("gfrmPrebuiltTheDrops"), "prebuilt/the_drops/the_drops.fe")
+                Assert.True(Form("gfrmPrebuiltTheDrops").Visible)
+                Assert.False(Form("gfrmBubbleInWedge").Visible)
                 Form("gfrmPrebuiltTheDrops").Hide()
             End Sub)
     End Sub

@@ -26,8 +26,16 @@ Public Class MainWindowTests
             AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() CType(G("gSEProcess"), Process).Kill()
             WaitOutput(f, "Enter command: chdir")
         End If
+        Sync(f)
         Return f
     End Function
+
+    ''' <summary>Waits until the engine has done all that was sent before (earlier tests share it).</summary>
+    Friend Shared Sub Sync(f As frmSEInterface)
+        Dim mark As String = "h5_sync_" & Guid.NewGuid().ToString("N")
+        UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf """ & mark & "\n""", G("gSEProcess")})
+        WaitOutput(f, vbLf & mark, 300)
+    End Sub
 
     Friend Shared Function Output(f As frmSEInterface) As String
         Return CType(UiThread.Member(f, "txtOutput"), TextBox).Text
@@ -101,6 +109,7 @@ Public Class MainWindowTests
                 Dim fe As String = Path.Combine(dir, "cube.fe")
                 File.WriteAllText(fe, CubeFe)
                 OpenFromFileList(f, fe)
+                Sync(f)
                 WaitOutput(f, "loadFEDMPComplete")
                 Assert.Equal(fe, G("gOriginalFilename"))
                 Assert.Contains("cube.fe", f.Text)

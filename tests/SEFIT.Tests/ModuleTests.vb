@@ -56,6 +56,8 @@ Public Class ModuleTests
                 WaitEngine(f, "h7_convergence_done", 240)
 
                 Dim run As String = M.Output(f)
+                ' The limit settings the setup has just written for this session are read first.
+                Assert.Contains("PS_limit_settings.ses""" & vbCrLf, run)
                 Assert.Contains("Enter command: convergence_scheme", run)
                 Dim energies As List(Of Double) = (From m As Match In Regex.Matches(run, "energy:\s+(\S+)") Select Double.Parse(m.Groups(1).Value, Globalization.CultureInfo.InvariantCulture)).ToList()
                 Assert.True(energies.Count > 1)

@@ -15,7 +15,8 @@ Public Class ReaderTests
         Dim fe As String = Path.Combine(Work(), "cube.fe")
         File.WriteAllText(fe, MainWindowTests.CubeFe)
         MainWindowTests.OpenFromFileList(f, fe)
-        MainWindowTests.WaitOutput(f, "loadFEDMPComplete")
+        MainWindowTests.Sync(f)
+        Assert.Contains("loadFEDMPComplete", MainWindowTests.Output(f))
         Return fe
     End Function
 
