@@ -208,13 +208,15 @@ Partial Public Class Plugin
             FILE_NAME.WriteLine("set facet where not fixed color clear;")
             FILE_NAME.WriteLine("                  }")
 
+            FILE_NAME.WriteLine("define vertex attribute __v_on_boundary integer")
+            FILE_NAME.WriteLine("define edge attribute __e_on_boundary integer")
             FILE_NAME.WriteLine("element_on_bdry_idx := 1")
             FILE_NAME.WriteLine("element_on_bdry := {")
             For i = 1 To n_vanes
                 ' Every vane boundary is tagged here, whereas refine_special checks only
                 ' boundaries 1, 2 and n_vanes.
-                FILE_NAME.WriteLine("set vertex where on_boundary " & (i).ToString & " __v_on_boundary 1;")
-                FILE_NAME.WriteLine("set edge where on_boundary " & (i).ToString & " __e_on_boundary 1;")
+                FILE_NAME.WriteLine("set vertex __v_on_boundary 1 where on_boundary " & (i).ToString & ";")
+                FILE_NAME.WriteLine("set edge __e_on_boundary 1 where on_boundary " & (i).ToString & ";")
             Next
             FILE_NAME.WriteLine("                  }")
             FILE_NAME.WriteLine("")

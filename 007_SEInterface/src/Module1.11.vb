@@ -563,7 +563,7 @@ Partial Module Module1
                                         MN = MN.Substring(tnp + 1)
 
                                         'if statement takes care of the '/**/' comments
-                                        If MN.Substring(0, 1) <> "/" Then
+                                        If Not MN.StartsWith("/") Then
 
                                             'returns the first index of comment start
                                             tnp = MN.IndexOf("/")

@@ -153,7 +153,7 @@ Partial Module Module1
         SendCommand("for ( inx := 1 ; inx <= 4 ; inx += 1 ) { fs_e[inx] := new_edge(fs_v[inx], fs_v[inx imod 4 + 1]); fs_e[inx+4] := new_edge(fs_v[inx+4], fs_v[inx imod 4 + 5]); fs_e[inx+8] := new_edge(fs_v[inx], fs_v[inx+4]) }", gSEProcess)
         SendCommand("fs_f[1] := new_facet(-fs_e[4], -fs_e[3], -fs_e[2], -fs_e[1]); fs_f[2] := new_facet(fs_e[5], fs_e[6], fs_e[7], fs_e[8])", gSEProcess)
         SendCommand("for ( inx := 1 ; inx <= 4 ; inx += 1 ) { fs_f[inx+2] := new_facet(fs_e[inx], fs_e[inx imod 4 + 9], -fs_e[inx+4], -fs_e[inx+8]) }", gSEProcess)
-        SendCommand("fs_b := new_body; for ( inx := 1 ; inx <= 6 ; inx += 1 ) { set facet[fs_f[inx]] frontbody fs_b }; set body[fs_b] target fill_fraction_ini*vol_total", gSEProcess)
+        SendCommand("fs_b := new_body; for ( inx := 1 ; inx <= 6 ; inx += 1 ) { set facet frontbody fs_b where original == fs_f[inx] }; set body[fs_b] target fill_fraction_ini*vol_total", gSEProcess)
         SendCommand("recalc", gSEProcess)
     End Sub
 

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class frm2DGraphingVarParentWin
 
-    Private Sub frm2DGraphingVarParentWin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frm2DGraphingVarParentWin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         For i As Integer = 1 To 6
             If gfrm2DGraphingVar(i) IsNot Nothing Then
                 gfrm2DGraphingVar(i).MdiParent = Me

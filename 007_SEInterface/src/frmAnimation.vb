@@ -14,7 +14,7 @@ Partial Public Class frmAnimation
     ' ------------------------------------------------------------------------------------
     ' Animation form
     Public Sub frmAnimation_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If File.Exists(bwdpath & "communication\history\Animation_Path.ses") Then
+        If File.Exists(bwdpath & "communication\history\Animation_info.ses") Then
             Try
                 ' Reads the history lines in the order btnClose_Click writes them. A missing line
                 ' reads as Nothing, which is not "1", so its box ends up unchecked.
@@ -241,7 +241,7 @@ Partial Public Class frmAnimation
         gAnimationCommands.Add("printf ""Set png name=\n""")
     End Sub
 
-    Private Sub btnCreate_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreate.Click
+    Public Sub btnCreate_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreate.Click
         If txbFolderName.Text = "" Then Exit Sub
         dirName = txbFolderName.Text
         ChDir(dirName)

@@ -43,6 +43,8 @@ Public Class frmAnimation2
             End If
         Next
         Me.Hide()
+        ' The movie is made from the ticked frames left in dirName.
+        gfrmAnimation.btnCreate_Click_1(sender, e)
     End Sub
 
     Private Sub btnCancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCancel.Click

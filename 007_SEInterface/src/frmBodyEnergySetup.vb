@@ -474,11 +474,11 @@ Public Class frmBodyEnergySetup
                 End If
                 ' Only emptiness is checked. Returning here leaves this axis's Weber values
                 ' already sent, and skips the rotation script, RotationEnergy and the save.
-                If Not (tbCRXy.TextLength) Then
+                If tbCRXy.TextLength = 0 Then
                     show_message("Please enter a real number for y coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If
-                If Not (tbCRXz.TextLength) Then
+                If tbCRXz.TextLength = 0 Then
                     show_message("Please enter a real number for z coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If
@@ -497,11 +497,11 @@ Public Class frmBodyEnergySetup
                     show_message("weber_zx appears to be zero!", "Rotation Energy")
                     gParNameAdd("weber_zx", "0")
                 End If
-                If Not (tbCRYx.TextLength) Then
+                If tbCRYx.TextLength = 0 Then
                     show_message("Please enter a real number for x coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If
-                If Not (tbCRYz.TextLength) Then
+                If tbCRYz.TextLength = 0 Then
                     show_message("Please enter a real number for z coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If
@@ -520,11 +520,11 @@ Public Class frmBodyEnergySetup
                     show_message("weber_xy appears to be zero!", "Rotation Energy")
                     gParNameAdd("weber_xy", "0")
                 End If
-                If Not (tbCRZx.TextLength) Then
+                If tbCRZx.TextLength = 0 Then
                     show_message("Please enter a real number for x coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If
-                If Not (tbCRZy.TextLength) Then
+                If tbCRZy.TextLength = 0 Then
                     show_message("Please enter a real number for y coordinate of the rotating center!", "Rotation Energy")
                     Return
                 End If

@@ -3,7 +3,7 @@
 ''' </summary>
 Public Class frmGraphingVarParentWin
 
-    Private Sub frmGraphingVarParentWin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub frmGraphingVarParentWin_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Shown
         For i As Integer = 1 To 6
             If gfrmGraphingVar(i) IsNot Nothing Then
                 gfrmGraphingVar(i).MdiParent = Me

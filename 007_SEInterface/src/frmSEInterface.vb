@@ -133,6 +133,7 @@ Public Class frmSEInterface
         Next
         StartTime = stamp
         gSessionID = stamp.ToString("yyyy-MM-dd_HH-mm-ss")
+        gInternalDMPFileName = bwdpath & "communication\history\" & gSessionID & "_inputFile.dmp"
         myViewName = gSessionID & "_viewfile.ses"
         LayerID = "Fluid Interface Tool Graphics ID " & gSessionID
         LayerFile = gSessionID & ".txt"
@@ -197,6 +198,7 @@ Public Class frmSEInterface
         For Each s As IDisposable In New IDisposable() {FITINsw, FITBRsw, FITOUTsr, FITOUTfs}
             If s IsNot Nothing Then s.Dispose()
         Next
+        FITOUTsr = Nothing
     End Sub
 
     ''' <summary>Restarts the engine at once (new process, new layer files); callers go on sending commands.</summary>
@@ -241,6 +243,7 @@ Public Class frmSEInterface
             If gOutForm IsNot Nothing AndAlso gOutForm.Visible Then gOutForm.txtOutput.AppendText(shown.ToString)
         End If
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
+        ' A message closes itself a minute after it opened (its timer sets closeRequest).
         If RunningActions Or gQueryWaiting Then Exit Sub
         RunningActions = True
         Try
@@ -503,7 +506,12 @@ Public Class frmSEInterface
         gfrmPostScriptSaving.Show()
     End Sub
 
+    ''' <summary>The vertices found go to the file chosen here (gVOSPFilename).</summary>
     Private Sub mnuVertOnSpecPlane_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuVertOnSpecPlane.Click
+        Using dlg As New SaveFileDialog With {.Filter = "Text files (*.txt)|*.txt|All files (*.*)|*.*"}
+            If dlg.ShowDialog() <> DialogResult.OK Then Exit Sub
+            gVOSPFilename = dlg.FileName.Replace("\", "/")
+        End Using
         gfrmVertOnSpecPlane.Show()
     End Sub
 

@@ -26,6 +26,11 @@ Public Class MainWindowTests
             AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() CType(G("gSEProcess"), Process).Kill()
             WaitOutput(f, "Enter command: chdir")
         End If
+        ' Other tests move the program's folders or end its engine: back to the install folder.
+        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
+        UiThread.Module1.GetField("bwdpath").SetValue(Nothing, Environment.CurrentDirectory & "\")
+        UiThread.Module1.GetField("fwdpath").SetValue(Nothing, Environment.CurrentDirectory & "/")
+        If CType(G("gSEProcess"), Process).HasExited Then f.tsbReset_Click(Nothing, EventArgs.Empty)
         Sync(f)
         Return f
     End Function
