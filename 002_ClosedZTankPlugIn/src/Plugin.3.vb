@@ -139,6 +139,7 @@ Partial Public Class Plugin
             Exit Sub
         End If
         rad_a = Convert.ToDouble(tbRad_a.Text)
+        rad = rad_a
         rad_b = Convert.ToDouble(tbRad_b.Text)
         len_cyl = Convert.ToDouble(tbLength.Text)
         upper_cap_half_z = Convert.ToDouble(tbSemiMajorUp.Text)

@@ -266,13 +266,13 @@ Partial Module Module1
                     ' 12 is the length of "GAP_CONSTANT". The value is kept up to the first "/".
                     ' For example, "GAP_CONSTANT 0.5 // g" gives "0.5".
                     gGapConstant = Line.Trim.Substring(12).Trim
-                    gGapConstant = gGapConstant.Remove(gGapConstant.IndexOf("/")).Trim
+                    gGapConstant = gGapConstant.Split("/"c)(0).Trim
                 End If
 
                 If Line.ToUpper.StartsWith("SPRING_CONSTANT") Then
                     ' 15 is the length of "SPRING_CONSTANT".
                     gGapConstant = Line.Trim.Substring(15).Trim
-                    gGapConstant = gGapConstant.Remove(gGapConstant.IndexOf("/")).Trim
+                    gGapConstant = gGapConstant.Split("/"c)(0).Trim
                 End If
 
                 'if it has the word parameter keyword

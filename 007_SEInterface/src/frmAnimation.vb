@@ -190,7 +190,7 @@ Partial Public Class frmAnimation
             If (Not cbConvertUnstable.Checked AndAlso myFileName.EndsWith("_unstable.dmp")) Then Continue For
 
             ' Load the given dump file
-            i = myFileName.LastIndexOf("\"c)
+            i = myFileName.LastIndexOf(Path.DirectorySeparatorChar)
             basename = myFileName.Substring(i + 1)
             ' Drops the extension. For example, "C:\runs\case_unstable.dmp" becomes
             ' "case_unstable". GetFiles with "*.dmp" guarantees a dot.
@@ -375,7 +375,7 @@ Partial Public Class frmAnimation
             If (Not cbImgPatchConvertUnstable.Checked AndAlso myFileName.EndsWith("_unstable.dmp")) Then Continue For
 
             ' Load the given dump file
-            i = myFileName.LastIndexOf("\"c)
+            i = myFileName.LastIndexOf(Path.DirectorySeparatorChar)
             basename = myFileName.Substring(i + 1)
             basename = basename.Remove(basename.LastIndexOf("."))
             ' Each original is loaded over the previous one before being shifted and dumped.

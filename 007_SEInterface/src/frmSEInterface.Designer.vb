@@ -237,10 +237,8 @@ Partial Class frmSEInterface
         Me.tsbBuildMode.Enabled = False
         Me.tsbBuildMode.Name = "tsbBuildMode"
         Me.tsbBuildMode.Text = "Build"
-        Me.tsbTankColor.Enabled = False
         Me.tsbTankColor.Name = "tsbTankColor"
         Me.tsbTankColor.Text = "Tank Colour"
-        Me.tsbTankColor.Visible = False
         Me.tsComboBoxPath.Name = "tsComboBoxPath"
         Me.tsComboBoxPath.Size = New System.Drawing.Size(300, 25)
         Me.tsddbFilter.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.tsMenuFe, Me.tsMenuDmp})

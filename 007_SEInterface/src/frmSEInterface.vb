@@ -244,6 +244,7 @@ Public Class frmSEInterface
         End If
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).
+        If gfrmMessageBox.closeRequest AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Close()
         If RunningActions Or gQueryWaiting Then Exit Sub
         RunningActions = True
         Try
@@ -607,7 +608,7 @@ Public Class frmSEInterface
     End Sub
 
     Private Sub mnuAbout_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuAbout.Click
-        gfrmAboutFIT.Show()
+        gfrmAboutFIT.ShowDialog()
     End Sub
 
 End Class

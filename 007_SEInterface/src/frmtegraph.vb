@@ -3,12 +3,12 @@ Option Explicit On
 ''' Draws the values in tearray as a line graph and repaints when resized or clicked.
 ''' </summary>
 Public Class frmtegraph
-    Private ComponentxOffset As Integer
-    Private ComponentyBottomOffset As Integer
-    Private GraphyBottomOffset As Integer
+    Private ComponentxOffset As Integer = 5
+    Private ComponentyBottomOffset As Integer = 155
+    Private GraphyBottomOffset As Integer = 20
     Private crosshairs As System.Drawing.Rectangle
-    Private redPen As System.Drawing.Pen
-    Private blackPen As System.Drawing.Pen
+    Private redPen As New System.Drawing.Pen(System.Drawing.Color.Red)
+    Private blackPen As New System.Drawing.Pen(System.Drawing.Color.Black)
     Private Sub frmtegraph_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.BackColor = Color.White
         SetDesktopLocation(gWin_OGL_width, frmSEInterface.Height - 1)

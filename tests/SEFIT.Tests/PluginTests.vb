@@ -1,155 +1,172 @@
 Imports System.IO
 Imports System.Reflection
+Imports SE_Interface
 Imports SEFITPlugInAPI
 Imports Xunit
+Imports M = SEFIT.Tests.MainWindowTests
 
-' The plug-ins as the host (007 FindPlugins / PluginClick) finds, creates and opens them:
-' Plugins\*Plugin.DLL, type <AssemblyName>.Plugin, Initialize and SetSEFITPath through IPlugin.
-' The engine lines a plug-in hands to its host are fed to Debian's evolver in the install folder.
+' The plug-ins of the Plug-ins tab (job 17) as the program runs them: the welcome screen's
+' "Pre-defined Geometry" calls FindPlugins (Plugins\*Plugin.DLL, type <AssemblyName>.Plugin,
+' Initialize with the program's clsHost), the plug-in's button on that tab calls PluginClick, which
+' opens the plug-in's window; its buttons drive the running engine through the host.
 Public Class PluginTests
-    Private Shared ReadOnly InstallDir As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd("/"c) & "/"
 
-    ' Test host: keeps the engine lines in the order the host would send them.
-    Private Class EngineLines
-        Implements IHost
-        Public ReadOnly Lines As New List(Of String)
-        Public ReadOnly Messages As New List(Of String)
-        Public Sub PlugInSendCommand(cmd As String) Implements IHost.PlugInSendCommand
-            Lines.Add(cmd)
-        End Sub
-        Public Sub PlugInSimpleLoad(F As String) Implements IHost.PlugInSimpleLoad
-            Lines.Add(F)
-        End Sub
-        Public Sub PlugInLoadFEDMP(F As String, FRead As Boolean) Implements IHost.PlugInLoadFEDMP
-            Lines.Add("load """ & F & """")
-        End Sub
-        Public Sub PlugInInternalDump() Implements IHost.PlugInInternalDump
-            Lines.Add("dump """ & InstallDir & "work/internal.dmp""")
-        End Sub
-        Public Sub PlugInShowMessage(errMsg As String, appName As String) Implements IHost.PlugInShowMessage
-            Messages.Add(errMsg)
-        End Sub
-        Public Sub PlugInActivateControlPanel(showControl As Boolean) Implements IHost.PlugInActivateControlPanel
-        End Sub
-        Public Sub PlugInClosedZTankShowHelp(sender As Object, e As EventArgs) Implements IHost.PlugInClosedZTankShowHelp
-        End Sub
-        Public Sub PlugInSurfDropShowHelp(sender As Object, e As EventArgs) Implements IHost.PlugInSurfDropShowHelp
-        End Sub
-        Public Sub PlugInConstraintAdd(nam As geoConstraint) Implements IHost.PlugInConstraintAdd
-        End Sub
-        Public Sub PlugInControlPanelCleanUp() Implements IHost.PlugInControlPanelCleanUp
-        End Sub
-        Public Sub PlugInConvergenceRun() Implements IHost.PlugInConvergenceRun
-        End Sub
-        Public Sub PlugInMacroNameAdd(nam As String, val As String) Implements IHost.PlugInMacroNameAdd
-        End Sub
-        Public Sub PlugInParNameSizReset() Implements IHost.PlugInParNameSizReset
-        End Sub
-        Public Sub PlugInParNameAdd(parNam As String, parVal As String) Implements IHost.PlugInParNameAdd
-        End Sub
-        Public Sub PlugInPassSESFileName(F As String) Implements IHost.PlugInPassSESFileName
-        End Sub
-        Public Sub PlugInPassCurrentPath(F As String) Implements IHost.PlugInPassCurrentPath
-        End Sub
-        Public Sub PlugInPassFreeSrfCfg(value As Integer) Implements IHost.PlugInPassFreeSrfCfg
-        End Sub
-        Public Sub PlugInPassOriginalFileName(F As String) Implements IHost.PlugInPassOriginalFileName
-        End Sub
-        Public Sub PlugInPrebSurfInitialize() Implements IHost.PlugInPrebSurfInitialize
-        End Sub
-        Public Sub PlugInPSFReadDMPFileInx(readDMP As Boolean) Implements IHost.PlugInPSFReadDMPFileInx
-        End Sub
-        Public Sub PlugInReadDMPFile() Implements IHost.PlugInReadDMPFile
-        End Sub
-        Public Sub PlugInReadSESOpFiles() Implements IHost.PlugInReadSESOpFiles
-        End Sub
-        Public Sub PlugInRealTimeUpdate() Implements IHost.PlugInRealTimeUpdate
-        End Sub
-        Public Sub PlugInRotationEnergy(weber_x_idx As Integer, weber_y_idx As Integer, weber_z_idx As Integer) Implements IHost.PlugInRotationEnergy
-        End Sub
-        Public Sub PlugInSetOutPutFileName(name As String) Implements IHost.PlugInSetOutPutFileName
-        End Sub
-        Public Sub PlugInSetParNameAcqValue(parNameAcq As Boolean) Implements IHost.PlugInSetParNameAcqValue
-        End Sub
-        Public Sub PlugInSetHessianSeekIdxValue(doHessianSeek As Boolean) Implements IHost.PlugInSetHessianSeekIdxValue
-        End Sub
-        Public Sub PlugInShowBodyEnergySetup() Implements IHost.PlugInShowBodyEnergySetup
-        End Sub
-        Public Sub PlugInShowGDirection(showHide As Boolean) Implements IHost.PlugInShowGDirection
-        End Sub
-    End Class
-
-    ' FindPlugins: the file search, the type lookup and Initialize; PluginClick: SetSEFITPath, which
-    ' opens the plug-in's own window.
-    Private Shared Function OpenPlugin(file As String, host As IHost) As Form
-        Dim files = Directory.GetFiles(Path.Combine(InstallDir, "Plugins"), "*Plugin.DLL")
-        Dim dll = files.Single(Function(f) Path.GetFileName(f) = file)
-        Dim asm = Assembly.LoadFrom(dll)
-        Dim p = DirectCast(Activator.CreateInstance(asm.GetType(asm.GetName.Name & ".Plugin")), IPlugin)
-        Dim img As Bitmap = Nothing
-        p.Initialize(host, img)
-        Assert.NotNull(img)
-        Assert.False(String.IsNullOrEmpty(p.ActionName))
-        p.SetSEFITPath(InstallDir.TrimEnd("/"c) & "\", "communication\history\")
-        Dim win = Application.OpenForms.Cast(Of Form).Last(Function(f) f.GetType Is p.GetType AndAlso f IsNot p)
-        Assert.True(win.Visible)
+    ''' <summary>Presses the plug-in's button on the Plug-ins tab and gives the window it opens.</summary>
+    Private Shared Function OpenPlugin(action As String) As Form
+        ModuleTests.Started()
+        UiThread.Module1.GetMethod("FindPlugins").Invoke(Nothing, Nothing)
+        Dim picker As Form = CType(M.G("gfrmPrebGeoms"), Form)
+        Dim tab As TabPage = CType(UiThread.Member(picker, "TabPage3"), TabPage)
+        CType(UiThread.Member(picker, "TabControl1"), TabControl).SelectedTab = tab
+        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        tab.Controls.OfType(Of Button)().Last(Function(b) CStr(b.Tag) = action).PerformClick()
+        Assert.False(picker.Visible)
+        Dim win As Form = Application.OpenForms.Cast(Of Form)().Last(Function(w) w.Visible AndAlso w.GetType().Name = "Plugin")
+        Assert.Equal(action, win.Text)
         Return win
     End Function
 
-    Private Shared Sub Click(win As Form, handler As String)
-        win.GetType.GetMethod(handler, BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public).Invoke(win, {win, EventArgs.Empty})
+    ''' <summary>Clicks a button of the plug-in's window as the user does (on any tab).</summary>
+    Private Shared Sub Click(win As Form, button As String)
+        Dim b As Control = win.Controls.Find(button, True).Single()
+        Assert.True(b.Enabled, button)
+        GetType(Control).GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(b, New Object() {EventArgs.Empty})
     End Sub
 
-    ' Feeds the lines to evolver from the install folder, as the engine stand-in does, and returns
-    ' what it printed.
-    Private Shared Function RunEngine(lines As IEnumerable(Of String)) As String
-        Dim psi As New ProcessStartInfo("evolver") With {.WorkingDirectory = InstallDir, .UseShellExecute = False,
-            .RedirectStandardInput = True, .RedirectStandardOutput = True, .RedirectStandardError = True}
-        Using p = Process.Start(psi)
-            Dim err = p.StandardError.ReadToEndAsync()
-            Dim out = p.StandardOutput.ReadToEndAsync()
-            p.StandardInput.WriteLine(InstallDir & "fe/blank.fe")
-            For Each l In lines
-                p.StandardInput.WriteLine(l)
-            Next
-            p.StandardInput.WriteLine("q")
-            p.StandardInput.Close()
-            Assert.True(p.WaitForExit(120000))
-            Return out.Result & err.Result
-        End Using
+    ''' <summary>Runs the steps and gives what the engine printed for them (from its output file).</summary>
+    Friend Shared Function Engine(steps As Action) As String
+        Dim outFile As String = CStr(M.G("bwdpath")) & "communication/out/" & CStr(M.G("LayerFile"))
+        Dim start As Long = New FileInfo(outFile).Length
+        steps()
+        Dim mark As String = "vc_done_" & Guid.NewGuid().ToString("N")
+        UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf """ & mark & "\n""", M.G("gSEProcess")})
+        Dim text As String = ""
+        Dim until As DateTime = Now.AddSeconds(180)
+        Do
+            UiThread.Pump(200)
+            Using s As New FileStream(outFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                s.Position = start
+                text = New StreamReader(s).ReadToEnd()
+            End Using
+        Loop Until text.Contains(vbLf & mark) OrElse Now > until
+        Assert.True(text.Contains(vbLf & mark), text.Substring(Math.Max(0, text.Length - 3000)))
+        Return text
     End Function
 
-    Private Shared Sub AssertClean(output As String)
-        For Each bad In {"rror", "syntax", "Cannot open", "not found", "Undefined"}
-            Assert.DoesNotContain(bad, output)
-        Next
+    ''' <summary>Steps that must leave no engine error; then the engine's counts.</summary>
+    Friend Shared Function Counts(steps As Action) As Integer()
+        Dim text As String = Engine(steps)
+        Assert.False(text.Contains("ERROR") OrElse text.Contains("syntax error") OrElse text.Contains("Cannot open"), text)
+        text = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_counts %d %d %d\n"", vertex_count, facet_count, body_count", M.G("gSEProcess")}))
+        Dim line As String = text.Substring(text.IndexOf(vbLf & "vc_counts ") + 11).Split(ControlChars.Cr, ControlChars.Lf)(0)
+        Return line.Split(" "c).Select(Function(v) Integer.Parse(v)).ToArray()
+    End Function
+
+    ''' <summary>Initialize leaves the session's internal dump, which becomes the file the program reloads.</summary>
+    Private Shared Sub AssertInternalDump()
+        Dim dump As String = CStr(M.G("gInternalDMPFileName"))
+        Assert.Equal(dump, M.G("gOriginalFilename"))
+        Assert.True(File.Exists(dump.Replace("\", "/")), dump)
     End Sub
 
     <Fact>
-    Public Sub ClosedZTankPreviewBuildsTheTank()
-        Dim host As New EngineLines
-        Dim win = OpenPlugin("ClosedZTankPlugin.DLL", host)
-        Click(win, "btnPreview_Click")
-        Dim dmp = Path.Combine(InstallDir, "work/Preb_fueltank_tmp_0.dmp")
-        File.Delete(dmp)
-        Dim output = RunEngine(host.Lines.Concat({"print vertex_count", "print body_count"}))
-        AssertClean(output)
-        Assert.True(File.Exists(dmp), output)
-        win.Dispose()
+    Public Sub Job17_ClosedXTankTankBafflesTubeFreeSurfaceInitialize()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Prebuilt Closed Container")
+                Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
+                Assert.True(tank(0) > 0)
+                Dim baffle As Integer() = Counts(Sub() Click(win, "btnPrev"))
+                Assert.True(baffle(0) > tank(0))
+                Dim tube As Integer() = Counts(Sub() Click(win, "btnCylTubePrev"))
+                Assert.True(tube(0) > baffle(0))
+                Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
+                CType(win.Controls.Find("chbConAdjRingBaf", True).Single(), CheckBox).Checked = False
+                Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
+                AssertInternalDump()
+                win.Hide()
+            End Sub)
     End Sub
 
     <Fact>
-    Public Sub SurfaceDropPreviewBuildsSolidThenLiquidDrops()
-        Dim host As New EngineLines
-        Dim win = OpenPlugin("SurfaceDropPlugin.DLL", host)
-        Click(win, "btnPrev_Click")
-        Click(win, "btnLDAdd_Click")
-        Assert.Empty(host.Messages)
-        Dim dmp = Path.Combine(InstallDir, "work/solid_drops.dmp")
-        File.Delete(dmp)
-        Dim output = RunEngine(host.Lines.Concat({"print body_count", "print sum(body, volume)"}))
-        AssertClean(output)
-        Assert.True(File.Exists(dmp), output)
-        win.Dispose()
+    Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
+                Assert.True(tank(0) > 0)
+                CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = True
+                CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = True
+                Dim posts As Integer() = Counts(Sub() Click(win, "btnPivVanePrev"))
+                Assert.True(posts(0) > tank(0))
+                Dim sponge As Integer() = Counts(Sub() Click(win, "btnVanePreview"))
+                Assert.True(sponge(0) > posts(0))
+                Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
+                Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
+                AssertInternalDump()
+                win.Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job17_NPrismShapesAndTheirFreeSurfaces()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim panel As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing).frmPrebuiltTemplate, Form)
+                CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = "0.5"
+                ' (The pyramid tab's Preview is disabled in the window's layout.)
+                For Each shape As String In {"btnPrevew", "btnIRPrevew"}
+                    ' The frame is loaded with its parameters in the control panel.
+                    Assert.True(Counts(Sub() Click(win, shape))(0) > 0, shape)
+                    Assert.True(panel.Visible)
+                    Assert.Equal("n_side", CType(UiThread.Member(panel, "labPar01"), Label).Text)
+                    Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
+                Next
+                win.Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job17_SurfaceDropsSolidThenLiquidDrops()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Surface Solid Liquid Drops")
+                Dim solid As Integer() = Counts(Sub() Click(win, "btnPrev"))
+                Assert.True(solid(0) > 0)
+                Dim liquid As Integer() = Counts(Sub() Click(win, "btnLDAdd"))
+                Assert.True(liquid(2) > 0)
+                AssertInternalDump()
+                win.Hide()
+            End Sub)
+    End Sub
+
+    ''' <summary>PluginClick opens the first plug-in whose ActionName is the button's, so no two may share one.</summary>
+    <Fact>
+    Public Sub EveryPluginIsFoundUnderItsOwnActionName()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                UiThread.Module1.GetMethod("FindPlugins").Invoke(Nothing, Nothing)
+                CType(M.G("gfrmPrebGeoms"), Form).Hide()
+                Dim names As String() = CType(M.G("PluginList"), List(Of IPlugin)).Select(Function(p) p.ActionName).ToArray()
+                Assert.Equal(4, names.Length)
+                Assert.Equal(4, names.Distinct().Count())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NPrismEmptyHeightIsReportedAndNothingIsLoaded()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                CType(win.Controls.Find("tbHeight", True).Single(), TextBox).Text = ""
+                Dim text As String = Engine(Sub() Click(win, "btnPrevew"))
+                Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
+                Assert.Equal("Please enter a real number for the height of the prism!", CStr(UiThread.Member(box, "content")))
+                Assert.DoesNotContain("load ", text)
+                box.Hide()
+                win.Hide()
+            End Sub)
     End Sub
 End Class

@@ -173,6 +173,9 @@ Public Class UtilityJobsTests
                                                 End If
                                             Next
                                         End Sub
+                ' Open is clicked on the converter window, the active one.
+                convert.Activate()
+                UiThread.Pump(200)
                 answer.Start()
                 Try
                     CType(UiThread.Member(convert, "btnOpen"), Button).PerformClick()
