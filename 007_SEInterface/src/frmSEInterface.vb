@@ -530,6 +530,8 @@ Public Class frmSEInterface
 
     Private Sub mnuConvRunSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuConvRunSetup.Click
         gIsolatedConvergenceRun = True
+        ' The designer's size shows only the settings part; the run controls lie below and right of it.
+        gfrmConvRunSetup.ClientSize = New Size(850, 770)
         gfrmConvRunSetup.Show()
     End Sub
 

@@ -15,6 +15,9 @@ Public Class MainWindowTests
         "faces" & vbLf & "1 1 10 -5 -9" & vbLf & "2 2 11 -6 -10" & vbLf & "3 3 12 -7 -11" & vbLf & "4 4 9 -8 -12" & vbLf &
         "5 5 6 7 8" & vbLf & "6 -4 -3 -2 -1" & vbLf & "bodies" & vbLf & "1 1 2 3 4 5 6 volume 1" & vbLf
 
+    ''' <summary>Whether the welcome screen showed when the window started (later tests may close it).</summary>
+    Private Shared WelcomeShownAtStart As Boolean
+
     ''' <summary>The main window as the program starts it (My.Forms default instance, shown once).</summary>
     Friend Shared Function MainWindow() As frmSEInterface
         Dim forms As Object = GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic Or BindingFlags.Public).GetValue(Nothing)
@@ -25,6 +28,7 @@ Public Class MainWindowTests
             ' The test host ends without closing the window: the engine goes with it.
             AddHandler AppDomain.CurrentDomain.ProcessExit, Sub() CType(G("gSEProcess"), Process).Kill()
             WaitOutput(f, "Enter command: chdir")
+            WelcomeShownAtStart = CType(G("gfrmStartUp"), Form).Visible
         End If
         ' Other tests move the program's folders or end its engine: back to the install folder.
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
@@ -81,7 +85,7 @@ Public Class MainWindowTests
                 Dim f As frmSEInterface = MainWindow()
                 ' The engine runs and the welcome screen shows.
                 Assert.False(CType(G("gSEProcess"), Process).HasExited)
-                Assert.True(CType(G("gfrmStartUp"), Form).Visible)
+                Assert.True(WelcomeShownAtStart)
 
                 Dim box As TextBox = CType(UiThread.Member(f, "txtCommand"), TextBox)
                 box.Text = "print 1+2"

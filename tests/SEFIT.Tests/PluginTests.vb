@@ -17,10 +17,13 @@ Public Class PluginTests
         UiThread.Module1.GetMethod("FindPlugins").Invoke(Nothing, Nothing)
         Dim picker As Form = CType(M.G("gfrmPrebGeoms"), Form)
         Dim tab As TabPage = CType(UiThread.Member(picker, "TabPage3"), TabPage)
-        CType(UiThread.Member(picker, "TabControl1"), TabControl).SelectedTab = tab
-        Dim before As List(Of Form) = Application.OpenForms.Cast(Of Form)().ToList()
+        Dim tabs As TabControl = CType(UiThread.Member(picker, "TabControl1"), TabControl)
+        Dim shown As TabPage = tabs.SelectedTab
+        tabs.SelectedTab = tab
         tab.Controls.OfType(Of Button)().Last(Function(b) CStr(b.Tag) = action).PerformClick()
         Assert.False(picker.Visible)
+        ' The picker is kept for the next use (and the other tests) on the tab it showed.
+        tabs.SelectedTab = shown
         Dim win As Form = Application.OpenForms.Cast(Of Form)().Last(Function(w) w.Visible AndAlso w.GetType().Name = "Plugin")
         Assert.Equal(action, win.Text)
         Return win
