@@ -8,15 +8,14 @@ Public Class frmPSSetup
     Private Sub frmRuntimeDmp_close(ByVal sender As System.Object, ByVal e As CancelEventArgs) Handles Me.Closing
         'In the Closing event, the 'e' argument is set to 'false' (cancel = false ) by default.  
         'Here the 'e' argument is set 'true' (cancel = true), meaning do not close the form; it is hidden instead.
-        ' Shown with ShowDialog it closes without being disposed: a hidden modal form leaves the other windows disabled under Mono.
-        If Modal Then Exit Sub
+
         e.Cancel = True
 
         Hide()
     End Sub
 
     Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
-        Close()
+        Hide()
     End Sub
 
     Private Sub btnSave_Click(sender As Object, e As EventArgs) Handles btnSave.Click

@@ -245,6 +245,12 @@ Public Class frmSEInterface
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).
         If gfrmMessageBox.closeRequest AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Close()
+        ' Under Mono a dialog (ShowDialog) that ends by hiding itself leaves the other windows disabled.
+        If Not Enabled AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(w) w.Visible AndAlso w.Modal) Then
+            For Each w As Form In Application.OpenForms
+                w.Enabled = True
+            Next
+        End If
         If RunningActions Or gQueryWaiting Then Exit Sub
         RunningActions = True
         Try

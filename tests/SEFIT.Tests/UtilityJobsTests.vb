@@ -64,6 +64,19 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
+    Public Sub DialogThatHidesItselfLeavesTheWindowsEnabled()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = ModuleTests.Started()
+                Dim sweep As Form = Form("gfrmParIncRun")
+                WhileModal(Sub() M.Invoke(sweep, "btnCancel_Click", Nothing, EventArgs.Empty),
+                           Sub() M.Invoke(f, "mnuParIncRun_Click", Nothing, EventArgs.Empty))
+                UiThread.Pump(1000)
+                Assert.True(f.Enabled)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job8_EnergyTabPlotsTheIterationsAndResets()
         UiThread.Run(
             Sub()
