@@ -225,7 +225,7 @@ Public Class frmSEInterface
     Private Sub tmrOutput_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrOutput.Tick
         Dim shown As New System.Text.StringBuilder
         If FITOUTsr IsNot Nothing Then
-            Dim chunk As String = FITOUTsr.ReadToEnd()
+            Dim chunk As String = FITOUTsr.ReadToEnd().Replace(ControlChars.NullChar, "")
             If chunk <> "" Then
                 Dim lines As String() = (OutputRest & chunk).Split(ControlChars.Lf)
                 OutputRest = lines(lines.Length - 1)

@@ -78,6 +78,8 @@ Public Class ReaderTests
                 Dim setup As Form = CType(MainWindowTests.G("gfrmConvRunSetup"), Form)
                 f.GetType().GetMethod("mnuConvRunSetup_Click", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f, New Object() {Nothing, EventArgs.Empty})
                 Assert.True(CBool(MainWindowTests.G("gIsolatedConvergenceRun")))
+                ' The form fills itself as it loads; an earlier test may have loaded it already.
+                setup.GetType().GetMethod("Open_Conv_Run_Setup", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(setup, New Object() {Nothing, EventArgs.Empty})
                 Assert.Equal("14", CType(UiThread.Member(setup, "tbVertNumberC"), TextBox).Text)
                 setup.Hide()
             End Sub)

@@ -1,0 +1,194 @@
+Imports System.IO
+Imports SE_Interface
+Imports Xunit
+
+' Job 6 (critical value search of the parameter sweep) and job 3 (stop, undo / redo) through the
+' program's own code, from the main window as MainWindowTests starts it.
+Public Class SweepJobsTests
+    ' A column between a fixed floor and a lid on z = height: max z of the free vertices is height.
+    Private Const ColumnFe As String = "PARAMETER height = 1" & vbLf & "PARAMETER angle = 90" & vbLf &
+        "constraint 1" & vbLf & "formula: z = height" & vbLf & "vertices" & vbLf &
+        "1 0 0 0 fixed" & vbLf & "2 1 0 0 fixed" & vbLf & "3 1 1 0 fixed" & vbLf & "4 0 1 0 fixed" & vbLf &
+        "5 0 0 1 constraint 1" & vbLf & "6 1 0 1 constraint 1" & vbLf & "7 1 1 1 constraint 1" & vbLf & "8 0 1 1 constraint 1" & vbLf &
+        "edges" & vbLf & "1 1 2 fixed" & vbLf & "2 2 3 fixed" & vbLf & "3 3 4 fixed" & vbLf & "4 4 1 fixed" & vbLf &
+        "5 5 6 constraint 1" & vbLf & "6 6 7 constraint 1" & vbLf & "7 7 8 constraint 1" & vbLf & "8 8 5 constraint 1" & vbLf &
+        "9 1 5" & vbLf & "10 2 6" & vbLf & "11 3 7" & vbLf & "12 4 8" & vbLf &
+        "faces" & vbLf & "1 1 10 -5 -9" & vbLf & "2 2 11 -6 -10" & vbLf & "3 3 12 -7 -11" & vbLf & "4 4 9 -8 -12" & vbLf &
+        "5 5 6 7 8 constraint 1" & vbLf & "6 -4 -3 -2 -1 fixed" & vbLf & "bodies" & vbLf & "1 1 2 3 4 5 6 volume 1" & vbLf
+
+    Private Shared Function Work() As String
+        Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-sweep-" & Process.GetCurrentProcess().Id.ToString())
+        Directory.CreateDirectory(dir)
+        Return dir
+    End Function
+
+    Private Shared Sub Load(f As frmSEInterface, name As String, text As String)
+        Dim fe As String = Path.Combine(Work(), name)
+        File.WriteAllText(fe, text)
+        MainWindowTests.OpenFromFileList(f, fe)
+        MainWindowTests.Sync(f)
+        Assert.Contains("loadFEDMPComplete", MainWindowTests.Output(f))
+    End Sub
+
+    Private Shared Sub SetG(name As String, value As Object)
+        UiThread.Module1.GetField(name).SetValue(Nothing, value)
+    End Sub
+
+    Private Shared Sub Wait(done As Func(Of Boolean), seconds As Integer)
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Not done() AndAlso Now < until
+            UiThread.Pump(100)
+        End While
+    End Sub
+
+    <Fact>
+    Public Sub Job6_CriticalValueSearchFindsTheLimitAndPlotsIt()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "column.fe", ColumnFe)
+                Dim folder As String = "vdcvs" & Process.GetCurrentProcess().Id.ToString()
+                Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", folder)
+                Directory.CreateDirectory(dir)
+                ' The search's limit: z max 1.005, saved by the convergence setup as the sweep dialog opens it.
+                Dim setup As Form = CType(MainWindowTests.G("gfrmConvRunSetup_fine"), Form)
+                CType(UiThread.Member(setup, "cbZMax"), CheckBox).Checked = True
+                CType(UiThread.Member(setup, "tbzmax"), TextBox).Text = "1.005"
+                setup.GetType().GetField("PSFdirectory").SetValue(setup, dir & Path.DirectorySeparatorChar)
+                MainWindowTests.Invoke(setup, "btnGridResOK_Click", Nothing, EventArgs.Empty)
+                setup.GetType().GetField("PSFdirectory").SetValue(setup, "")
+                ' As the sweep dialog's critical value tab leaves them: control height from 1, variable angle 90 only.
+                Dim par As String = Path.Combine(Work(), "cvs.txt")
+                File.WriteAllText(par, "")
+                SetG("gParStudyFolderName", folder)
+                SetG("ParIncMachineFilename", par)
+                SetG("gSwpParCnt", 0)
+                SetG("gSelectParCnt", 0)
+                SetG("gParStudyID", 2)
+                SetG("gPCVSPositiveInc", True)
+                ' Hessian seek as the advanced setup leaves it by default: each eigenvalue sets the next step.
+                SetG("gDoHessian", True)
+                Try
+                SetG("guess_variable_name", "height")
+                SetG("guess_variable_value_initial", 1.0)
+                SetG("guess_variable_value", 1.0)
+                SetG("iterated_variable_name", "angle")
+                SetG("iterated_variable_value", 90.0)
+                SetG("iterated_variable_start", 90.0)
+                SetG("iterated_variable_inc", 10.0)
+                SetG("iterated_variable_end", 90.0)
+                Array.Clear(CType(MainWindowTests.G("ParIncMachinevalues_count"), Array), 0, 5)
+                UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+                ' Each "sefit_stability:" line moves the search on until the critical value is found.
+                Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 400)
+                Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
+                Dim found As Double = CType(MainWindowTests.G("CVSy"), List(Of Double)).Last
+                Assert.InRange(found, 1.004, 1.005)
+                Assert.Equal("height vs. angle", CType(MainWindowTests.G("tabCVSplot"), TabPage).Text)
+                Dim summary As ListBox = CType(UiThread.Member(f, "listBoxPSFSummary"), ListBox)
+                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("90,"))
+                MainWindowTests.Sync(f)
+                Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, folder & ".csv")))
+                Finally
+                    ' The other tests run the program as it starts: a plain sweep, no Hessian seek.
+                    SetG("gDoHessian", False)
+                    SetG("gParStudyID", 1)
+                    SetG("gParIncMachineRunning", False)
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_StopAbortsTheRunningCommand()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"for (vd_i := 1; vd_i < 2000000000; vd_i += 1) { vd_x := vd_i }"})
+                UiThread.Pump(1500)
+                MainWindowTests.Invoke(f, "tsbStop_Click", Nothing, EventArgs.Empty)
+                MainWindowTests.WaitOutput(f, "Command aborted due to user interrupt")
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job3_UndoRedoThroughTheDumpHistory()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "undo.fe", MainWindowTests.CubeFe)
+                SetG("gDmpHistory", True)
+                Try
+                    ' Each command is followed by a dump; undo steps back to the one before.
+                    UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
+                    UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
+                    Dim count As Func(Of String) =
+                        Function()
+                            UiThread.Module1.GetMethod("get_nonfixed_vertex_number").Invoke(Nothing, Nothing)
+                            Return CStr(MainWindowTests.G("gVertNumber"))
+                        End Function
+                    Assert.Equal("194", count())
+                    MainWindowTests.Invoke(f, "Undo_Click", Nothing, EventArgs.Empty)
+                    Assert.Equal("50", count())
+                    MainWindowTests.Invoke(f, "Redo_Click", Nothing, EventArgs.Empty)
+                    Assert.Equal("194", count())
+                Finally
+                    SetG("gDmpHistory", False)
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_ConstraintListFillsTheSweepsOnConstraintBox()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "listed.fe", ColumnFe)
+                Dim sweep As Form = CType(MainWindowTests.G("gfrmParIncRun"), Form)
+                Dim box As CheckBox = CType(UiThread.Member(sweep, "cbZMaxOnConstraint"), CheckBox)
+                box.Checked = False
+                ' Ticking "Zmax on constraint" opens the list of the model's constraints.
+                box.Checked = True
+                Dim list As Form = CType(MainWindowTests.G("gfrmConstraintList"), Form)
+                Assert.True(list.Visible)
+                Dim item As CheckBox = CType(list.GetType().GetField("constraintItem").GetValue(list), CheckBox())(0)
+                Assert.True(item.Visible)
+                item.Checked = True
+                MainWindowTests.Invoke(list, "btnOK_Click", Nothing, EventArgs.Empty)
+                Dim tb As TextBox = CType(UiThread.Member(sweep, "tbZMaxOnConstraint"), TextBox)
+                Assert.Equal(item.Text & ",", tb.Text)
+                Assert.False(list.Visible)
+                ' The sweep turns the box into its list of constraints and a column heading.
+                Dim args As Object() = {tb.Text, Nothing, "", "Zmax "}
+                UiThread.Module1.GetMethod("ConstraintListForPrint").Invoke(Nothing, args)
+                Assert.Equal(New String() {item.Text}, CType(args(1), String()))
+                Assert.Equal("Zmax on " & item.Text & ", ", args(2))
+                box.Checked = False
+                Assert.Equal("", tb.Text)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_UserDefinedPostProcessingBuildsTheListCommands()
+        UiThread.Run(
+            Sub()
+                Dim d As Form = CType(MainWindowTests.G("gfrmUserDefPostProcess"), Form)
+                SetG("gListVertex", "") : SetG("gListEdge", "") : SetG("gListFacet", "") : SetG("gListUserDef", "")
+                CType(UiThread.Member(d, "cbVerUnfixed"), CheckBox).Checked = True
+                CType(UiThread.Member(d, "cbVerFixed"), CheckBox).Checked = False
+                CType(UiThread.Member(d, "rtbListVertex"), Control).Text = "z > 0.5"
+                CType(UiThread.Member(d, "cbEdgUnfixed"), CheckBox).Checked = False
+                CType(UiThread.Member(d, "cbEdgFixed"), CheckBox).Checked = True
+                CType(UiThread.Member(d, "rtbListEdge"), Control).Text = ""
+                CType(UiThread.Member(d, "cbFacUnfixed"), CheckBox).Checked = False
+                CType(UiThread.Member(d, "cbFacFixed"), CheckBox).Checked = False
+                CType(UiThread.Member(d, "rtbListFacet"), Control).Text = "area > 0.1"
+                CType(UiThread.Member(d, "rtbTextInput"), Control).Text = "print vertex_count"
+                MainWindowTests.Invoke(d, "btnSave_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("list vertex where not fixed and z > 0.5", MainWindowTests.G("gListVertex"))
+                Assert.Equal("list edge where fixed", MainWindowTests.G("gListEdge"))
+                Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
+                Assert.Equal("print vertex_count", MainWindowTests.G("gListUserDef"))
+                SetG("gListVertex", "") : SetG("gListEdge", "") : SetG("gListFacet", "") : SetG("gListUserDef", "")
+            End Sub)
+    End Sub
+End Class
