@@ -105,13 +105,15 @@ Public Class ReaderTests
                 For i As Integer = 0 To 4
                     lines(i) = ""
                 Next
+                Dim before As Integer = CStr(MainWindowTests.G("gOutputContent")).Length
                 UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
                 Assert.True(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 ' Each "Parameter Sweep Function Complete" from the engine moves the sweep to its next point.
                 Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
-                Assert.Equal(3, (MainWindowTests.Output(f).Length - MainWindowTests.Output(f).Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35)
+                Dim sweep As String = CStr(MainWindowTests.G("gOutputContent")).Substring(before)
+                Assert.Equal(3, (sweep.Length - sweep.Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35)
             End Sub)
     End Sub
 
