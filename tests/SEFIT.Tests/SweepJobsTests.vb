@@ -116,6 +116,8 @@ Public Class SweepJobsTests
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Load(f, "undo.fe", MainWindowTests.CubeFe)
+                ' In command mode, as the program starts (a lone "q", as pre-processing sends, leaves it).
+                SetG("gCommandMode", True)
                 SetG("gDmpHistory", True)
                 Try
                     ' Each command is followed by a dump; undo steps back to the one before.
