@@ -65,6 +65,12 @@ Public Class ViewerTests
                     Click(form, "btnSaveView")
                     out = WaitForOut(outFile, out.Length, "Quiet OFF")
                     Assert.Contains("view_matrix[4][4] := ", IO.File.ReadAllText(viewFile))
+                    ' Load reads the saved view back as lib/viewfile.ses, the engine being in fe/.
+                    Dim saved As Integer = out.Length
+                    MainWindowTests.Invoke(form, "btnLoad_Click", Nothing, EventArgs.Empty)
+                    out = WaitForOut(outFile, saved, "Quiet OFF")
+                    Assert.Contains("read ""lib/viewfile.ses""", out.Substring(saved))
+                    Assert.DoesNotContain("Cannot open", out.Substring(saved))
 
                     ' Delete asks first: Cancel keeps the file, OK removes it and loads the file now at its place.
                     Dim asked As List(Of String) = FITeditorTests.Answering(DialogResult.Cancel, Sub() Click(form, "btnDelete1"))
