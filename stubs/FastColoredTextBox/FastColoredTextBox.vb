@@ -102,7 +102,9 @@ Namespace FastColoredTextBoxNS
         End Property
 
         Public Function GetLineLength(iLine As Integer) As Integer
-            Return LineText(iLine).Length
+            Dim starts As List(Of Integer) = GetLineStarts()
+            If iLine < 0 OrElse iLine >= starts.Count Then Return 0
+            Return If(iLine + 1 < starts.Count, starts(iLine + 1) - 1, ShownText.Length) - starts(iLine)
         End Function
 
         Public ReadOnly Property Range As Range
@@ -141,8 +143,7 @@ Namespace FastColoredTextBoxNS
         Friend Function LineText(iLine As Integer) As String
             Dim starts As List(Of Integer) = GetLineStarts()
             If iLine < 0 OrElse iLine >= starts.Count Then Return ""
-            Dim lineEnd As Integer = If(iLine + 1 < starts.Count, starts(iLine + 1) - 1, ShownText.Length)
-            Return ShownText.Substring(starts(iLine), lineEnd - starts(iLine))
+            Return ShownText.Substring(starts(iLine), GetLineLength(iLine))
         End Function
 
         Friend Function PlaceToPosition(p As Place) As Integer
@@ -384,22 +385,13 @@ Namespace FastColoredTextBoxNS
             Dim colours As New List(Of Color)
             Dim rtf As New StringBuilder()
             Dim current As String = Nothing
+            ' Few style combinations occur: each gets its format once (colours keep first-use order).
+            Dim formats As New Dictionary(Of Integer, String)
             For i As Integer = 0 To ShownText.Length - 1
-                Dim fore As TextStyle = Nothing
-                Dim marker As MarkerStyle = Nothing
-                For bit As Integer = 0 To styles.Count - 1
-                    If (charStyles(i) And (1 << bit)) <> 0 Then
-                        If fore Is Nothing Then fore = TryCast(styles(bit), TextStyle)
-                        If marker Is Nothing Then marker = TryCast(styles(bit), MarkerStyle)
-                    End If
-                Next
-                Dim format As String = "\cf0\highlight0\b0\i0"
-                If fore IsNot Nothing OrElse marker IsNot Nothing Then
-                    Dim foreBrush As Brush = If(fore IsNot Nothing, fore.ForeBrush, Nothing)
-                    Dim backBrush As Brush = If(marker IsNot Nothing, marker.BackgroundBrush, If(fore IsNot Nothing, fore.BackgroundBrush, Nothing))
-                    Dim fs As FontStyle = If(fore IsNot Nothing, fore.FontStyle, FontStyle.Regular)
-                    format = "\cf" & ColourIndex(colours, foreBrush) & "\highlight" & ColourIndex(colours, backBrush) &
-                        If((fs And FontStyle.Bold) <> 0, "\b", "\b0") & If((fs And FontStyle.Italic) <> 0, "\i", "\i0")
+                Dim format As String = Nothing
+                If Not formats.TryGetValue(charStyles(i), format) Then
+                    format = StyleFormat(charStyles(i), colours)
+                    formats.Add(charStyles(i), format)
                 End If
                 If format <> current Then
                     rtf.Append(format).Append(" "c)
@@ -439,6 +431,24 @@ Namespace FastColoredTextBoxNS
             shownStyles = CType(charStyles.Clone(), Integer())
             textDirty = False
         End Sub
+
+        ''' <summary>RTF format of a character with these style bits: its first text style and first marker style.</summary>
+        Private Function StyleFormat(mask As Integer, colours As List(Of Color)) As String
+            Dim fore As TextStyle = Nothing
+            Dim marker As MarkerStyle = Nothing
+            For bit As Integer = 0 To styles.Count - 1
+                If (mask And (1 << bit)) <> 0 Then
+                    If fore Is Nothing Then fore = TryCast(styles(bit), TextStyle)
+                    If marker Is Nothing Then marker = TryCast(styles(bit), MarkerStyle)
+                End If
+            Next
+            If fore Is Nothing AndAlso marker Is Nothing Then Return "\cf0\highlight0\b0\i0"
+            Dim foreBrush As Brush = If(fore IsNot Nothing, fore.ForeBrush, Nothing)
+            Dim backBrush As Brush = If(marker IsNot Nothing, marker.BackgroundBrush, If(fore IsNot Nothing, fore.BackgroundBrush, Nothing))
+            Dim fs As FontStyle = If(fore IsNot Nothing, fore.FontStyle, FontStyle.Regular)
+            Return "\cf" & ColourIndex(colours, foreBrush) & "\highlight" & ColourIndex(colours, backBrush) &
+                If((fs And FontStyle.Bold) <> 0, "\b", "\b0") & If((fs And FontStyle.Italic) <> 0, "\i", "\i0")
+        End Function
 
         ''' <summary>Index in the RTF colour table (0 = the box's own colour); a see-through colour is laid on the box's back colour.</summary>
         Private Function ColourIndex(colours As List(Of Color), brush As Brush) As Integer
