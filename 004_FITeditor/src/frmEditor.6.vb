@@ -40,16 +40,6 @@ Partial Public Class frmEditor
     Public Sub HighlightDocument(ByVal lines() As String, ByVal idx As Integer)
         Dim oldIgnore As Boolean = IgnoreChanges
         IgnoreChanges = True
-        Dim keywords As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
-        For Each word As String In cyankeywords
-            If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf4 ")
-        Next
-        For Each word As String In bluekeywords
-            If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf5 ")
-        Next
-        For Each word As String In orangekeywords
-            If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf6 ")
-        Next
         Dim text As String = String.Join(vbLf, lines)
         Dim rtf As New StringBuilder()
         rtf.Append("{\rtf1\ansi\deff0{\fonttbl{\f0\fmodern " & RichTextEdits(idx).Font.Name & ";}}{\colortbl;")
@@ -59,6 +49,16 @@ Partial Public Class frmEditor
         rtf.Append("}\f0\fs" & CInt(RichTextEdits(idx).Font.SizeInPoints * 2) & "\cf1 ")
         Dim pos As Integer = 0
         If HighlightFlags(idx) Then
+            Dim keywords As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+            For Each word As String In cyankeywords
+                If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf4 ")
+            Next
+            For Each word As String In bluekeywords
+                If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf5 ")
+            Next
+            For Each word As String In orangekeywords
+                If Not keywords.ContainsKey(word) Then keywords.Add(word, "\cf6 ")
+            Next
             For Each m As Match In Regex.Matches(text, "//[^\n]*|/\*.*?\*/|""(?:[^""\\\n]|\\.)*""|#?\b[A-Za-z_]\w*", RegexOptions.Singleline)
                 Dim style As String = ""
                 If m.Value.StartsWith("/") Then

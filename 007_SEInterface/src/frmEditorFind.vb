@@ -68,9 +68,12 @@ Public Class frmEditorFind
     Private Sub ReplaceAll_Click(sender As Object, e As EventArgs) Handles ReplaceAll.Click
         If FindText.Text.Length = 0 Then Exit Sub
         Dim what As New System.Text.RegularExpressions.Regex(System.Text.RegularExpressions.Regex.Escape(FindText.Text), System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-        Dim count As Integer = what.Matches(Editor.Text).Count
+        Dim count As Integer = 0
+        Dim newText As String = what.Replace(Editor.Text, Function(m As System.Text.RegularExpressions.Match)
+                                                              count += 1
+                                                              Return Replacetext.Text
+                                                          End Function)
         If count > 0 Then
-            Dim newText As String = what.Replace(Editor.Text, Replacetext.Text.Replace("$", "$$"))
             Editor.SelectAll()
             Editor.SelectedText = newText
         End If
