@@ -3,11 +3,12 @@ Imports System.IO
 ''' <summary>
 ''' One window class for six prebuilt geometries; each global instance (gfrmOpenStarUnit,
 ''' gfrmPrebDropInChannel, gfrmBubbleInWedge, gfrmCatenoid, gfrmGraduatedCylinderWithVane,
-''' gfrmCylinderWithVanes) loads its own data file.
+''' gfrmCylinderWithVanes) loads its own data file; frmPrebuiltTheDrops and frmPrebBubbleInChannel
+''' derive from it with their own file and help topic.
 ''' </summary>
 Public Class frmPrebuiltGeneral
 
-    Private Function geom_file() As String
+    Protected Overridable Function geom_file() As String
         If Me Is gfrmOpenStarUnit Then Return "prebuilt\open_star_unit\open_star_unit.fe"
         If Me Is gfrmPrebDropInChannel Then Return "prebuilt\drop_in_channel\drop_in_channel.fe"
         If Me Is gfrmBubbleInWedge Then Return "prebuilt\bubble_in_wedge\bubble_in_wedge.fe"
@@ -35,13 +36,13 @@ Public Class frmPrebuiltGeneral
         End If
     End Sub
 
+    Protected Overridable Function help_topic() As Integer
+        If Me Is gfrmOpenStarUnit Then Return gPrebuiltOpenStarID
+        If Me Is gfrmGraduatedCylinderWithVane Or Me Is gfrmCylinderWithVanes Then Return gPrebuiltCylindersID
+        Return gPrebuiltGeometryID
+    End Function
+
     Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        If Me Is gfrmOpenStarUnit Then
-            show_help(0, gPrebuiltOpenStarID, sender, e)
-        ElseIf Me Is gfrmGraduatedCylinderWithVane Or Me Is gfrmCylinderWithVanes Then
-            show_help(0, gPrebuiltCylindersID, sender, e)
-        Else
-            show_help(0, gPrebuiltGeometryID, sender, e)
-        End If
+        show_help(0, help_topic(), sender, e)
     End Sub
 End Class

@@ -1,31 +1,20 @@
-Imports System.IO
-
 ''' <summary>
-''' Wall-bound drops (prebuilt geometry 12).
+''' Wall-bound drops (prebuilt geometry 12): the general prebuilt window with its own file and help.
 ''' </summary>
 Public Class frmPrebuiltTheDrops
+    Inherits frmPrebuiltGeneral
 
-    Private Sub frmPrebuiltTheDrops_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
-        If Not frmSEInterface.tsbBuildMode.Enabled Then frmSEInterface.tsbBuildMode.Enabled = True
+    Public Sub New()
+        Name = "frmPrebuiltTheDrops"
+        Text = "The Drops"
+        labNotes.Text = "Create loads drops sitting on walls. Their parameters and scripts then appear in the Build control panel, where Reload applies changed values."
     End Sub
 
-    Private Sub frmPrebuiltTheDrops_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
-        gfrmPrebuiltTheDropsOpened = False
-        e.Cancel = True
-        Me.Hide()
-    End Sub
+    Protected Overrides Function geom_file() As String
+        Return "prebuilt\the_drops\the_drops.fe"
+    End Function
 
-    Private Sub btnCreate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnCreate.Click
-        gParNameValAcq = False
-        gOriginalFilename = bwdpath & "prebuilt\the_drops\the_drops.fe"
-        If File.Exists(gOriginalFilename) Then
-            LoadFEDMP(gOriginalFilename, True)
-        Else
-            show_message("Cannot find file " & gOriginalFilename, Text)
-        End If
-    End Sub
-
-    Private Sub btnHelp_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnHelp.Click
-        show_help(0, gPrebuiltTheDropsID, sender, e)
-    End Sub
+    Protected Overrides Function help_topic() As Integer
+        Return gPrebuiltTheDropsID
+    End Function
 End Class

@@ -59,8 +59,13 @@ Public Class MainWindowTests
         Assert.Contains(text, Output(f))
     End Sub
 
+    ''' <summary>Calls a handler of the window or of the window class it derives from.</summary>
     Friend Shared Sub Invoke(f As Object, name As String, ParamArray args As Object())
-        f.GetType().GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic).Invoke(f, args)
+        Dim t As Type = f.GetType()
+        While t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly) Is Nothing
+            t = t.BaseType
+        End While
+        t.GetMethod(name, BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic Or BindingFlags.DeclaredOnly).Invoke(f, args)
     End Sub
 
     Friend Shared Function G(name As String) As Object
