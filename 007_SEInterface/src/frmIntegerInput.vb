@@ -1,2 +1,3 @@
 Public Class frmIntegerInput
+    Inherits System.Windows.Forms.Form
 End Class
