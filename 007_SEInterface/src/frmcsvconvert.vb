@@ -6,9 +6,7 @@ Public Class frmcsvconvert
     ''' </summary>
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOpen.Click
         OpenFileDialog1.FileName = "*.csv"
-        ' The dialogs belong to the main window: under Mono, disabling this form for a dialog makes its
-        ' WebBrowser (no browser engine there) reload and throw.
-        If OpenFileDialog1.ShowDialog(frmSEInterface) = System.Windows.Forms.DialogResult.OK Then
+        If OpenFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
             TextBox1.Clear() 'remove previous text
 
             'begin outputting html code
@@ -53,7 +51,7 @@ Public Class frmcsvconvert
             ' "run1.csv" gives "run1", then "run1.htm".
             newline = OpenFileDialog1.FileName.Substring(0, OpenFileDialog1.FileName.Length - 4) 'replace .csv with .htm
             SaveFileDialog1.FileName = newline & ".htm"
-            If SaveFileDialog1.ShowDialog(frmSEInterface) = System.Windows.Forms.DialogResult.OK Then
+            If SaveFileDialog1.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
                 Using writer As New System.IO.StreamWriter(SaveFileDialog1.FileName)
                     writer.Write(TextBox1.Text)
                     writer.Flush()
