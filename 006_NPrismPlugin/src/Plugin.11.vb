@@ -7,8 +7,6 @@ Partial Public Class Plugin
         FILE_NAME = bwdpath & "prebuilt\NPrism\prism.fe"
         FILE_FREESURF = bwdpath & "prebuilt\NPrism\prism_freesurf.ses"
 
-        FILE_SCRIPTS = ""
-
     End Sub
 
 
