@@ -6,13 +6,9 @@ Imports M = SEFIT.Tests.MainWindowTests
 ' The windows Module1 creates and their callers open (jobs 8, 13, 16), from the program's start.
 Public Class FormsTests
 
-    Private Shared Function Form(name As String) As Form
-        Return CType(M.G(name), Form)
-    End Function
-
     ''' <summary>Presses a button of the prebuilt geometry picker as the user does.</summary>
     Private Shared Sub PickGeometry(button As String)
-        Dim picker As Form = Form("gfrmPrebGeoms")
+        Dim picker As Form = M.Form("gfrmPrebGeoms")
         picker.Show()
         CType(UiThread.Member(picker, button), Button).PerformClick()
         Assert.False(picker.Visible)
@@ -37,24 +33,24 @@ Public Class FormsTests
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
                 PickGeometry("btnBubbleTriangFeature")
-                Dim triangle As Form = Form("gfrmPrebBubbleInTriangFeature")
+                Dim triangle As Form = M.Form("gfrmPrebBubbleInTriangFeature")
                 Assert.Equal("Bubble in Channel with Triangular Feature", triangle.Text)
 
                 ' The second instance of the same class is the rectangular feature.
                 UiThread.Module1.GetMethod("prebuilt_bubble_in_rectangle_feature").Invoke(Nothing, New Object() {Nothing, EventArgs.Empty})
-                Dim rectangle As Form = Form("gfrmPrebBubbleInRectFeature")
+                Dim rectangle As Form = M.Form("gfrmPrebBubbleInRectFeature")
                 Assert.False(triangle.Visible)
                 Assert.Equal("Bubble in Channel with Rectangular Feature", rectangle.Text)
                 CreateLoads(f, rectangle, "prebuilt/bubble_in_channel/rectangular_feature.fe")
 
                 ' The picker's other buttons open the windows of their own geometry.
                 PickGeometry("btnBubbleInWedge")
-                Assert.True(Form("gfrmBubbleInWedge").Visible)
+                Assert.True(M.Form("gfrmBubbleInWedge").Visible)
                 Assert.False(rectangle.Visible)
                 PickGeometry("btnDrops")
-                Assert.True(Form("gfrmPrebuiltTheDrops").Visible)
-                Assert.False(Form("gfrmBubbleInWedge").Visible)
-                Form("gfrmPrebuiltTheDrops").Hide()
+                Assert.True(M.Form("gfrmPrebuiltTheDrops").Visible)
+                Assert.False(M.Form("gfrmBubbleInWedge").Visible)
+                M.Form("gfrmPrebuiltTheDrops").Hide()
             End Sub)
     End Sub
 
@@ -70,11 +66,11 @@ Public Class FormsTests
                         frame.Save(Path.Combine(dir, name), Drawing.Imaging.ImageFormat.Png)
                     End Using
                 Next
-                Dim animation As Form = Form("gfrmAnimation")
+                Dim animation As Form = M.Form("gfrmAnimation")
                 animation.Show()
                 CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = dir
                 M.Invoke(animation, "btnSelectFrames_Click", Nothing, EventArgs.Empty)
-                Dim frames As Form = Form("gfrmAnimation2")
+                Dim frames As Form = M.Form("gfrmAnimation2")
                 Assert.True(frames.Visible)
                 Dim list As CheckedListBox = CType(UiThread.Member(frames, "clbFrames"), CheckedListBox)
                 Assert.Equal({"a.png", "b.png", "c.png"}, list.Items.Cast(Of String)().ToArray())
@@ -91,7 +87,7 @@ Public Class FormsTests
                 M.Invoke(animation, "btnSelectFrames_Click", Nothing, EventArgs.Empty)
                 Assert.False(frames.Visible)
                 animation.Hide()
-                Form("gfrmMessageBox").Hide()
+                M.Form("gfrmMessageBox").Hide()
             End Sub)
     End Sub
 
@@ -105,7 +101,7 @@ Public Class FormsTests
                     Dim item As ToolStripMenuItem = CType(UiThread.Member(f, pair(0)), ToolStripMenuItem)
                     If Not item.Checked Then item.PerformClick()
                     UiThread.Pump(300)
-                    Dim parent As Form = Form(pair(1))
+                    Dim parent As Form = M.Form(pair(1))
                     Assert.True(parent.Visible)
                     Dim plots As Array = CType(M.G(pair(2)), Array)
                     For i As Integer = 1 To 6

@@ -72,6 +72,22 @@ Public Class MainWindowTests
         Return UiThread.Module1.GetField(name).GetValue(Nothing)
     End Function
 
+    Friend Shared Sub SetG(name As String, value As Object)
+        UiThread.Module1.GetField(name).SetValue(Nothing, value)
+    End Sub
+
+    Friend Shared Function Form(name As String) As Form
+        Return CType(G(name), Form)
+    End Function
+
+    ''' <summary>Pumps the UI until done holds or the seconds have passed.</summary>
+    Friend Shared Sub Wait(done As Func(Of Boolean), Optional seconds As Integer = 60)
+        Dim until As DateTime = Now.AddSeconds(seconds)
+        While Not done() AndAlso Now < until
+            UiThread.Pump(100)
+        End While
+    End Sub
+
     ''' <summary>Loads a file as the window's file list does (folder, list, double-click).</summary>
     Friend Shared Sub OpenFromFileList(f As frmSEInterface, file As String)
         f.tsComboBoxPath_Append(Path.GetDirectoryName(file))

@@ -8,10 +8,6 @@ Imports M = SEFIT.Tests.MainWindowTests
 ' start with the engine stand-in running Debian's evolver.
 Public Class ModuleTests
 
-    Private Shared Function Form(name As String) As Form
-        Return CType(M.G(name), Form)
-    End Function
-
     Private Shared Sub Module1Call(name As String, ParamArray args As Object())
         UiThread.Module1.GetMethod(name).Invoke(Nothing, args)
     End Sub
@@ -49,7 +45,7 @@ Public Class ModuleTests
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
                 CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
-                Dim setup As Form = Form("gfrmConvRunSetup")
+                Dim setup As Form = M.Form("gfrmConvRunSetup")
                 M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
                 Assert.True(setup.Visible)
                 M.Invoke(setup, "btnRun_Click", Nothing, EventArgs.Empty)
@@ -73,7 +69,7 @@ Public Class ModuleTests
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
                 f.tsbParList_Click(Nothing, EventArgs.Empty)
-                Dim parameters As Form = Form("gfrmParameters")
+                Dim parameters As Form = M.Form("gfrmParameters")
                 Assert.True(parameters.Visible)
                 CType(UiThread.Member(parameters, "txtName"), TextBox).Text = "fill_fraction"
                 Dim value As TextBox = CType(UiThread.Member(parameters, "txtValue"), TextBox)
@@ -95,7 +91,7 @@ Public Class ModuleTests
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
                 M.Invoke(f, "mnuClipView_Click", Nothing, EventArgs.Empty)
-                Dim clip As Form = Form("gfrmClipViewSetup")
+                Dim clip As Form = M.Form("gfrmClipViewSetup")
                 Assert.True(clip.Visible)
                 For Each box As String In {"tbCoefA|1", "tbCoefB|0", "tbCoefC|0", "tbCoefD|-0.5"}
                     CType(UiThread.Member(clip, box.Split("|"c)(0)), TextBox).Text = box.Split("|"c)(1)
@@ -118,8 +114,8 @@ Public Class ModuleTests
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = Started()
-                Dim help As Form = Form("gfrmHtmlHelp")
-                M.Invoke(Form("gfrmConvRunSetup"), "btnHelp_Click", Nothing, EventArgs.Empty)
+                Dim help As Form = M.Form("gfrmHtmlHelp")
+                M.Invoke(M.Form("gfrmConvRunSetup"), "btnHelp_Click", Nothing, EventArgs.Empty)
                 Assert.True(help.Visible)
                 Assert.Equal("Convergence Run Setting", CType(UiThread.Member(help, "lbMinor"), ListBox).SelectedItem)
                 Assert.StartsWith("Convergence Run Setting", CType(UiThread.Member(help, "rtbPage"), RichTextBox).Text)
@@ -131,7 +127,7 @@ Public Class ModuleTests
                 Assert.DoesNotContain("<", page)
 
                 ' The welcome screen's Tutorials shows the first tutorial.
-                M.Invoke(Form("gfrmStartUp"), "btnTutorials_Click", Nothing, EventArgs.Empty)
+                M.Invoke(M.Form("gfrmStartUp"), "btnTutorials_Click", Nothing, EventArgs.Empty)
                 Assert.Equal(2, CType(UiThread.Member(help, "lbMajor"), ListBox).SelectedIndex)
                 Assert.StartsWith("Day 1", CType(UiThread.Member(help, "rtbPage"), RichTextBox).Text)
                 help.Hide()

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports SE_Interface
 Imports Xunit
+Imports M = SEFIT.Tests.MainWindowTests
 
 ' The engine output reader and the engine queries (jobs 4-6), through the program's own code: the
 ' main window's timer reads the engine's out-file and Module1.ReadOutputLine parses each line.
@@ -20,17 +21,6 @@ Public Class ReaderTests
         Return fe
     End Function
 
-    Private Shared Sub Wait(done As Func(Of Boolean), Optional seconds As Integer = 60)
-        Dim until As DateTime = Now.AddSeconds(seconds)
-        While Not done() AndAlso Now < until
-            UiThread.Pump(100)
-        End While
-    End Sub
-
-    Private Shared Sub SetG(name As String, value As Object)
-        UiThread.Module1.GetField(name).SetValue(Nothing, value)
-    End Sub
-
     Private Shared Function Line(text As String) As Boolean
         Return CBool(UiThread.Module1.GetMethod("ReadOutputLine").Invoke(Nothing, New Object() {text}))
     End Function
@@ -45,7 +35,7 @@ Public Class ReaderTests
                 Dim p As Form = CType(MainWindowTests.G("gfrmParameters"), Form)
                 Dim plist As ListBox = CType(UiThread.Member(p, "plist"), ListBox)
                 Dim hist As ListBox = CType(UiThread.Member(p, "ListBox1"), ListBox)
-                Wait(Function() hist.Items.Count > 3 AndAlso Not CBool(MainWindowTests.G("hiRequestFlag")) OrElse hist.Items.Count > 22)
+                M.Wait(Function() hist.Items.Count > 3 AndAlso Not CBool(MainWindowTests.G("hiRequestFlag")) OrElse hist.Items.Count > 22)
                 Assert.True(p.Visible)
                 Assert.StartsWith("Body", plist.Items(0).ToString.Trim)
                 Assert.Equal("1", plist.Items(1).ToString.Split(New Char() {" "c}, StringSplitOptions.RemoveEmptyEntries)(1))
@@ -66,7 +56,7 @@ Public Class ReaderTests
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 LoadCube(f)
-                SetG("gVertNumber", "")
+                M.SetG("gVertNumber", "")
                 ' The query waits for the engine's answer: the caller reads the global on the next line.
                 UiThread.Module1.GetMethod("get_nonfixed_vertex_number").Invoke(Nothing, Nothing)
                 Assert.Equal("14", MainWindowTests.G("gVertNumber"))
@@ -95,11 +85,11 @@ Public Class ReaderTests
                 Directory.CreateDirectory(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", folder))
                 Dim par As String = Path.Combine(Work(), "sweep.txt")
                 File.WriteAllText(par, "bond" & vbLf & "0.1 0.1 0.3" & vbLf)
-                SetG("gParStudyFolderName", folder)
-                SetG("ParIncMachineFilename", par)
-                SetG("gSwpParCnt", 1)
-                SetG("gSelectParCnt", 0)
-                SetG("gParStudyID", 1)
+                M.SetG("gParStudyFolderName", folder)
+                M.SetG("ParIncMachineFilename", par)
+                M.SetG("gSwpParCnt", 1)
+                M.SetG("gSelectParCnt", 0)
+                M.SetG("gParStudyID", 1)
                 ' As the sweep dialog's parSorting leaves them: unused slots empty.
                 Dim lines As String() = CType(MainWindowTests.G("ParIncMachineLine"), String())
                 For i As Integer = 0 To 4
@@ -109,7 +99,7 @@ Public Class ReaderTests
                 UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
                 Assert.True(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 ' Each "Parameter Sweep Function Complete" from the engine moves the sweep to its next point.
-                Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
+                M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
                 Dim sweep As String = CStr(MainWindowTests.G("gOutputContent")).Substring(before)
@@ -123,7 +113,7 @@ Public Class ReaderTests
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 ' Stability result of the convergence scripts (runtime contract, item 1).
-                SetG("gParIncMachineRunning", False)
+                M.SetG("gParIncMachineRunning", False)
                 Line("sefit_stability: unstable -0.25")
                 Assert.False(CBool(MainWindowTests.G("stable")))
                 Assert.True(CBool(MainWindowTests.G("gLowestEigenValid")))
@@ -136,22 +126,22 @@ Public Class ReaderTests
 
                 ' A dump the engine has taken (its echo matches the queue) gets its energy file.
                 Dim te As String = Path.Combine(Work(), "undo1.te")
-                SetG("gSavete", True)
+                M.SetG("gSavete", True)
                 CType(MainWindowTests.G("queue_dump"), Queue(Of String)).Enqueue("Enter command: dump ""x1.dmp""")
                 CType(MainWindowTests.G("queue_fname"), Queue(Of String)).Enqueue(te)
                 Line("Enter command: dump ""x0.dmp""")
                 Assert.False(File.Exists(te))
                 Line("Enter command: dump ""x1.dmp""")
                 Assert.True(File.Exists(te))
-                SetG("gSavete", False)
+                M.SetG("gSavete", False)
 
                 ' ERROR lines count as sweep errors only while a sweep runs.
-                SetG("gPSFerrorcount", 0)
+                M.SetG("gPSFerrorcount", 0)
                 Line("ERROR 2381: Syntax error: Unexpected new identifier 'foo'.")
                 Assert.Equal(0, CInt(MainWindowTests.G("gPSFerrorcount")))
-                SetG("gParIncMachineRunning", True)
+                M.SetG("gParIncMachineRunning", True)
                 Line("ERROR 2381: Syntax error: Unexpected new identifier 'foo'.")
-                SetG("gParIncMachineRunning", False)
+                M.SetG("gParIncMachineRunning", False)
                 Assert.Equal(1, CInt(MainWindowTests.G("gPSFerrorcount")))
                 Assert.Contains("ERROR 2381", CType(UiThread.Member(f, "tbPSFerrorInfo"), TextBox).Text)
             End Sub)

@@ -1,6 +1,7 @@
 Imports System.IO
 Imports SE_Interface
 Imports Xunit
+Imports M = SEFIT.Tests.MainWindowTests
 
 ' Job 6 (critical value search of the parameter sweep) and job 3 (stop, undo / redo) through the
 ' program's own code, from the main window as MainWindowTests starts it.
@@ -30,17 +31,6 @@ Public Class SweepJobsTests
         Assert.Contains("loadFEDMPComplete", MainWindowTests.Output(f))
     End Sub
 
-    Private Shared Sub SetG(name As String, value As Object)
-        UiThread.Module1.GetField(name).SetValue(Nothing, value)
-    End Sub
-
-    Private Shared Sub Wait(done As Func(Of Boolean), seconds As Integer)
-        Dim until As DateTime = Now.AddSeconds(seconds)
-        While Not done() AndAlso Now < until
-            UiThread.Pump(100)
-        End While
-    End Sub
-
     <Fact>
     Public Sub Job6_CriticalValueSearchFindsTheLimitAndPlotsIt()
         UiThread.Run(
@@ -60,27 +50,27 @@ Public Class SweepJobsTests
                 ' As the sweep dialog's critical value tab leaves them: control height from 1, variable angle 90 only.
                 Dim par As String = Path.Combine(Work(), "cvs.txt")
                 File.WriteAllText(par, "")
-                SetG("gParStudyFolderName", folder)
-                SetG("ParIncMachineFilename", par)
-                SetG("gSwpParCnt", 0)
-                SetG("gSelectParCnt", 0)
-                SetG("gParStudyID", 2)
-                SetG("gPCVSPositiveInc", True)
+                M.SetG("gParStudyFolderName", folder)
+                M.SetG("ParIncMachineFilename", par)
+                M.SetG("gSwpParCnt", 0)
+                M.SetG("gSelectParCnt", 0)
+                M.SetG("gParStudyID", 2)
+                M.SetG("gPCVSPositiveInc", True)
                 ' Hessian seek as the advanced setup leaves it by default: each eigenvalue sets the next step.
-                SetG("gDoHessian", True)
+                M.SetG("gDoHessian", True)
                 Try
-                SetG("guess_variable_name", "height")
-                SetG("guess_variable_value_initial", 1.0)
-                SetG("guess_variable_value", 1.0)
-                SetG("iterated_variable_name", "angle")
-                SetG("iterated_variable_value", 90.0)
-                SetG("iterated_variable_start", 90.0)
-                SetG("iterated_variable_inc", 10.0)
-                SetG("iterated_variable_end", 90.0)
+                M.SetG("guess_variable_name", "height")
+                M.SetG("guess_variable_value_initial", 1.0)
+                M.SetG("guess_variable_value", 1.0)
+                M.SetG("iterated_variable_name", "angle")
+                M.SetG("iterated_variable_value", 90.0)
+                M.SetG("iterated_variable_start", 90.0)
+                M.SetG("iterated_variable_inc", 10.0)
+                M.SetG("iterated_variable_end", 90.0)
                 Array.Clear(CType(MainWindowTests.G("ParIncMachinevalues_count"), Array), 0, 5)
                 UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
                 ' Each "sefit_stability:" line moves the search on until the critical value is found.
-                Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 400)
+                M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 400)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Dim found As Double = CType(MainWindowTests.G("CVSy"), List(Of Double)).Last
                 Assert.InRange(found, 1.004, 1.005)
@@ -91,9 +81,9 @@ Public Class SweepJobsTests
                 Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, folder & ".csv")))
                 Finally
                     ' The other tests run the program as it starts: a plain sweep, no Hessian seek.
-                    SetG("gDoHessian", False)
-                    SetG("gParStudyID", 1)
-                    SetG("gParIncMachineRunning", False)
+                    M.SetG("gDoHessian", False)
+                    M.SetG("gParStudyID", 1)
+                    M.SetG("gParIncMachineRunning", False)
                 End Try
             End Sub)
     End Sub
@@ -117,8 +107,8 @@ Public Class SweepJobsTests
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Load(f, "undo.fe", MainWindowTests.CubeFe)
                 ' In command mode, as the program starts (a lone "q", as pre-processing sends, leaves it).
-                SetG("gCommandMode", True)
-                SetG("gDmpHistory", True)
+                M.SetG("gCommandMode", True)
+                M.SetG("gDmpHistory", True)
                 Try
                     ' Each command is followed by a dump; undo steps back to the one before.
                     UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
@@ -134,7 +124,7 @@ Public Class SweepJobsTests
                     MainWindowTests.Invoke(f, "Redo_Click", Nothing, EventArgs.Empty)
                     Assert.Equal("194", count())
                 Finally
-                    SetG("gDmpHistory", False)
+                    M.SetG("gDmpHistory", False)
                 End Try
             End Sub)
     End Sub
@@ -174,7 +164,7 @@ Public Class SweepJobsTests
         UiThread.Run(
             Sub()
                 Dim d As Form = CType(MainWindowTests.G("gfrmUserDefPostProcess"), Form)
-                SetG("gListVertex", "") : SetG("gListEdge", "") : SetG("gListFacet", "") : SetG("gListUserDef", "")
+                M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
                 CType(UiThread.Member(d, "cbVerUnfixed"), CheckBox).Checked = True
                 CType(UiThread.Member(d, "cbVerFixed"), CheckBox).Checked = False
                 CType(UiThread.Member(d, "rtbListVertex"), Control).Text = "z > 0.5"
@@ -190,7 +180,7 @@ Public Class SweepJobsTests
                 Assert.Equal("list edge where fixed", MainWindowTests.G("gListEdge"))
                 Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
                 Assert.Equal("print vertex_count", MainWindowTests.G("gListUserDef"))
-                SetG("gListVertex", "") : SetG("gListEdge", "") : SetG("gListFacet", "") : SetG("gListUserDef", "")
+                M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
             End Sub)
     End Sub
 End Class

@@ -8,10 +8,6 @@ Imports M = SEFIT.Tests.MainWindowTests
 ' them, from the program's start with the engine stand-in running Debian's evolver.
 Public Class UtilityJobsTests
 
-    Private Shared Function Form(name As String) As Form
-        Return CType(M.G(name), Form)
-    End Function
-
     Private Shared Function Folder(name As String) As String
         Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-va-" & name & "-" & Process.GetCurrentProcess().Id.ToString())
         Directory.CreateDirectory(dir)
@@ -44,7 +40,7 @@ Public Class UtilityJobsTests
                 File.WriteAllText(Path.Combine(dir, "cube.fe"), M.CubeFe)
                 File.Delete(Path.Combine(dir, "cube_n.dmp"))
                 M.Invoke(f, "mnuBatchScript_Click", Nothing, EventArgs.Empty)
-                Dim batch As Form = Form("gfrmBatchScript")
+                Dim batch As Form = M.Form("gfrmBatchScript")
                 Assert.True(batch.Visible)
                 CType(UiThread.Member(batch, "tbPath"), TextBox).Text = dir
                 CType(UiThread.Member(batch, "cbFEfile"), CheckBox).Checked = True
@@ -68,7 +64,7 @@ Public Class UtilityJobsTests
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
-                Dim sweep As Form = Form("gfrmParIncRun")
+                Dim sweep As Form = M.Form("gfrmParIncRun")
                 WhileModal(Sub() M.Invoke(sweep, "btnCancel_Click", Nothing, EventArgs.Empty),
                            Sub() M.Invoke(f, "mnuParIncRun_Click", Nothing, EventArgs.Empty))
                 UiThread.Pump(1000)
@@ -127,7 +123,7 @@ Public Class UtilityJobsTests
                     File.WriteAllText(Path.Combine(dir, name), M.CubeFe)
                 Next
                 M.Invoke(f, "mnuAnimation_Click", Nothing, EventArgs.Empty)
-                Dim animation As Form = Form("gfrmAnimation")
+                Dim animation As Form = M.Form("gfrmAnimation")
                 CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = dir
                 CType(UiThread.Member(animation, "tbXOffset"), TextBox).Text = "2"
                 CType(UiThread.Member(animation, "tbYOffset"), TextBox).Text = "0"
@@ -138,7 +134,7 @@ Public Class UtilityJobsTests
                 Assert.True(File.Exists(Path.Combine(dir, "postprocess", "a_offset.dmp")))
                 Assert.True(File.Exists(Path.Combine(dir, "postprocess", "b_offset.dmp")))
                 Assert.True(File.Exists(Path.Combine(dir, "offsetimage_patches.dmp")))
-                Dim bar As Form = Form("gfrmPBar")
+                Dim bar As Form = M.Form("gfrmPBar")
                 Assert.False(bar.Visible)
                 Assert.True(CType(UiThread.Member(bar, "ProgressBar1"), ProgressBar).Value > 0)
 
@@ -149,7 +145,7 @@ Public Class UtilityJobsTests
                 Finally
                     Environment.CurrentDirectory = here
                 End Try
-                Dim box As Form = Form("gfrmMessageBox")
+                Dim box As Form = M.Form("gfrmMessageBox")
                 Assert.True(box.Visible)
                 Assert.Equal("Cannot find mencoder", CType(UiThread.Member(box, "tbMsg"), TextBox).Text)
                 box.Hide()
@@ -171,7 +167,7 @@ Public Class UtilityJobsTests
                 File.WriteAllText(csv, "name,value,file" & vbLf & "run1,1.5,run1_n.dmp" & vbLf & "run2,2.5,frame2.png" & vbLf)
                 File.Delete(Path.Combine(dir, "sweep.htm"))
                 M.Invoke(f, "mnuCsvConvert_Click", Nothing, EventArgs.Empty)
-                Dim convert As Form = Form("gfrmcsvconvert")
+                Dim convert As Form = M.Form("gfrmcsvconvert")
                 Assert.True(convert.Visible)
                 ' The open and save dialogs are answered as a user answers them.
                 Dim dialogs As FileDialog() = {CType(UiThread.Member(convert, "OpenFileDialog1"), FileDialog), CType(UiThread.Member(convert, "SaveFileDialog1"), FileDialog)}
@@ -214,7 +210,7 @@ Public Class UtilityJobsTests
                 Dim f As frmSEInterface = ModuleTests.Started()
                 ' Settings: Update applies and saves the values and tells the engine.
                 M.Invoke(f, "mnuSetupState_Click", Nothing, EventArgs.Empty)
-                Dim setup As Form = Form("gfrmSetupState")
+                Dim setup As Form = M.Form("gfrmSetupState")
                 Assert.True(setup.Visible)
                 Dim freq As TextBox = CType(UiThread.Member(setup, "txbTEGraphFreq"), TextBox)
                 Dim oldFreq As String = freq.Text
@@ -233,7 +229,7 @@ Public Class UtilityJobsTests
                 setup.Hide()
 
                 ' About opens again after its Close.
-                Dim about As Form = Form("gfrmAboutFIT")
+                Dim about As Form = M.Form("gfrmAboutFIT")
                 For n As Integer = 1 To 2
                     WhileModal(Sub() CType(UiThread.Member(about, "btnClose"), Button).PerformClick(),
                                Sub() M.Invoke(f, "mnuAbout_Click", Nothing, EventArgs.Empty))
