@@ -126,7 +126,8 @@ Public Class RuntimeFilesTests
 
     ''' <summary>
     ''' Surface in cones: the chosen file is rewritten with the window's values in its first
-    ''' parameters (contact angle, half angle, axes ratio), loaded, and body 1 gets the volume.
+    ''' parameters (contact angle, half angle, axes ratio), loaded, and body 1 gets the volume. Each
+    ''' of the six models, with the window's defaults and with a second set, iterates to that volume.
     ''' </summary>
     <Fact>
     Public Sub Job16_SurfaceInConesSetsItsParametersByPosition()
@@ -134,17 +135,24 @@ Public Class RuntimeFilesTests
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Dim cones As Form = CType(MainWindowTests.G("gfrmSurfaceInCones"), Form)
-                For Each kind As String In {"rbPlugInCone", "rbAnnuInCone", "rbDropInCone"}
-                    CType(UiThread.Member(cones, kind), RadioButton).Checked = True
-                    CType(UiThread.Member(cones, "tbContactAngle"), TextBox).Text = "40"
-                    CType(UiThread.Member(cones, "tbHalfAngle"), TextBox).Text = "25"
-                    CType(UiThread.Member(cones, "tbAxesRatio"), TextBox).Text = "1.2"
-                    Dim start As String = Mark(f)
-                    Click(cones, "btnCreate_Click")
-                    AssertLoadedAndIterates(f, start, kind, "angle")
-                    Dim asked As String = Mark(f)
-                    Typed(f, "printf ""hrt_cone %g %g %g\n"", angle, alpha, ratio")
-                    WaitSince(f, asked, "hrt_cone 40 25 1.2")
+                Dim boxes As String() = {"tbContactAngle", "tbHalfAngle", "tbAxesRatio", "tbVolume"}
+                For Each kind As String() In {New String() {"rbPlugInCone", "5"}, New String() {"rbAnnuInCone", "2"}, New String() {"rbDropInCone", "0.1"}}
+                    For Each values As String() In {New String() {"30", "5.008", "1", kind(1)}, New String() {"30", "5.008", "0.7", kind(1)},
+                                                    New String() {"45", "20", "1", "2"}, New String() {"45", "20", "0.7", "2"}}
+                        CType(UiThread.Member(cones, kind(0)), RadioButton).Checked = True
+                        For i As Integer = 0 To 3
+                            CType(UiThread.Member(cones, boxes(i)), TextBox).Text = values(i)
+                        Next
+                        Dim start As String = Mark(f)
+                        Click(cones, "btnCreate_Click")
+                        AssertLoadedAndIterates(f, start, kind(0), "angle")
+                        ' The circular files have no axes ratio; an elliptic one prints it after the angles.
+                        Dim ratio As String = If(values(2) = "1", "", " " & values(2))
+                        Dim asked As String = Mark(f)
+                        Typed(f, "g 20")
+                        Typed(f, "printf ""hrt_cone %g %g" & If(ratio = "", "", " %g") & " %.4f\n"", angle, alpha" & If(ratio = "", "", ", ratio") & ", body[1].volume/" & values(3))
+                        WaitSince(f, asked, "hrt_cone " & values(0) & " " & values(1) & ratio & " 1.0000")
+                    Next
                 Next
             End Sub)
     End Sub
