@@ -91,6 +91,51 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>
+    ''' The contact-line free surface of the spherical tank, without and with the central tube: after
+    ''' Initialize the gas holds (1 - fill ratio) of the tank and the interface's edge lies on the wall.
+    ''' </summary>
+    <Fact>
+    Public Sub Job17_ClosedXTankContactLineSurfaceMeetsTheWallAtItsVolume()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Prebuilt Closed Container")
+                ' Initialize saves the window's entries as the setup the next window opens with.
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_Closed_Tank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Try
+                    Dim boxes As String() = {"tbRadius", "1", "tbLength", "0", "tbSemiMajorUp", "1", "tbSemiMajorLow", "1", "tbFillRatio", "0.3", "tbFSCent", "60"}
+                    For i As Integer = 0 To boxes.Length - 1 Step 2
+                        win.Controls.Find(boxes(i), True).Single().Text = boxes(i + 1)
+                    Next
+                    CType(win.Controls.Find("chbConAdjRingBaf", True).Single(), CheckBox).Checked = False
+                    CType(win.Controls.Find("rbUpperEllipse", True).Single(), RadioButton).Checked = True
+                    CType(win.Controls.Find("rbLowerEllipse", True).Single(), RadioButton).Checked = True
+                    For Each tube As Boolean In {False, True}
+                        Counts(Sub() Click(win, "btnPrevew"))
+                        If tube Then
+                            Click(win, "btnMA07")
+                            Counts(Sub() Click(win, "btnCylTubePrev"))
+                        End If
+                        Click(win, "tabPageFreeSurf")
+                        CType(win.Controls.Find("rbCLInterface", True).Single(), RadioButton).Checked = True
+                        Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
+                        Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
+                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0"), M.G("gSEProcess")}))
+                        Assert.Contains(vbLf & "cl_check ", text)
+                        Dim v As String() = text.Substring(text.IndexOf(vbLf & "cl_check ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c)
+                        Assert.InRange(Double.Parse(v(0)), Double.Parse(v(1)) - 0.001, Double.Parse(v(1)) + 0.001)
+                        Assert.True(Integer.Parse(v(2)) >= 16, text)
+                        Assert.True(Double.Parse(v(3)) < 0.000001, text)
+                        Assert.Equal(tube, Integer.Parse(v(4)) >= 32)
+                    Next
+                Finally
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
         UiThread.Run(
