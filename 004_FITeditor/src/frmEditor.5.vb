@@ -327,7 +327,7 @@ Partial Public Class frmEditor
     End Sub
 
     Private Sub SelectAllToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SelectAllToolStripMenuItem.Click
-        RichTextEdits(TabControl2.SelectedIndex).SelectAll()
+        RichTextEdits(TabControl2.SelectedIndex).Select(0, RichTextEdits(TabControl2.SelectedIndex).TextLength)
     End Sub
 
     Private Sub WordWrapToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles WordWrapToolStripMenuItem.Click
@@ -346,11 +346,11 @@ Partial Public Class frmEditor
         End If
         Dim SStart, SEnd, origSLength, i As Integer
         SStart = RichTextEdits(TabControl2.SelectedIndex).SelectionStart
-        origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectionLength
-        ' The start is pulled back to the first character of the caret's line while the end stays
+        origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length
+        ' The start is pulled back to the first character of its own line while the end stays
         ' fixed. Example: start 10, length 5, line start 6 gives start 6, length 9, so the end is
         ' still 15.
-        Dim firstlineloc As Integer = RichTextEdits(TabControl2.SelectedIndex).GetFirstCharIndexOfCurrentLine
+        Dim firstlineloc As Integer = RichTextEdits(TabControl2.SelectedIndex).GetFirstCharIndexFromLine(RichTextEdits(TabControl2.SelectedIndex).GetLineFromCharIndex(SStart))
         If firstlineloc <> SStart Then
             RichTextEdits(TabControl2.SelectedIndex).SelectionStart = firstlineloc
             RichTextEdits(TabControl2.SelectedIndex).SelectionLength = origSLength + SStart - firstlineloc
@@ -358,7 +358,7 @@ Partial Public Class frmEditor
         ' An empty selection counts as one character, so the caret's line is extended to its end
         ' below.
         If RichTextEdits(TabControl2.SelectedIndex).SelectionLength > 0 Then
-            SEnd = RichTextEdits(TabControl2.SelectedIndex).SelectionLength + RichTextEdits(TabControl2.SelectedIndex).SelectionStart
+            SEnd = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length + RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         Else
             SEnd = 1 + RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         End If
@@ -369,6 +369,8 @@ Partial Public Class frmEditor
                 SEnd = SEnd + 1
             End While
         End If
+        ' The old selection is dropped first; Mono sets a new one over it wrongly.
+        RichTextEdits(TabControl2.SelectedIndex).DeselectAll()
         RichTextEdits(TabControl2.SelectedIndex).SelectionLength = SEnd - RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         Dim myString As String = RichTextEdits(TabControl2.SelectedIndex).SelectedText
         Dim words() As String = myString.Split(Chr(10))
@@ -400,19 +402,20 @@ Partial Public Class frmEditor
         End If
         Dim SStart, SEnd, origSLength, i As Integer
         SStart = RichTextEdits(TabControl2.SelectedIndex).SelectionStart
-        origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectionLength
-        Dim firstlineloc As Integer = RichTextEdits(TabControl2.SelectedIndex).GetFirstCharIndexOfCurrentLine
+        origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length
+        Dim firstlineloc As Integer = RichTextEdits(TabControl2.SelectedIndex).GetFirstCharIndexFromLine(RichTextEdits(TabControl2.SelectedIndex).GetLineFromCharIndex(SStart))
         If firstlineloc <> SStart Then
             RichTextEdits(TabControl2.SelectedIndex).SelectionStart = firstlineloc
             RichTextEdits(TabControl2.SelectedIndex).SelectionLength = origSLength + SStart - firstlineloc
         End If
         ' Unlike CommentSelection there is no one-character extension for an empty selection.
-        SEnd = RichTextEdits(TabControl2.SelectedIndex).SelectionLength + RichTextEdits(TabControl2.SelectedIndex).SelectionStart
+        SEnd = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length + RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         If SEnd > 0 AndAlso RichTextEdits(TabControl2.SelectedIndex).Text(SEnd - 1) <> Chr(10) Then
             While SEnd < RichTextEdits(TabControl2.SelectedIndex).Text.Length AndAlso RichTextEdits(TabControl2.SelectedIndex).Text(SEnd) <> Chr(10)
                 SEnd = SEnd + 1
             End While
         End If
+        RichTextEdits(TabControl2.SelectedIndex).DeselectAll()
         RichTextEdits(TabControl2.SelectedIndex).SelectionLength = SEnd - RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         Dim myString As String = RichTextEdits(TabControl2.SelectedIndex).SelectedText
         Dim words() As String = myString.Split(Chr(10))

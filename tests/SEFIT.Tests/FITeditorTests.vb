@@ -194,4 +194,33 @@ Public Class FITeditorTests
                 End Try
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub CommentAndUncomment_ChangeExactlyTheSelectedLines()
+        UiThread.Run(
+            Sub()
+                Dim ed As frmEditor = OpenEditor()
+                Try
+                    Dim text As String = "line1" & vbLf & "line2" & vbLf & "line3" & vbLf & "line4" & vbLf & "line5" & vbLf & "line6"
+                    ed.file_Load(MakeFile("lines.txt", text))
+                    Dim box As RichTextBox = ed.RichTextEdits(1)
+                    ' Lines 3-5 as Shift+Down selects them, up to the start of line 6.
+                    box.Select(text.IndexOf("line3"), text.IndexOf("line6") - text.IndexOf("line3"))
+                    Click(ed, "tsbCommentSelection")
+                    Assert.Equal(text.Replace("line3", "//line3").Replace("line4", "//line4").Replace("line5", "//line5"), box.Text)
+                    Click(ed, "tsbUncommentSelection")
+                    Assert.Equal(text, box.Text)
+                    ' Select All with the caret at the end, as after typing a new line there.
+                    box.Select(text.Length, 0)
+                    box.SelectedText = vbLf
+                    Click(ed, "SelectAllToolStripMenuItem")
+                    Click(ed, "tsmnuComment")
+                    Assert.Equal("//" & text.Replace(vbLf, vbLf & "//") & vbLf, box.Text)
+                    Click(ed, "tsmnuUncomment")
+                    Assert.Equal(text & vbLf, box.Text)
+                Finally
+                    ed.Dispose()
+                End Try
+            End Sub)
+    End Sub
 End Class
