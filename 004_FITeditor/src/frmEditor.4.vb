@@ -263,9 +263,9 @@ Partial Public Class frmEditor
         If TabControl2.TabPages(TabControl2.SelectedIndex).Text = "<new>" _
         Or TabControl2.TabPages(TabControl2.SelectedIndex).Text = "<new>.fe" Then SaveAs_Click(sender, e) : Return
         Try
-            RichTextEdits(TabControl2.SelectedIndex).SaveFile( _
-                TabControl2.TabPages(TabControl2.SelectedIndex).Text, RichTextBoxStreamType.PlainText)
-            ' The changed flag is cleared only after SaveFile succeeds.
+            File.WriteAllText( _
+                TabControl2.TabPages(TabControl2.SelectedIndex).Text, RichTextEdits(TabControl2.SelectedIndex).Text)
+            ' The changed flag is cleared only after the write succeeds.
             changed(TabControl2.SelectedIndex) = False
         Catch ex As Exception
             MessageBox.Show("Click ""Ok"" to continue.", "Error encountered saving file.", _
@@ -307,7 +307,7 @@ Partial Public Class frmEditor
             ' Save targets, the new name.
             TabControl2.TabPages(TabControl2.SelectedIndex).Text = SaveFileDialog1.FileName
             Try
-                RichTextEdits(TabControl2.SelectedIndex).SaveFile(SaveFileDialog1.FileName, RichTextBoxStreamType.PlainText)
+                File.WriteAllText(SaveFileDialog1.FileName, RichTextEdits(TabControl2.SelectedIndex).Text)
                 If SaveFileDialog1.FileName.EndsWith(".fe") OrElse SaveFileDialog1.FileName.EndsWith(".cmd") Then
                     If ViewShift = True And HighlightFlags(TabControl2.SelectedIndex) = False Then
                         HighlightKeywordsToolStripMenuItem_Click(sender, e)

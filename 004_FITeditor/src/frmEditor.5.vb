@@ -234,7 +234,7 @@ Partial Public Class frmEditor
                     TabControl2.TabPages(TabControl2.SelectedIndex).Text = SaveFileDialog1.FileName
                 End If
                 Try
-                    RichTextEdits(TabControl2.SelectedIndex).SaveFile(TabControl2.TabPages(TabControl2.SelectedIndex).Text, RichTextBoxStreamType.PlainText)  ' save file
+                    IO.File.WriteAllText(TabControl2.TabPages(TabControl2.SelectedIndex).Text, RichTextEdits(TabControl2.SelectedIndex).Text)  ' save file
                 Catch ex As Exception
                     ' The default button is No, which keeps the tab open. Yes falls through and
                     ' closes without saving.

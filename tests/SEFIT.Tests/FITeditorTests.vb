@@ -223,4 +223,29 @@ Public Class FITeditorTests
                 End Try
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Save_WithWordWrapOnWritesTheLinesAsTyped()
+        UiThread.Run(
+            Sub()
+                Dim ed As frmEditor = OpenEditor()
+                Try
+                    Dim file As String = MakeFile("wrap.fe", "vertices")
+                    ed.file_Load(file)
+                    Click(ed, "WordWrapToolStripMenuItem")
+                    Dim box As RichTextBox = ed.RichTextEdits(1)
+                    Dim comment As String = "// " & String.Join(" ", Enumerable.Repeat("a long comment the screen wraps", 12))
+                    box.Select(0, 0)
+                    box.SelectedText = comment & vbLf
+                    Assert.True(box.GetLineFromCharIndex(comment.Length) > 0)
+                    Click(ed, "SaveToolStripMenuItem")
+                    Assert.Equal(comment & vbLf & "vertices", IO.File.ReadAllText(file))
+                    box.SelectedText = "1 0 0 0 " & comment & vbLf
+                    Assert.Single(Answering(DialogResult.Yes, Sub() Click(ed, "tsbCloseTab")))
+                    Assert.Equal(comment & vbLf & "1 0 0 0 " & comment & vbLf & "vertices", IO.File.ReadAllText(file))
+                Finally
+                    ed.Dispose()
+                End Try
+            End Sub)
+    End Sub
 End Class
