@@ -141,6 +141,7 @@ Public Class frmSEViewer
                 ' An argument with no directory separator makes Substring throw, and the catch then leaves
                 ' the whole Load handler.
                 Me.txtBoxPath.Text = temp.Substring(0, temp.LastIndexOf(IO.Path.DirectorySeparatorChar))
+                gExtName = temp.Remove(0, temp.LastIndexOf(".") + 1)
                 ' Only a lower-case ".dmp" ending counts as a dump; any other ending ticks the fe
                 ' box. Either change runs feCheck_CheckedChanged, which refreshes the list.
                 If temp.Substring(temp.Length - 4) = ".dmp" Then
@@ -849,8 +850,8 @@ Public Class frmSEViewer
         Dim result As DialogResult = MessageBox.Show("This file will be permanantly deleted !!!", "SE-FIT", MessageBoxButtons.OKCancel)
         If result = DialogResult.OK Then
             File.Delete(Me.fList.SelectedItem.ToString.TrimEnd)
-            ' The list is rebuilt from gExtName, which is set by the last browse rather than by
-            ' the check boxes.
+            ' The list is rebuilt from gExtName, which is set by the last browse or file argument
+            ' rather than by the check boxes.
             getFlist(gExtName)
             ' Keeps the same position, clamped to the new last item; e.g. deleting item 4 of 5
             ' selects item 3. An emptied list gives -1 and nothing is loaded.
