@@ -111,6 +111,61 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>The contact-line free surface: the liquid's volume is the window's fill fraction of the tank,
+    ''' the free surface's edge lies on the wall, which has the window's contact angle (cylindrical
+    ''' tank with and without its inner cylinder, and the tank of two domes).</summary>
+    <Fact>
+    Public Sub Job17_ClosedZTankContactLineSurfaceHoldsTheFillOnTheWall()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim cases As String()() = {
+                    New String() {"3", "0.6665", "0", "", "x^2 + y^2/0.6665^2 - 1"},
+                    New String() {"3", "0.6665", "0", "tube", "minimum(abs(x^2 + y^2/0.6665^2 - 1), abs(x^2 + y^2 - 0.01))"},
+                    New String() {"0", "1", "1", "", "x^2 + y^2 + z^2 - 1"}}
+                Dim tb As Func(Of String, TextBox) = Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)
+                For Each c As String() In cases
+                    tb("tbLength").Text = c(0)
+                    tb("tbRad_a").Text = "1"
+                    tb("tbRad_b").Text = c(1)
+                    tb("tbSemiMajorUp").Text = c(2)
+                    tb("tbSemiMajorLow").Text = c(2)
+                    CType(win.Controls.Find("rbUpperEllipse", True).Single(), RadioButton).Checked = True
+                    CType(win.Controls.Find("rbLowerEllipse", True).Single(), RadioButton).Checked = True
+                    tb("tbCATankWall").Text = "60"
+                    tb("tbFillRatio").Text = "0.3"
+                    CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = False
+                    CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = (c(3) = "tube")
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    If c(3) = "tube" Then Counts(Sub() Click(win, "btnPivVanePrev"))
+                    CType(win.Controls.Find("rbCLInterface", True).Single(), RadioButton).Checked = True
+                    Counts(Sub() Click(win, "btnFreeSurfPrev"))
+                    Counts(Sub() Click(win, "btnInitialize"))
+                    Counts(Sub() UiThread.Module1.GetMethod("ConvergenceRun").Invoke(Nothing, Nothing))
+                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, 0.3*vol_total, " &
+                        "sum(edge where valence == 1 and not fixed, 1), max(vertex vv where not fixed and sum(vv.edge ee where ee.valence == 1, 1) > 0, abs(" & c(4) & ")), T_cyl_tank_wall", M.G("gSEProcess")}))
+                    Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_cl ") + 7).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
+                    ' (The run ends with a mesh grooming, which moves the volume off its target a little.)
+                    Assert.Equal(v(2), v(1), 6)
+                    Assert.InRange(v(0), 0.995 * v(1), 1.005 * v(1))
+                    Assert.True(v(3) > 0, String.Join(" ", c))
+                    Assert.InRange(v(4), 0, 0.000001)
+                    Assert.Equal(0.5, v(5), 6)
+                Next
+                ' The window's own values again for the other tests.
+                tb("tbLength").Text = "3"
+                tb("tbRad_b").Text = "0.6665"
+                tb("tbSemiMajorUp").Text = "0"
+                tb("tbSemiMajorLow").Text = "0"
+                tb("tbCATankWall").Text = "0"
+                tb("tbFillRatio").Text = "0.5"
+                CType(win.Controls.Find("rbLowerCone", True).Single(), RadioButton).Checked = True
+                CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = False
+                CType(win.Controls.Find("rbBubbleInterface", True).Single(), RadioButton).Checked = True
+                win.Hide()
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub Job17_NPrismShapesAndTheirFreeSurfaces()
         UiThread.Run(
