@@ -113,7 +113,7 @@ Public Class PluginTests
 
     ''' <summary>The contact-line free surface: the liquid's volume is the window's fill fraction of the tank,
     ''' the free surface's edge lies on the wall, which has the window's contact angle (cylindrical
-    ''' tank with and without its inner cylinder, and the tank of two domes).</summary>
+    ''' tank alone, with its inner cylinder and with its vane, and the tank of two domes).</summary>
     <Fact>
     Public Sub Job17_ClosedZTankContactLineSurfaceHoldsTheFillOnTheWall()
         UiThread.Run(
@@ -122,6 +122,7 @@ Public Class PluginTests
                 Dim cases As String()() = {
                     New String() {"3", "0.6665", "0", "", "x^2 + y^2/0.6665^2 - 1"},
                     New String() {"3", "0.6665", "0", "tube", "minimum(abs(x^2 + y^2/0.6665^2 - 1), abs(x^2 + y^2 - 0.01))"},
+                    New String() {"3", "0.6665", "0", "vane", "minimum(abs(x^2 + y^2/0.6665^2 - 1), minimum(abs(abs(y) - 0.0395), minimum(abs(x - 0.6335), abs(x + 0.6005))))"},
                     New String() {"0", "1", "1", "", "x^2 + y^2 + z^2 - 1"}}
                 Dim tb As Func(Of String, TextBox) = Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)
                 For Each c As String() In cases
@@ -134,10 +135,11 @@ Public Class PluginTests
                     CType(win.Controls.Find("rbLowerEllipse", True).Single(), RadioButton).Checked = True
                     tb("tbCATankWall").Text = "60"
                     tb("tbFillRatio").Text = "0.3"
-                    CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = False
+                    tb("tbCAVane").Text = "45"
+                    CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = (c(3) = "vane")
                     CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = (c(3) = "tube")
                     Counts(Sub() Click(win, "btnPrevew"))
-                    If c(3) = "tube" Then Counts(Sub() Click(win, "btnPivVanePrev"))
+                    If c(3) <> "" Then Counts(Sub() Click(win, "btnPivVanePrev"))
                     CType(win.Controls.Find("rbCLInterface", True).Single(), RadioButton).Checked = True
                     Counts(Sub() Click(win, "btnFreeSurfPrev"))
                     Counts(Sub() Click(win, "btnInitialize"))
@@ -158,6 +160,7 @@ Public Class PluginTests
                 tb("tbSemiMajorUp").Text = "0"
                 tb("tbSemiMajorLow").Text = "0"
                 tb("tbCATankWall").Text = "0"
+                tb("tbCAVane").Text = "0"
                 tb("tbFillRatio").Text = "0.5"
                 CType(win.Controls.Find("rbLowerCone", True).Single(), RadioButton).Checked = True
                 CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = False
