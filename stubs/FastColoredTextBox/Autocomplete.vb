@@ -34,10 +34,18 @@ Namespace FastColoredTextBoxNS
             MyBase.Items.AddRange(New ToolStripItem() {New ToolStripControlHost(Items.List) With {.Margin = Padding.Empty, .Padding = Padding.Empty, .AutoSize = False, .Size = Items.List.Size}})
             AddHandler Items.List.DoubleClick, Sub() Choose()
             AddHandler Items.List.KeyDown, Sub(sender As Object, e As KeyEventArgs)
-                                               If e.KeyCode = Keys.Enter Then Choose()
                                                If e.KeyCode = Keys.Escape Then Close()
                                            End Sub
         End Sub
+
+        ''' <summary>Enter chooses the item: the open drop-down, not its list, gets the keys.</summary>
+        Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
+            If keyData = Keys.Enter Then
+                Choose()
+                Return True
+            End If
+            Return MyBase.ProcessDialogKey(keyData)
+        End Function
 
         ''' <summary>Lists the matching items at the caret; forced shows them even for an empty word.</summary>
         Public Overloads Sub Show(forced As Boolean)
@@ -56,6 +64,8 @@ Namespace FastColoredTextBoxNS
 
         Private Sub Choose()
             If Items.List.SelectedItem Is Nothing Then Return
+            ' As a clicked item, so the open drop-down hands the keys back (Mono sends them all to it).
+            OnItemClicked(New ToolStripItemClickedEventArgs(MyBase.Items(0)))
             Close()
             tb.Selection = fragment
             tb.SelectedText = Items.List.SelectedItem.ToString()

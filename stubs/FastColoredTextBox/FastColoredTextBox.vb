@@ -84,6 +84,20 @@ Namespace FastColoredTextBoxNS
             End Set
         End Property
 
+        ''' <summary>
+        ''' The selected text's true length: Mono's RichTextBox counts each selected line break twice, and
+        ''' its setter can drop the selection when the old one ends on the new end's line, so it starts from none.
+        ''' </summary>
+        Public Overrides Property SelectionLength As Integer
+            Get
+                Return MyBase.SelectedText.Length
+            End Get
+            Set(value As Integer)
+                MyBase.SelectionLength = 0
+                MyBase.SelectionLength = value
+            End Set
+        End Property
+
         Public Property Selection As Range
             Get
                 Return New Range(Me, PositionToPlace(SelectionStart), PositionToPlace(SelectionStart + SelectionLength), True)

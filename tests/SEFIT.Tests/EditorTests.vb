@@ -137,6 +137,45 @@ Public Class EditorTests
                 Assert.Equal("pause" & vbLf & "wait 2" & vbLf & "x" & vbLf, tb.Text)
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub TwoLineSelectionAndKeywordEnter()
+        UiThread.Run(
+            Sub()
+                Const text As String = "print 1" & vbLf & "r" & vbLf & "g 15" & vbLf & "print 2" & vbLf & "q" & vbLf
+                Dim tb = OpenInEditor("lines.ses", text)
+                ' Lines 2 and 3 selected as Home, Shift+Down twice selects them (their line breaks included).
+                tb.Select(8, 7)
+                Click(Editor, "tsbCommentSelection")
+                Assert.Equal("print 1" & vbLf & "//r" & vbLf & "//g 15" & vbLf & "print 2" & vbLf & "q" & vbLf, tb.Text)
+                Click(Editor, "tsbUncommentSelection")
+                Assert.Equal(text, tb.Text)
+                tb.Select(8, 7)
+                Click(Editor, "tsbIndentAdd")
+                Assert.Equal("print 1" & vbLf & "    r" & vbLf & "    g 15" & vbLf & "print 2" & vbLf & "q" & vbLf, tb.Text)
+                Click(Editor, "tsbIndentRemove")
+                Assert.Equal(text, tb.Text)
+                tb.Select(8, 7)
+                Click(Editor, "FindToolStripMenuItem")
+                Dim find As Form = FastColoredTextBoxNS.FastColoredTextBox.FindReplaceDialog
+                CType(UiThread.Member(find, "FindText"), TextBox).Text = "print"
+                Click(find, "FindNext")
+                Assert.Equal(15, tb.SelectionStart)
+                find.Hide()
+
+                ' Enter in the keyword list puts the chosen word in place of the one typed.
+                ' Enter is given to the list the keyword menu focuses, as a key press reaches it.
+                tb.Select(tb.Text.Length, 0)
+                tb.SelectedText = "print total_e"
+                Click(Editor, "KeywordsToolStripMenuItem")
+                Dim menus = CType(GetType(frmEditor).GetField("popupMenu", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(Editor), ToolStripDropDown())
+                Dim list As Control = CType(menus(Array.IndexOf(Editor.RichTextEdits, tb)).Items(0), ToolStripControlHost).Control
+                Dim enter As Message = Message.Create(list.Handle, &H100, New IntPtr(Keys.Enter), IntPtr.Zero)
+                list.PreProcessMessage(enter)
+                UiThread.Pump(300)
+                Assert.Equal(text & "print total_energy", tb.Text)
+            End Sub)
+    End Sub
 End Class
 
 ''' <summary>
