@@ -25,7 +25,7 @@ Partial Class frmcsvconvert
         Me.btnOpen = New System.Windows.Forms.Button()
         Me.OpenFileDialog1 = New System.Windows.Forms.OpenFileDialog()
         Me.TextBox1 = New System.Windows.Forms.TextBox()
-        Me.WebBrowser1 = New HtmlPageView()
+        Me.WebBrowser1 = New System.Windows.Forms.WebBrowser()
         Me.SaveFileDialog1 = New System.Windows.Forms.SaveFileDialog()
         Me.btnQuit = New System.Windows.Forms.Button()
         Me.SuspendLayout()
@@ -103,7 +103,7 @@ Partial Class frmcsvconvert
     Friend WithEvents btnOpen As System.Windows.Forms.Button
     Friend WithEvents OpenFileDialog1 As System.Windows.Forms.OpenFileDialog
     Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
-    Friend WithEvents WebBrowser1 As HtmlPageView
+    Friend WithEvents WebBrowser1 As System.Windows.Forms.WebBrowser
     Friend WithEvents SaveFileDialog1 As System.Windows.Forms.SaveFileDialog
     Friend WithEvents btnQuit As System.Windows.Forms.Button
 End Class

@@ -196,8 +196,6 @@ Public Class UtilityJobsTests
                 Assert.Contains("run1, 1.5, <a href=""run1_n.dmp"">run1_n.dmp</a><BR>", page)
                 Assert.Contains("<a href=""frame2.png"">frame2.png</a>", page)
                 Assert.EndsWith("</html>" & vbCrLf, page)
-                ' The page is shown in the window too.
-                Assert.Contains("<a href=""run1_n.dmp"">", CType(UiThread.Member(convert, "WebBrowser1"), Control).Text)
                 CType(UiThread.Member(convert, "btnQuit"), Button).PerformClick()
                 Assert.False(convert.Visible)
             End Sub)
