@@ -166,6 +166,9 @@ Public Class UtilityJobsTests
                 Dim csv As String = Path.Combine(dir, "sweep.csv")
                 File.WriteAllText(csv, "name,value,file" & vbLf & "run1,1.5,run1_n.dmp" & vbLf & "run2,2.5,frame2.png" & vbLf)
                 File.Delete(Path.Combine(dir, "sweep.htm"))
+                ' Mono's engine-less WebBrowser fails in the whole process once any WebBrowser is disposed (the
+                ' resource test disposes a second converter); a live one starts it again, as at the program's start.
+                Dim browser As New WebBrowser()
                 M.Invoke(f, "mnuCsvConvert_Click", Nothing, EventArgs.Empty)
                 Dim convert As Form = M.Form("gfrmcsvconvert")
                 Assert.True(convert.Visible)
@@ -190,6 +193,7 @@ Public Class UtilityJobsTests
                     CType(UiThread.Member(convert, "btnOpen"), Button).PerformClick()
                 Finally
                     answer.Stop()
+                    browser.Dispose()
                 End Try
                 Dim page As String = File.ReadAllText(Path.Combine(dir, "sweep.htm"))
                 Assert.Contains("name,value,file<BR>", page)
