@@ -138,6 +138,7 @@ Partial Public Class Plugin
                 '-----read DMP file 
                 'load INITIAL.FE which builds the ocf by 4 triangles and 1 point 
                 'and one command to refine it in order to built the ocf
+                objHost.PlugInPassOriginalFileName(fwdPath & "prebuilt/cyl_section_ellip_cone_dome/initial.fe")
                 objHost.PlugInLoadFEDMP((fwdPath & "prebuilt/cyl_section_ellip_cone_dome/initial.fe"), True)
 
                 ' rad and len_cyl have to be set in the solver before the rad_junc and vol_total
@@ -478,7 +479,7 @@ Partial Public Class Plugin
             ' Per-baffle commands are collected here and closed after the loop. They are then
             ' written as single named commands, so their order follows baffle numbering.
             cons_adj_ringbaf_out &= "cons_adj_ringbaf_" & s.ToString & "a; if cons_adj_ringbaf_idx_" & s.ToString & "==1 then  {cons_adj_ringbaf_" & s.ToString & "};"
-            topo_cl &= "cl_v_check_" & s.ToString & "; topo_cl_" & s.ToString & "; cons_adj_ringbaf_idx_" & s.ToString & ":= 0 "
+            topo_cl &= "cl_v_check_" & s.ToString & "; topo_cl_" & s.ToString & "; cons_adj_ringbaf_idx_" & s.ToString & ":= 0; "
             rtn_post_converg &= "; cl_v_check_" & s.ToString & "; cl_zone_" & s.ToString & ";"
             show_ringbaf &= "set facet color blue where fixed && on_constraint ringbaf_" & s.ToString & "_x;"
             hide_ringbaf &= "set facet color clear where fixed && on_constraint ringbaf_" & s.ToString & "_x;"

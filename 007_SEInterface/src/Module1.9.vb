@@ -584,8 +584,6 @@ Partial Module Module1
                 ' Choosing a new prebuilt geometry resets the constraint state for it.
                 gCSCreated = False
                 gConstraintCount = 0
-                ' As the built-in windows did on Load: the last model's special scripts are not read for it.
-                gSpecialScriptFilename = ""
 
                 plugin.SetSEFITPath(bwdpath, "communication\history\")
                 gActionNameList.Add(plugin.ActionName)

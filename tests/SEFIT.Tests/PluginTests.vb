@@ -76,9 +76,20 @@ Public Class PluginTests
     Public Sub Job17_ClosedXTankTankBafflesTubeFreeSurfaceInitialize()
         UiThread.Run(
             Sub()
+                ' A model made before it on the General tab (the open star) leaves its own scripts beside it.
+                ModuleTests.Started()
+                Dim picker As Form = M.Form("gfrmPrebGeoms")
+                picker.Show()
+                CType(UiThread.Member(picker, "TabControl1"), TabControl).SelectedIndex = 0
+                CType(UiThread.Member(picker, "btnOpenStar"), Button).PerformClick()
+                Dim star As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing).frmOpenStar, Form)
+                Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))
+                star.Hide()
                 Dim win As Form = OpenPlugin("Prebuilt Closed Container")
                 Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
                 Assert.True(tank(0) > 0)
+                win.Controls.Find("tbNumberRingBaf", True).Single().Text = "2"
+                win.Controls.Find("tbMultipZLoc_2", True).Single().Text = "0.7"
                 Dim baffle As Integer() = Counts(Sub() Click(win, "btnPrev"))
                 Assert.True(baffle(0) > tank(0))
                 Dim tube As Integer() = Counts(Sub() Click(win, "btnCylTubePrev"))
