@@ -31,6 +31,7 @@ Partial Public Class Plugin
         SD_cl_re = "{"
 
         ' The base setup is loaded and the energy reset before any per-drop text is written.
+        objHost.PlugInPassOriginalFileName(fwdPath & "prebuilt/solid_liquid_drops/initial_setup.fe")
         objHost.PlugInSimpleLoad("load """ & fwdPath & "prebuilt/solid_liquid_drops/initial_setup.fe""")
 
         ' CreateText truncates, so each click starts both files empty, and every later write

@@ -72,19 +72,23 @@ Public Class PluginTests
         Assert.True(File.Exists(dump.Replace("\", "/")), dump)
     End Sub
 
+    ''' <summary>A model made before on the General tab (the open star), which leaves its own scripts beside it.</summary>
+    Private Shared Sub OpenStarBefore()
+        ModuleTests.Started()
+        Dim picker As Form = M.Form("gfrmPrebGeoms")
+        picker.Show()
+        CType(UiThread.Member(picker, "TabControl1"), TabControl).SelectedIndex = 0
+        CType(UiThread.Member(picker, "btnOpenStar"), Button).PerformClick()
+        Dim star As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing).frmOpenStar, Form)
+        Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))
+        star.Hide()
+    End Sub
+
     <Fact>
     Public Sub Job17_ClosedXTankTankBafflesTubeFreeSurfaceInitialize()
         UiThread.Run(
             Sub()
-                ' A model made before it on the General tab (the open star) leaves its own scripts beside it.
-                ModuleTests.Started()
-                Dim picker As Form = M.Form("gfrmPrebGeoms")
-                picker.Show()
-                CType(UiThread.Member(picker, "TabControl1"), TabControl).SelectedIndex = 0
-                CType(UiThread.Member(picker, "btnOpenStar"), Button).PerformClick()
-                Dim star As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing).frmOpenStar, Form)
-                Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))
-                star.Hide()
+                OpenStarBefore()
                 Dim win As Form = OpenPlugin("Prebuilt Closed Container")
                 Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
                 Assert.True(tank(0) > 0)
@@ -145,6 +149,7 @@ Public Class PluginTests
     Public Sub Job17_SurfaceDropsSolidThenLiquidDrops()
         UiThread.Run(
             Sub()
+                OpenStarBefore()
                 Dim win As Form = OpenPlugin("Surface Solid Liquid Drops")
                 Dim solid As Integer() = Counts(Sub() Click(win, "btnPrev"))
                 Assert.True(solid(0) > 0)
