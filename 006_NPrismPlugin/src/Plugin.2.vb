@@ -24,6 +24,7 @@ Partial Public Class Plugin
     End Sub
 
     Public Sub loadFEDMP(ByRef F As String, ByVal FRead As Boolean)
+        objHost.PlugInPassOriginalFileName(F)
         objHost.PlugInLoadFEDMP(F, FRead)
         Me.BringToFront()
     End Sub

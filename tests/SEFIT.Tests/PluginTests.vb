@@ -130,6 +130,7 @@ Public Class PluginTests
     Public Sub Job17_NPrismShapesAndTheirFreeSurfaces()
         UiThread.Run(
             Sub()
+                OpenStarBefore()
                 Dim win As Form = OpenPlugin("N-sided prism setup")
                 Dim panel As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing).frmPrebuiltTemplate, Form)
                 CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = "0.5"
