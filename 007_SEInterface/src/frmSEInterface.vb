@@ -234,13 +234,17 @@ Public Class frmSEInterface
                 Next
             End If
         End If
-        If shown.Length > 0 Then
-            gOutputContent &= shown.ToString
-            If txtOutput.TextLength > 200000 Then txtOutput.Text = txtOutput.Text.Substring(100000)
-            txtOutput.AppendText(shown.ToString)
+        If shown.Length > 0 AndAlso gTxtOutputFlag Then
+            ' A text box takes about 10 us a character under Mono (and its TextLength may read 0): a
+            ' tick shows at most the latest 20,000, and past 200,000 the latest 100,000 are kept.
+            Dim s As String = Strings.Right(shown.ToString, 20000)
+            gOutputContent &= s
+            If gOutputContent.Length > 200000 Then gOutputContent = Strings.Right(gOutputContent, 100000)
+            txtOutput.AppendText(s)
+            If txtOutput.Text.Length > 200000 Then txtOutput.Select(0, txtOutput.Text.Length - 100000) : txtOutput.SelectedText = ""
             txtOutput.SelectionStart = txtOutput.TextLength
             txtOutput.ScrollToCaret()
-            If gOutForm IsNot Nothing AndAlso gOutForm.Visible Then gOutForm.txtOutput.AppendText(shown.ToString)
+            If gOutForm IsNot Nothing AndAlso gOutForm.Visible Then gOutForm.txtOutput.AppendText(s)
         End If
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).

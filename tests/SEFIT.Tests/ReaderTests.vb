@@ -95,15 +95,42 @@ Public Class ReaderTests
                 For i As Integer = 0 To 4
                     lines(i) = ""
                 Next
-                Dim before As Integer = CStr(MainWindowTests.G("gOutputContent")).Length
+                ' The output kept is capped: the sweep's own output is counted.
+                M.SetG("gOutputContent", "")
                 UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
                 Assert.True(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 ' Each "Parameter Sweep Function Complete" from the engine moves the sweep to its next point.
                 M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
-                Dim sweep As String = CStr(MainWindowTests.G("gOutputContent")).Substring(before)
+                Dim sweep As String = CStr(MainWindowTests.G("gOutputContent"))
                 Assert.Equal(3, (sweep.Length - sweep.Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job15_OutputSettingOffKeepsTheCommandWindowQuiet()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                LoadCube(f)
+                Dim before As String = MainWindowTests.Output(f)
+                ' Settings, "Command window output show" off (frmSetupState sets the flag so).
+                M.SetG("gTxtOutputFlag", False)
+                Try
+                    Dim box As TextBox = CType(UiThread.Member(f, "txtCommand"), TextBox)
+                    box.Text = "print 40+2"
+                    MainWindowTests.Invoke(f, "txtCommand_KeyDown", box, New KeyEventArgs(Keys.Enter))
+                    ' The engine still answers: the reader takes the answer of a query sent after it.
+                    M.SetG("gVertNumber", "")
+                    UiThread.Module1.GetMethod("get_nonfixed_vertex_number").Invoke(Nothing, Nothing)
+                    Assert.Equal("14", MainWindowTests.G("gVertNumber"))
+                    Assert.Equal(before, MainWindowTests.Output(f))
+                Finally
+                    ' WaitOutput reads the command window.
+                    M.SetG("gTxtOutputFlag", True)
+                End Try
+                MainWindowTests.Sync(f)
             End Sub)
     End Sub
 

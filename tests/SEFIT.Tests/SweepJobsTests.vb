@@ -101,6 +101,33 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
+    Public Sub Job3_StopEndsAFastPrintingRunAtOnce()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "fast.fe", MainWindowTests.CubeFe)
+                ' On a refined model the engine prints its energy lines faster than a text box takes them.
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
+                MainWindowTests.Sync(f)
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"g 100000"})
+                UiThread.Pump(3000)
+                ' The click waits in the message queue behind the reader's ticks, as a user's does.
+                Dim clock As Stopwatch = Stopwatch.StartNew()
+                f.BeginInvoke(New Action(Sub() MainWindowTests.Invoke(f, "tsbStop_Click", Nothing, EventArgs.Empty)))
+                MainWindowTests.WaitOutput(f, "Command aborted due to user interrupt")
+                Assert.InRange(clock.ElapsedMilliseconds, 0, 2000)
+                Assert.InRange(MainWindowTests.Output(f).Length, 1, 200000)
+                ' The next command runs normally.
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"print 40+2"})
+                MainWindowTests.Sync(f)
+                Dim after As String = MainWindowTests.Output(f).Substring(MainWindowTests.Output(f).LastIndexOf("Enter command: print 40+2"))
+                Assert.Contains("                  42", after)
+                Assert.DoesNotContain("aborted", after)
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job3_UndoRedoThroughTheDumpHistory()
         UiThread.Run(
             Sub()
