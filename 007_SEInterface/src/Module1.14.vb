@@ -242,6 +242,8 @@ Partial Module Module1
         Try
             While flag AndAlso Now < t AndAlso Not gSEProcess.HasExited
                 Application.DoEvents()
+                ' Mono fires no timer tick while one runs, and the reader's own actions query too.
+                frmSEInterface.tmrOutput_Tick(Nothing, EventArgs.Empty)
                 Threading.Thread.Sleep(5)
             End While
         Finally

@@ -310,6 +310,7 @@ Partial Module Module1
 
         If gDoHessian Then
             sm_geom_reload()
+            SendCommand("CVS_limit_checking_settings", gSEProcess)
         Else
             ' This loads the stable dump chosen by the bracket search. The name is quoted so that
             ' paths containing spaces reach the engine intact.

@@ -222,7 +222,7 @@ Public Class frmSEInterface
     End Sub
 
     ''' <summary>Reads what the engine wrote since the last tick; runs the reader's follow-up actions.</summary>
-    Private Sub tmrOutput_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrOutput.Tick
+    Friend Sub tmrOutput_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrOutput.Tick
         Dim shown As New System.Text.StringBuilder
         If FITOUTsr IsNot Nothing Then
             Dim chunk As String = FITOUTsr.ReadToEnd().Replace(ControlChars.NullChar, "")

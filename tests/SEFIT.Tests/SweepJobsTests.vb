@@ -31,59 +31,92 @@ Public Class SweepJobsTests
         Assert.Contains("loadFEDMPComplete", MainWindowTests.Output(f))
     End Sub
 
+    ''' <summary>
+    ''' Starts a critical value search on the column (control height from 1, variable angle from 90
+    ''' by 10 to angleEnd) as the sweep dialog's critical value tab leaves it, and waits for its end.
+    ''' </summary>
+    Private Shared Function Search(f As frmSEInterface, hessian As Boolean, angleEnd As Double) As String
+        Load(f, "column.fe", ColumnFe)
+        Dim folder As String = "vdcvs" & Process.GetCurrentProcess().Id.ToString()
+        Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", folder)
+        Directory.CreateDirectory(dir)
+        ' The search's limit: z max 1.005, saved by the convergence setup as the sweep dialog opens it.
+        Dim setup As Form = CType(MainWindowTests.G("gfrmConvRunSetup_fine"), Form)
+        CType(UiThread.Member(setup, "cbZMax"), CheckBox).Checked = True
+        CType(UiThread.Member(setup, "tbzmax"), TextBox).Text = "1.005"
+        setup.GetType().GetField("PSFdirectory").SetValue(setup, dir & Path.DirectorySeparatorChar)
+        MainWindowTests.Invoke(setup, "btnGridResOK_Click", Nothing, EventArgs.Empty)
+        setup.GetType().GetField("PSFdirectory").SetValue(setup, "")
+        Dim par As String = Path.Combine(Work(), "cvs.txt")
+        File.WriteAllText(par, "")
+        M.SetG("gParStudyFolderName", folder)
+        M.SetG("ParIncMachineFilename", par)
+        M.SetG("gSwpParCnt", 0)
+        M.SetG("gSelectParCnt", 0)
+        M.SetG("gParStudyID", 2)
+        M.SetG("gPCVSPositiveInc", True)
+        ' Hessian seek on (the advanced setup's default): each eigenvalue sets the next step.
+        M.SetG("gDoHessian", hessian)
+        M.SetG("guess_variable_name", "height")
+        M.SetG("guess_variable_value_initial", 1.0)
+        M.SetG("guess_variable_value", 1.0)
+        M.SetG("iterated_variable_name", "angle")
+        M.SetG("iterated_variable_value", 90.0)
+        M.SetG("iterated_variable_start", 90.0)
+        M.SetG("iterated_variable_inc", 10.0)
+        M.SetG("iterated_variable_end", angleEnd)
+        Array.Clear(CType(MainWindowTests.G("ParIncMachinevalues_count"), Array), 0, 5)
+        UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+        ' Each "sefit_stability:" line moves the search on until the critical value is found.
+        M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 400)
+        Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
+        Return dir
+    End Function
+
+    ''' <summary>The other tests run the program as it starts: a plain sweep, no Hessian seek, nothing running.</summary>
+    Private Shared Sub SearchEnd()
+        M.SetG("gDoHessian", False)
+        M.SetG("gParStudyID", 1)
+        M.SetG("gParIncMachineRunning", False)
+        M.SetG("sm_state", 0)
+    End Sub
+
     <Fact>
     Public Sub Job6_CriticalValueSearchFindsTheLimitAndPlotsIt()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
-                Load(f, "column.fe", ColumnFe)
-                Dim folder As String = "vdcvs" & Process.GetCurrentProcess().Id.ToString()
-                Dim dir As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "work", folder)
-                Directory.CreateDirectory(dir)
-                ' The search's limit: z max 1.005, saved by the convergence setup as the sweep dialog opens it.
-                Dim setup As Form = CType(MainWindowTests.G("gfrmConvRunSetup_fine"), Form)
-                CType(UiThread.Member(setup, "cbZMax"), CheckBox).Checked = True
-                CType(UiThread.Member(setup, "tbzmax"), TextBox).Text = "1.005"
-                setup.GetType().GetField("PSFdirectory").SetValue(setup, dir & Path.DirectorySeparatorChar)
-                MainWindowTests.Invoke(setup, "btnGridResOK_Click", Nothing, EventArgs.Empty)
-                setup.GetType().GetField("PSFdirectory").SetValue(setup, "")
-                ' As the sweep dialog's critical value tab leaves them: control height from 1, variable angle 90 only.
-                Dim par As String = Path.Combine(Work(), "cvs.txt")
-                File.WriteAllText(par, "")
-                M.SetG("gParStudyFolderName", folder)
-                M.SetG("ParIncMachineFilename", par)
-                M.SetG("gSwpParCnt", 0)
-                M.SetG("gSelectParCnt", 0)
-                M.SetG("gParStudyID", 2)
-                M.SetG("gPCVSPositiveInc", True)
-                ' Hessian seek as the advanced setup leaves it by default: each eigenvalue sets the next step.
-                M.SetG("gDoHessian", True)
                 Try
-                M.SetG("guess_variable_name", "height")
-                M.SetG("guess_variable_value_initial", 1.0)
-                M.SetG("guess_variable_value", 1.0)
-                M.SetG("iterated_variable_name", "angle")
-                M.SetG("iterated_variable_value", 90.0)
-                M.SetG("iterated_variable_start", 90.0)
-                M.SetG("iterated_variable_inc", 10.0)
-                M.SetG("iterated_variable_end", 90.0)
-                Array.Clear(CType(MainWindowTests.G("ParIncMachinevalues_count"), Array), 0, 5)
-                UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
-                ' Each "sefit_stability:" line moves the search on until the critical value is found.
-                M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 400)
-                Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
-                Dim found As Double = CType(MainWindowTests.G("CVSy"), List(Of Double)).Last
-                Assert.InRange(found, 1.004, 1.005)
-                Assert.Equal("height vs. angle", CType(MainWindowTests.G("tabCVSplot"), TabPage).Text)
-                Dim summary As ListBox = CType(UiThread.Member(f, "listBoxPSFSummary"), ListBox)
-                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("90,"))
-                MainWindowTests.Sync(f)
-                Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, folder & ".csv")))
+                    Dim dir As String = Search(f, True, 90.0)
+                    Dim found As Double = CType(MainWindowTests.G("CVSy"), List(Of Double)).Last
+                    Assert.InRange(found, 1.004, 1.005)
+                    Assert.Equal("height vs. angle", CType(MainWindowTests.G("tabCVSplot"), TabPage).Text)
+                    Dim summary As ListBox = CType(UiThread.Member(f, "listBoxPSFSummary"), ListBox)
+                    Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("90,"))
+                    MainWindowTests.Sync(f)
+                    Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, Path.GetFileName(dir) & ".csv")))
                 Finally
-                    ' The other tests run the program as it starts: a plain sweep, no Hessian seek.
-                    M.SetG("gDoHessian", False)
-                    M.SetG("gParStudyID", 1)
-                    M.SetG("gParIncMachineRunning", False)
+                    SearchEnd()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_CriticalValueSearchWithHessianSeekGoesOnToTheNextValue()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Try
+                    ' The second value reloads the model from the reader's own action: its engine
+                    ' queries get their answers there, with no wait of gQueryTimeout each.
+                    Dim clock As Stopwatch = Stopwatch.StartNew()
+                    Search(f, True, 100.0)
+                    Assert.InRange(clock.Elapsed.TotalSeconds, 0, CInt(MainWindowTests.G("gQueryTimeout")) * 2)
+                    Dim found As List(Of Double) = CType(MainWindowTests.G("CVSy"), List(Of Double))
+                    Assert.Equal(2, found.Count)
+                    Assert.All(found, Sub(v) Assert.InRange(v, 1.004, 1.005))
+                Finally
+                    SearchEnd()
                 End Try
             End Sub)
     End Sub
