@@ -136,6 +136,7 @@ Partial Module Module1
                 loadFEDMPFlag = False
             Case lagrangeFileUpdated
                 gLagrangeFileUpdated = True
+                gReaderActions.Enqueue(AddressOf LagrangeUpdate)
             Case ParIncMachineSimulationComplete_string
                 If gParIncMachineRunning Then gReaderActions.Enqueue(AddressOf ParIncMachineNext)
             Case "autodisplay_on"

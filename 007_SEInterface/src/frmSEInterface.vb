@@ -201,8 +201,9 @@ Public Class frmSEInterface
         FITOUTsr = Nothing
     End Sub
 
-    ''' <summary>Restarts the engine at once (new process, new layer files); callers go on sending commands.</summary>
+    ''' <summary>Restarts the engine at once (new process, new layer files), ending a sweep left running; callers go on sending commands.</summary>
     Public Sub tsbReset_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbReset.Click
+        sm_state = 0 : gParIncMachineRunning = False
         StopSE()
         StartSE()
         Total_Energy_Reset()

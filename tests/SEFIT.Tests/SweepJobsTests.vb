@@ -122,6 +122,28 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
+    Public Sub Job6_CriticalValueSearchWithoutHessianSeekRunsToItsResult()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Try
+                    ' Each stable step's lagrangeFileUpdated marker sends the next mesh convergence run.
+                    Search(f, False, 90.0)
+                    Assert.InRange(CType(MainWindowTests.G("CVSy"), List(Of Double)).Last, 1.0, 1.005)
+                    Assert.Equal(0, CInt(MainWindowTests.G("sm_state")))
+                    ' A search left running (the user stopped it) ends with Reset.
+                    M.SetG("sm_state", 21)
+                    M.SetG("gParIncMachineRunning", True)
+                    f.tsbReset_Click(Nothing, EventArgs.Empty)
+                    Assert.Equal(0, CInt(MainWindowTests.G("sm_state")))
+                    Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
+                Finally
+                    SearchEnd()
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job3_StopAbortsTheRunningCommand()
         UiThread.Run(
             Sub()
