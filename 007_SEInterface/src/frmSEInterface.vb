@@ -11,6 +11,8 @@ Public Class frmSEInterface
     Private Const ExeName As String = "levolver.exe"
     ''' <summary>Text read from the out-file that does not yet end in a newline (the prompt, for one).</summary>
     Private OutputRest As String = ""
+    ''' <summary>Output read but not yet shown (the latest 200,000 characters).</summary>
+    Private OutputShow As String = ""
     Private RunningActions As Boolean = False
 
     Private Sub frmSEInterface_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -235,10 +237,12 @@ Public Class frmSEInterface
                 Next
             End If
         End If
-        If shown.Length > 0 AndAlso gTxtOutputFlag Then
+        If shown.Length > 0 AndAlso gTxtOutputFlag Then OutputShow = Strings.Right(OutputShow & shown.ToString, 200000)
+        If OutputShow <> "" Then
             ' A text box takes about 10 us a character under Mono (and its TextLength may read 0): a
-            ' tick shows at most the latest 20,000, and past 200,000 the latest 100,000 are kept.
-            Dim s As String = Strings.Right(shown.ToString, 20000)
+            ' tick shows at most 20,000 of the output waiting; past 200,000 the latest 100,000 are kept.
+            Dim s As String = Strings.Left(OutputShow, 20000)
+            OutputShow = OutputShow.Substring(s.Length)
             gOutputContent &= s
             If gOutputContent.Length > 200000 Then gOutputContent = Strings.Right(gOutputContent, 100000)
             txtOutput.AppendText(s)

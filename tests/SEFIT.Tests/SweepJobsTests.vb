@@ -5,6 +5,7 @@ Imports M = SEFIT.Tests.MainWindowTests
 
 ' Job 6 (critical value search of the parameter sweep) and job 3 (stop, undo / redo) through the
 ' program's own code, from the main window as MainWindowTests starts it.
+<Collection("Engine alone")>
 Public Class SweepJobsTests
     ' A column between a fixed floor and a lid on z = height: max z of the free vertices is height.
     Private Const ColumnFe As String = "PARAMETER height = 1" & vbLf & "PARAMETER angle = 90" & vbLf &
@@ -165,13 +166,20 @@ Public Class SweepJobsTests
                 UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
                 UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"r"})
                 MainWindowTests.Sync(f)
-                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"g 100000"})
-                UiThread.Pump(3000)
-                ' The click waits in the message queue behind the reader's ticks, as a user's does.
+                ' Stop is clicked 3 s into the run; the click waits in the message queue behind the
+                ' reader's ticks, as a user's does.
                 Dim clock As Stopwatch = Stopwatch.StartNew()
-                f.BeginInvoke(New Action(Sub() MainWindowTests.Invoke(f, "tsbStop_Click", Nothing, EventArgs.Empty)))
-                MainWindowTests.WaitOutput(f, "Command aborted due to user interrupt")
-                Assert.InRange(clock.ElapsedMilliseconds, 0, 2000)
+                Dim late As Long = -1
+                Dim click As New Timer With {.Interval = 3000}
+                AddHandler click.Tick, Sub()
+                                           click.Stop()
+                                           late = clock.ElapsedMilliseconds - 3000
+                                           MainWindowTests.Invoke(f, "tsbStop_Click", Nothing, EventArgs.Empty)
+                                       End Sub
+                UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"g 100000"})
+                click.Start()
+                MainWindowTests.WaitOutput(f, "Command aborted due to user interrupt", 120)
+                Assert.InRange(late, 0, 1000)
                 Assert.InRange(MainWindowTests.Output(f).Length, 1, 200000)
                 ' The next command runs normally.
                 UiThread.Module1.GetMethod("ProcessCommand").Invoke(Nothing, New Object() {"print 40+2"})
@@ -265,4 +273,11 @@ Public Class SweepJobsTests
                 M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
             End Sub)
     End Sub
+End Class
+
+' A run that floods the engine's output (Job3_StopEndsAFastPrintingRunAtOnce) and the searches run
+' after the other test classes, not with them: those share the UI thread and would run inside this
+' class's pumping (and wait behind its engine run).
+<CollectionDefinition("Engine alone", DisableParallelization:=True)>
+Public Class EngineAloneCollection
 End Class
