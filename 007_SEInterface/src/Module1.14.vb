@@ -136,6 +136,7 @@ Partial Module Module1
                 loadFEDMPFlag = False
             Case lagrangeFileUpdated
                 gLagrangeFileUpdated = True
+                gReaderActions.Enqueue(AddressOf LagrangeUpdate)
             Case ParIncMachineSimulationComplete_string
                 If gParIncMachineRunning Then gReaderActions.Enqueue(AddressOf ParIncMachineNext)
             Case "autodisplay_on"
@@ -242,6 +243,8 @@ Partial Module Module1
         Try
             While flag AndAlso Now < t AndAlso Not gSEProcess.HasExited
                 Application.DoEvents()
+                ' Mono fires no timer tick while one runs, and the reader's own actions query too.
+                frmSEInterface.tmrOutput_Tick(Nothing, EventArgs.Empty)
                 Threading.Thread.Sleep(5)
             End While
         Finally

@@ -11,6 +11,8 @@ Public Class frmSEInterface
     Private Const ExeName As String = "levolver.exe"
     ''' <summary>Text read from the out-file that does not yet end in a newline (the prompt, for one).</summary>
     Private OutputRest As String = ""
+    ''' <summary>Output read but not yet shown (the latest 200,000 characters).</summary>
+    Private OutputShow As String = ""
     Private RunningActions As Boolean = False
 
     Private Sub frmSEInterface_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -201,8 +203,9 @@ Public Class frmSEInterface
         FITOUTsr = Nothing
     End Sub
 
-    ''' <summary>Restarts the engine at once (new process, new layer files); callers go on sending commands.</summary>
+    ''' <summary>Restarts the engine at once (new process, new layer files), ending a sweep left running; callers go on sending commands.</summary>
     Public Sub tsbReset_Click(ByVal sender As Object, ByVal e As EventArgs) Handles tsbReset.Click
+        sm_state = 0 : gParIncMachineRunning = False
         StopSE()
         StartSE()
         Total_Energy_Reset()
@@ -222,7 +225,7 @@ Public Class frmSEInterface
     End Sub
 
     ''' <summary>Reads what the engine wrote since the last tick; runs the reader's follow-up actions.</summary>
-    Private Sub tmrOutput_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrOutput.Tick
+    Friend Sub tmrOutput_Tick(ByVal sender As Object, ByVal e As EventArgs) Handles tmrOutput.Tick
         Dim shown As New System.Text.StringBuilder
         If FITOUTsr IsNot Nothing Then
             Dim chunk As String = FITOUTsr.ReadToEnd().Replace(ControlChars.NullChar, "")
@@ -234,13 +237,19 @@ Public Class frmSEInterface
                 Next
             End If
         End If
-        If shown.Length > 0 Then
-            gOutputContent &= shown.ToString
-            If txtOutput.TextLength > 200000 Then txtOutput.Text = txtOutput.Text.Substring(100000)
-            txtOutput.AppendText(shown.ToString)
+        If shown.Length > 0 AndAlso gTxtOutputFlag Then OutputShow = Strings.Right(OutputShow & shown.ToString, 200000)
+        If OutputShow <> "" Then
+            ' A text box takes about 10 us a character under Mono (and its TextLength may read 0): a
+            ' tick shows at most 20,000 of the output waiting; past 200,000 the latest 100,000 are kept.
+            Dim s As String = Strings.Left(OutputShow, 20000)
+            OutputShow = OutputShow.Substring(s.Length)
+            gOutputContent &= s
+            If gOutputContent.Length > 200000 Then gOutputContent = Strings.Right(gOutputContent, 100000)
+            txtOutput.AppendText(s)
+            If txtOutput.Text.Length > 200000 Then txtOutput.Select(0, txtOutput.Text.Length - 100000) : txtOutput.SelectedText = ""
             txtOutput.SelectionStart = txtOutput.TextLength
             txtOutput.ScrollToCaret()
-            If gOutForm IsNot Nothing AndAlso gOutForm.Visible Then gOutForm.txtOutput.AppendText(shown.ToString)
+            If gOutForm IsNot Nothing AndAlso gOutForm.Visible Then gOutForm.txtOutput.AppendText(s)
         End If
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).
