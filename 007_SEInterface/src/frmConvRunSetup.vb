@@ -512,7 +512,7 @@ Public Class frmConvRunSetup
         Call tbVertNumber_TextChanged(sender, e)
     End Sub
 
-    Private Sub btnGetVertexNumber_Click(sender As Object, e As EventArgs)
+    Private Sub btnGetVertexNumber_Click(sender As Object, e As EventArgs) Handles btnGetVertexNumber.Click
         get_nonfixed_vertex_number()
         If gVertNumber <> Nothing Then
             tbVertNumberC.Text = gVertNumber
@@ -520,7 +520,7 @@ Public Class frmConvRunSetup
         End If
     End Sub
 
-    Private Sub btnGetEdgeLength_Click(sender As Object, e As EventArgs)
+    Private Sub btnGetEdgeLength_Click(sender As Object, e As EventArgs) Handles btnGetEdgeLength.Click
         get_nonfixed_edge_max_length()
         If gMaxEdgeLen <> Nothing Then
             tbMaxEdgeLenC.Text = gMaxEdgeLen
@@ -528,7 +528,7 @@ Public Class frmConvRunSetup
         End If
     End Sub
 
-    Private Sub btnGetCompTol_Click(sender As Object, e As EventArgs)
+    Private Sub btnGetCompTol_Click(sender As Object, e As EventArgs) Handles btnGetCompTol.Click
         get_computation_tolerance()
         If gCompTol <> Nothing Then
             tbCompTolC.Text = gCompTol
@@ -553,8 +553,8 @@ Public Class frmConvRunSetup
         End If
     End Sub
 
-    Private Sub btnAdvSettings_Click(sender As Object, e As EventArgs)
-
+    Private Sub btnAdvSettings_Click(sender As Object, e As EventArgs) Handles btnAdvSettings.Click
+        frmConvRunAdvSetup.Show()
     End Sub
 
 
