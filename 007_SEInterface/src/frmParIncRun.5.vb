@@ -17,9 +17,11 @@ Partial Public Class frmParIncRun
     ' With no model file there is no history file to look up.
     If gOriginalFilename.Length = 0 Then Exit Sub
 
-    ' Keeps only the file name. With no backslash, LastIndexOf gives -1, so nothing is removed.
+    ' Keeps only the file name, stripping "\" and "/" as the save does. With no separator,
+    ' LastIndexOf gives -1, so nothing is removed.
     ' For example, "C:\runs\cube.fe" becomes "cube.fe" and then "cube.txt".
     fn = gOriginalFilename.Remove(0, gOriginalFilename.LastIndexOf("\") + 1)
+    fn = fn.Remove(0, fn.LastIndexOf("/") + 1)
     idx = fn.LastIndexOf(".")
     fn = fn.Remove(idx) & ".txt"
 
