@@ -245,12 +245,28 @@ Public Class frmSEInterface
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).
         If gfrmMessageBox.closeRequest AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Close()
-        ' Under Mono a dialog (ShowDialog) that ends by hiding itself leaves the other windows disabled.
-        If Not Enabled AndAlso Not Application.OpenForms.Cast(Of Form)().Any(Function(w) w.Visible AndAlso w.Modal) Then
+        ' Under Mono a dialog (ShowDialog) that ends by hiding itself leaves the other windows disabled, the
+        ' dialog that opened it too: the last dialog still shown (with none, every window) answers again, and
+        ' so does every hidden window (a disabled one cannot be shown as a dialog).
+        Dim dialogs As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Visible AndAlso w.Modal).ToArray()
+        If If(dialogs.Length = 0, Not Enabled, Not dialogs.Last().Enabled) Then
             For Each w As Form In Application.OpenForms
-                w.Enabled = True
+                If dialogs.Length = 0 OrElse w Is dialogs.Last() OrElse Not w.Visible Then w.Enabled = True
             Next
         End If
+        ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
+        ' with the fonts; ControlBox off takes the caption from the client): it grows to hold them, on the screen.
+        For Each w As Form In Application.OpenForms
+            Dim parts As Control() = w.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToArray()
+            If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso parts.Length > 0 Then
+                Dim need As New Size(parts.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left), parts.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top))
+                If need.Width > w.ClientSize.Width OrElse need.Height > w.ClientSize.Height Then
+                    w.ClientSize = New Size(Math.Max(need.Width, w.ClientSize.Width), Math.Max(need.Height, w.ClientSize.Height))
+                    Dim area As Rectangle = Screen.FromControl(w).WorkingArea
+                    w.Location = New Point(Math.Max(area.Left, Math.Min(w.Left, area.Right - w.Width)), Math.Max(area.Top, Math.Min(w.Top, area.Bottom - w.Height)))
+                End If
+            End If
+        Next
         If RunningActions Or gQueryWaiting Then Exit Sub
         RunningActions = True
         Try
@@ -536,8 +552,6 @@ Public Class frmSEInterface
 
     Private Sub mnuConvRunSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuConvRunSetup.Click
         gIsolatedConvergenceRun = True
-        ' The designer's size shows only the settings part; the run controls lie below and right of it.
-        gfrmConvRunSetup.ClientSize = New Size(850, 770)
         gfrmConvRunSetup.Show()
     End Sub
 
