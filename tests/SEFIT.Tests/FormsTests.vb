@@ -115,4 +115,27 @@ Public Class FormsTests
                 Next
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub RunWindowsHoldTheirControls()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = M.MainWindow()
+                ' Convergence Run from its menu; Body Potential Energy from the pre-processing window.
+                M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                M.Invoke(M.Form("gfrmPreProcessing"), "btnGravEnergy_Click", Nothing, EventArgs.Empty)
+                UiThread.Pump(500)
+                Try
+                    For Each pair As String() In {New String() {"gfrmConvRunSetup", "btnRun"}, New String() {"gfrmConvRunSetup", "btnAdvSettings"}, New String() {"gfrmBodyEnergySetup", "btnAdd"}}
+                        Dim window As Form = M.Form(pair(0))
+                        Assert.True(window.Visible)
+                        Assert.True(window.ClientRectangle.Contains(CType(UiThread.Member(window, pair(1)), Control).Bounds), pair(0) & "." & pair(1))
+                    Next
+                Finally
+                    M.Form("gfrmConvRunSetup").Hide()
+                    M.Form("gfrmBodyEnergySetup").Hide()
+                    M.SetG("gIsolatedConvergenceRun", False)
+                End Try
+            End Sub)
+    End Sub
 End Class

@@ -183,4 +183,96 @@ Public Class SweepJobsTests
                 M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Job5_ConvergenceRunWindowButtonsAndItsMeshAndToleranceReachTheEngine()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "convcube.fe", MainWindowTests.CubeFe)
+                MainWindowTests.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                Dim conv As Form = MainWindowTests.Form("gfrmConvRunSetup")
+                Dim box As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(conv, n), TextBox)
+                Dim press As Action(Of String) = Sub(n) CType(UiThread.Member(conv, n), Button).PerformClick()
+                Dim before As String() = {box("tbMaxEdgeLenF").Text, box("tbCompTolF").Text, CStr(MainWindowTests.G("gResolutionIdxStringF")), CStr(MainWindowTests.G("gMeshResolutionStringF")), CStr(MainWindowTests.G("gErrorStringF"))}
+                Try
+                    CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
+                    box("tbMaxEdgeLenF").Text = ""
+                    box("tbCompTolF").Text = ""
+                    ' Get fills the boxes from the engine; Advanced Settings opens its window.
+                    press("btnGetEdgeLength")
+                    press("btnGetCompTol")
+                    Assert.Equal("1", box("tbMaxEdgeLenF").Text)
+                    Assert.Equal(CStr(MainWindowTests.G("gCompTol")), box("tbCompTolF").Text)
+                    Assert.NotEqual("", box("tbCompTolF").Text)
+                    Dim adv As Form = CType(GetType(frmSEInterface).Assembly.GetType("SE_Interface.My.MyProject").GetProperty("Forms", Reflection.BindingFlags.Static Or Reflection.BindingFlags.NonPublic).GetValue(Nothing).frmConvRunAdvSetup, Form)
+                    adv.Hide()
+                    press("btnAdvSettings")
+                    Assert.True(adv.Visible)
+                    adv.Hide()
+                    ' Run with edge length 0.35 and tolerance 1E-5: the engine converges with them.
+                    box("tbMaxEdgeLenF").Text = "0.35"
+                    box("tbCompTolF").Text = "-5"
+                    press("btnRun")
+                    UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cr21 %g %g\n"", length_threshold_max, error", MainWindowTests.G("gSEProcess")})
+                    MainWindowTests.Sync(f)
+                    Assert.Contains("cr21 0.35 1e-05", MainWindowTests.Output(f))
+                Finally
+                    conv.Hide()
+                    box("tbMaxEdgeLenF").Text = before(0)
+                    box("tbCompTolF").Text = before(1)
+                    MainWindowTests.SetG("gResolutionIdxStringF", before(2))
+                    MainWindowTests.SetG("gMeshResolutionStringF", before(3))
+                    MainWindowTests.SetG("gErrorStringF", before(4))
+                    MainWindowTests.SetG("gIsolatedConvergenceRun", False)
+                End Try
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_SweepSetUpWithItsSettingsDialogsRunsByItsRunButtonAndKeepsItsValues()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                Load(f, "sweepcube.fe", MainWindowTests.CubeFe)
+                Dim sweep As Form = MainWindowTests.Form("gfrmParIncRun")
+                Dim value As Func(Of TextBox) = Function() CType(UiThread.Member(CType(CObj(sweep).customcontrols, Array).Cast(Of Object)().First(Function(c) c IsNot Nothing AndAlso CType(UiThread.Member(c, "Name_"), TextBox).Text = "angle"), "Value"), TextBox)
+                Dim ran As Boolean = False
+                Dim ticks As Integer = 0
+                ' As a user: Settings, Save in each settings dialog, then Run in the sweep dialog once it answers.
+                Dim user As New Timer With {.Interval = 300}
+                AddHandler user.Tick, Sub()
+                                          ticks += 1
+                                          If MainWindowTests.Form("gfrmPSSetup").Visible Then
+                                              CType(UiThread.Member(MainWindowTests.Form("gfrmPSSetup"), "btnSave"), Button).PerformClick()
+                                          ElseIf MainWindowTests.Form("gfrmConvRunSetup_fine").Visible Then
+                                              CType(UiThread.Member(MainWindowTests.Form("gfrmConvRunSetup_fine"), "btnSave"), Button).PerformClick()
+                                          ElseIf sweep.Visible AndAlso ticks = 2 Then
+                                              value().Text = "90;80"
+                                              ' Clicked after this tick: the timer ticks again only once its handler has returned.
+                                              sweep.BeginInvoke(Sub() CType(UiThread.Member(sweep, "btnBPFineConvSet"), Button).PerformClick())
+                                          ElseIf sweep.Visible AndAlso ticks > 4 AndAlso sweep.Enabled AndAlso Not ran Then
+                                              ran = True
+                                              CType(UiThread.Member(sweep, "btnSweepRun"), Button).PerformClick()
+                                          ElseIf sweep.Visible AndAlso ticks > 40 Then
+                                              MainWindowTests.Invoke(sweep, "btnCancel_Click", Nothing, EventArgs.Empty)
+                                          End If
+                                      End Sub
+                user.Start()
+                Try
+                    MainWindowTests.Invoke(f, "mnuParIncRun_Click", Nothing, EventArgs.Empty)
+                Finally
+                    user.Stop()
+                End Try
+                Assert.True(ran)
+                MainWindowTests.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 300)
+                Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
+                ' Reopened on the same file as the program does on its first show, the dialog restores the run's values.
+                value().Text = "90"
+                MainWindowTests.SetG("gNewFileLoaded", True)
+                MainWindowTests.Invoke(sweep, "frmParIncRun_Load", Nothing, EventArgs.Empty)
+                Assert.Equal("90;80", value().Text)
+                MainWindowTests.SetG("gNewFileLoaded", False)
+            End Sub)
+    End Sub
 End Class
