@@ -245,15 +245,14 @@ Public Class frmSEInterface
         If gRequestMoveOpenGLWindow Then TabControlRight_Click(Me, EventArgs.Empty)
         ' A message closes itself a minute after it opened (its timer sets closeRequest).
         If gfrmMessageBox.closeRequest AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Close()
-        ' Under Mono a dialog (ShowDialog) that ends by hiding itself leaves the other windows disabled, the
-        ' dialog that opened it too: the last dialog still shown (with none, every window) answers again, and
-        ' so does every hidden window (a disabled one cannot be shown as a dialog).
+        ' Under Mono a dialog (ShowDialog) disables every other window, hidden ones too, and one that ends by
+        ' hiding itself leaves them so, the dialog that opened it too: hidden windows answer again (a disabled
+        ' one cannot be shown as a dialog), and so does the last dialog still shown when none does (with no
+        ' dialog, every window).
         Dim dialogs As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Visible AndAlso w.Modal).ToArray()
-        If If(dialogs.Length = 0, Not Enabled, Not dialogs.Last().Enabled) Then
-            For Each w As Form In Application.OpenForms
-                If dialogs.Length = 0 OrElse w Is dialogs.Last() OrElse Not w.Visible Then w.Enabled = True
-            Next
-        End If
+        For Each w As Form In Application.OpenForms
+            If Not w.Visible OrElse If(dialogs.Length = 0, Not Enabled, w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
+        Next
         ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
         ' with the fonts; ControlBox off takes the caption from the client): it grows to hold them, on the screen.
         For Each w As Form In Application.OpenForms
