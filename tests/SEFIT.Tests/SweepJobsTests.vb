@@ -236,8 +236,11 @@ Public Class SweepJobsTests
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Load(f, "sweepcube.fe", MainWindowTests.CubeFe)
                 Dim sweep As Form = MainWindowTests.Form("gfrmParIncRun")
+                ' The settings window as Module1 makes it (a test that saves it unshown disposes it).
+                If MainWindowTests.Form("gfrmConvRunSetup_fine").IsDisposed Then MainWindowTests.SetG("gfrmConvRunSetup_fine", New frmConvRunSetup)
                 Dim value As Func(Of TextBox) = Function() CType(UiThread.Member(CType(CObj(sweep).customcontrols, Array).Cast(Of Object)().First(Function(c) c IsNot Nothing AndAlso CType(UiThread.Member(c, "Name_"), TextBox).Text = "angle"), "Value"), TextBox)
                 Dim ran As Boolean = False
+                Dim failure As Exception = Nothing
                 Dim ticks As Integer = 0
                 ' As a user: Settings, Save in each settings dialog, then Run in the sweep dialog once it answers.
                 Dim user As New Timer With {.Interval = 300}
@@ -250,7 +253,14 @@ Public Class SweepJobsTests
                                           ElseIf sweep.Visible AndAlso ticks = 2 Then
                                               value().Text = "90;80"
                                               ' Clicked after this tick: the timer ticks again only once its handler has returned.
-                                              sweep.BeginInvoke(Sub() CType(UiThread.Member(sweep, "btnBPFineConvSet"), Button).PerformClick())
+                                              sweep.BeginInvoke(Sub()
+                                                                    Try
+                                                                        CType(UiThread.Member(sweep, "btnBPFineConvSet"), Button).PerformClick()
+                                                                    Catch ex As Exception
+                                                                        failure = ex
+                                                                        MainWindowTests.Invoke(sweep, "btnCancel_Click", Nothing, EventArgs.Empty)
+                                                                    End Try
+                                                                End Sub)
                                           ElseIf sweep.Visible AndAlso ticks > 4 AndAlso sweep.Enabled AndAlso Not ran Then
                                               ran = True
                                               CType(UiThread.Member(sweep, "btnSweepRun"), Button).PerformClick()
@@ -264,6 +274,7 @@ Public Class SweepJobsTests
                 Finally
                     user.Stop()
                 End Try
+                Assert.Null(failure)
                 Assert.True(ran)
                 MainWindowTests.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 300)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
