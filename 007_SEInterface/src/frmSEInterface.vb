@@ -263,9 +263,10 @@ Public Class frmSEInterface
             If Not w.Visible OrElse If(dialogs.Length = 0, Not Enabled, w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
         Next
         ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
-        ' with the fonts; ControlBox off takes the caption from the client): it grows to hold them, on the screen.
+        ' with the fonts; ControlBox off takes the caption from the client): it grows to hold those that begin in
+        ' view, on the screen (those laid wholly outside the designer's size are out of view by design).
         For Each w As Form In Application.OpenForms
-            Dim parts As Control() = w.Controls.Cast(Of Control)().Where(Function(c) c.Visible).ToArray()
+            Dim parts As Control() = w.Controls.Cast(Of Control)().Where(Function(c) c.Visible AndAlso c.Left < w.ClientSize.Width AndAlso c.Top < w.ClientSize.Height).ToArray()
             If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso parts.Length > 0 Then
                 Dim need As New Size(parts.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left), parts.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top))
                 If need.Width > w.ClientSize.Width OrElse need.Height > w.ClientSize.Height Then
@@ -560,6 +561,8 @@ Public Class frmSEInterface
 
     Private Sub mnuConvRunSetup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuConvRunSetup.Click
         gIsolatedConvergenceRun = True
+        ' The designer's size shows only the settings part; the run controls lie below and right of it.
+        gfrmConvRunSetup.AutoSize = True
         gfrmConvRunSetup.Show()
     End Sub
 
