@@ -103,8 +103,10 @@ Public Class ReaderTests
                 M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
-                Dim sweep As String = CStr(MainWindowTests.G("gOutputContent"))
-                Assert.Equal(3, (sweep.Length - sweep.Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35)
+                ' The window shows the output a part a tick, behind the reader that moved the sweep on.
+                Dim done As Func(Of Integer) = Function() (CStr(MainWindowTests.G("gOutputContent")).Length - CStr(MainWindowTests.G("gOutputContent")).Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35
+                M.Wait(Function() done() >= 3, 30)
+                Assert.Equal(3, done())
             End Sub)
     End Sub
 
