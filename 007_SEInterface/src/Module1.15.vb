@@ -81,9 +81,7 @@ Partial Module Module1
 
     ''' <summary>
     ''' Converges the loaded model with the current settings. The limit file written by the
-    ''' convergence run setup for this session carries the dump path and the limit checks; the
-    ''' setup's mesh resolution and tolerance ("resolution_idx = 2; length_threshold_max = 0.35;
-    ''' error = 1E-5") go to the engine as assignments (:=).
+    ''' convergence run setup for this session carries the dump path and the limit checks.
     ''' </summary>
     Public Sub ConvergenceRun()
         Dim limitFile As String = bwdpath & "communication\history\" & gSessionID & "PS_limit_settings.ses"
@@ -91,7 +89,6 @@ Partial Module Module1
             SendCommand("read """ & limitFile.Replace("\", "/") & """", gSEProcess)
             SendCommand("CVS_limit_checking_settings", gSEProcess)
         End If
-        SendCommand((gResolutionIdxStringF & gMeshResolutionStringF & gErrorStringF).Replace(" = ", " := "), gSEProcess)
         ProcessCommand("convergence_scheme")
         parameterUpdate()
     End Sub

@@ -81,8 +81,9 @@ Public Class frmConvRunSetup
         ' the flag is cleared only after the save. It is also cleared on the error path.
         btnGridResOK_Click(sender, e)
         gIsolatedConvergenceRun = False
-        ' The run only starts if the save left SaveResult True.
-        If SaveResult Then ConvergenceRun()
+        ' The run only starts if the save left SaveResult True, with the mesh resolution and tolerance
+        ' set here ("resolution_idx = 2; length_threshold_max = 0.35; error = 1E-5") as assignments (:=).
+        If SaveResult Then SendCommand(gFineMeshSettingString.Replace(" = ", " := "), gSEProcess) : ConvergenceRun()
     End Sub
 
     Private Sub btnGridResOK_Click(sender As Object, e As EventArgs) Handles btnSave.Click

@@ -95,18 +95,21 @@ Public Class ReaderTests
                 For i As Integer = 0 To 4
                     lines(i) = ""
                 Next
-                ' The output kept is capped: the sweep's own output is counted.
-                M.SetG("gOutputContent", "")
+                ' The output shown is capped and behind the reader: the sweep's own output is counted in the engine's out-file.
+                Dim outFile As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "communication", "out", CStr(MainWindowTests.G("LayerFile")))
+                Dim start As Long = New FileInfo(outFile).Length
                 UiThread.Module1.GetMethod("ParIncMachineInitialize", Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
                 Assert.True(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 ' Each "Parameter Sweep Function Complete" from the engine moves the sweep to its next point.
                 M.Wait(Function() Not CBool(MainWindowTests.G("gParIncMachineRunning")), 240)
                 Assert.False(CBool(MainWindowTests.G("gParIncMachineRunning")))
                 Assert.Contains("bond=0.3", CType(UiThread.Member(f, "tbPSFdetails"), TextBox).Text)
-                ' The window shows the output a part a tick, behind the reader that moved the sweep on.
-                Dim done As Func(Of Integer) = Function() (CStr(MainWindowTests.G("gOutputContent")).Length - CStr(MainWindowTests.G("gOutputContent")).Replace(vbCrLf & "Parameter Sweep Function Complete", "").Length) \ 35
-                M.Wait(Function() done() >= 3, 30)
-                Assert.Equal(3, done())
+                Dim sweep As String
+                Using fs As New FileStream(outFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), sr As New StreamReader(fs)
+                    fs.Position = start
+                    sweep = sr.ReadToEnd().Replace(vbCr, "")
+                End Using
+                Assert.Equal(3, (sweep.Length - sweep.Replace(vbLf & "Parameter Sweep Function Complete", "").Length) \ 34)
             End Sub)
     End Sub
 
