@@ -108,7 +108,8 @@ Public Class PluginTests
 
     ''' <summary>
     ''' The contact-line free surface of the spherical tank, without and with the central tube: after
-    ''' Initialize the gas holds (1 - fill ratio) of the tank and the interface's edge lies on the wall.
+    ''' Initialize the gas holds (1 - fill ratio) of the tank and the interface's edge lies on the wall;
+    ''' with the tube, the gravity energy at the start holds the wall's share.
     ''' </summary>
     <Fact>
     Public Sub Job17_ClosedXTankContactLineSurfaceMeetsTheWallAtItsVolume()
@@ -135,6 +136,13 @@ Public Class PluginTests
                         Click(win, "tabPageFreeSurf")
                         CType(win.Controls.Find("rbCLInterface", True).Single(), RadioButton).Checked = True
                         Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
+                        If tube Then
+                            ' The flat interface at the start with bond 2 and phi 90: mygrav is -bond*V*zbar of
+                            ' the gas cap above the interface's level z0, -bond*pi*(1 - z0^2)^2/4.
+                            Dim g As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"bond := 2; phi := 90; recalc; cl_z0 := avg(vertex where on_constraint cl_wall_s, z); printf ""cl_grav %f %f\n"", mygrav.value, -bond*pi*(1 - cl_z0^2)^2/4; bond := 0; phi := 0", M.G("gSEProcess")}))
+                            Dim w As String() = g.Substring(g.IndexOf(vbLf & "cl_grav ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c)
+                            Assert.InRange(Double.Parse(w(0)), Double.Parse(w(1)) - 0.002, Double.Parse(w(1)) + 0.002)
+                        End If
                         Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
                         Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0"), M.G("gSEProcess")}))
                         Assert.Contains(vbLf & "cl_check ", text)
