@@ -44,6 +44,8 @@ Namespace FastColoredTextBoxNS
                 Choose()
                 Return True
             End If
+            ' Escape closes the list: the text takes the keys again (Mono leaves the focus on the hidden list).
+            If keyData = Keys.Escape Then tb.Focus()
             Return MyBase.ProcessDialogKey(keyData)
         End Function
 

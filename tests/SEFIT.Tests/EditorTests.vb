@@ -174,6 +174,14 @@ Public Class EditorTests
                 list.PreProcessMessage(enter)
                 UiThread.Pump(300)
                 Assert.Equal(text & "print total_energy", tb.Text)
+
+                ' Escape closes the list and gives the keys back to the text (on the hidden list the next Enter chose the word).
+                tb.SelectedText = vbLf & "pri"
+                Click(Editor, "KeywordsToolStripMenuItem")
+                list.PreProcessMessage(Message.Create(list.Handle, &H100, New IntPtr(Keys.Escape), IntPtr.Zero))
+                UiThread.Pump(300)
+                Assert.True(tb.Focused)
+                Assert.Equal(text & "print total_energy" & vbLf & "pri", tb.Text)
             End Sub)
     End Sub
 End Class
