@@ -38,10 +38,14 @@ Namespace FastColoredTextBoxNS
                                            End Sub
         End Sub
 
-        ''' <summary>Enter chooses the item: the open drop-down, not its list, gets the keys.</summary>
+        ''' <summary>Enter chooses the item and the arrows move in the list: the open drop-down, not its list, gets the keys.</summary>
         Protected Overrides Function ProcessDialogKey(keyData As Keys) As Boolean
             If keyData = Keys.Enter Then
                 Choose()
+                Return True
+            End If
+            If keyData = Keys.Down OrElse keyData = Keys.Up Then
+                Items.List.SelectedIndex = Math.Max(0, Math.Min(Items.List.Items.Count - 1, Items.List.SelectedIndex + If(keyData = Keys.Down, 1, -1)))
                 Return True
             End If
             ' Escape closes the list: the text takes the keys again (Mono leaves the focus on the hidden list).
