@@ -264,12 +264,21 @@ Public Class frmSEInterface
         Next
         ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
         ' with the fonts; ControlBox off takes the caption from the client): it grows to hold those that begin in
-        ' view, on the screen (those laid wholly outside the designer's size are out of view by design).
+        ' view beside the panels docked at its right and bottom, on the screen (those laid wholly outside the
+        ' designer's size are out of view by design), past a MaximumSize in pixels, which would clamp it back.
+        ' A button less than 8 px taller than its caption shows none (a form font that scales heights down):
+        ' it grows to hold it.
         For Each w As Form In Application.OpenForms
+            For Each b As Button In w.Controls.OfType(Of Button)().Where(Function(c) w.Visible AndAlso c.Text <> "" AndAlso c.Height < TextRenderer.MeasureText(c.Text, c.Font).Height + 8)
+                b.Height = TextRenderer.MeasureText(b.Text, b.Font).Height + 8
+            Next
             Dim parts As Control() = w.Controls.Cast(Of Control)().Where(Function(c) c.Visible AndAlso c.Left < w.ClientSize.Width AndAlso c.Top < w.ClientSize.Height).ToArray()
-            If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso parts.Length > 0 Then
-                Dim need As New Size(parts.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left), parts.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top))
+            Dim free As Control() = parts.Where(Function(c) c.Dock = DockStyle.None).ToArray()
+            If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso free.Length > 0 Then
+                Dim need As New Size(free.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left) + parts.Where(Function(c) c.Dock = DockStyle.Right).Sum(Function(c) c.Width),
+                                     free.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top) + parts.Where(Function(c) c.Dock = DockStyle.Bottom).Sum(Function(c) c.Height))
                 If need.Width > w.ClientSize.Width OrElse need.Height > w.ClientSize.Height Then
+                    w.MaximumSize = Size.Empty
                     w.ClientSize = New Size(Math.Max(need.Width, w.ClientSize.Width), Math.Max(need.Height, w.ClientSize.Height))
                     Dim area As Rectangle = Screen.FromControl(w).WorkingArea
                     w.Location = New Point(Math.Max(area.Left, Math.Min(w.Left, area.Right - w.Width)), Math.Max(area.Top, Math.Min(w.Top, area.Bottom - w.Height)))

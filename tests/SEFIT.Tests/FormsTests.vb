@@ -121,19 +121,33 @@ Public Class FormsTests
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = M.MainWindow()
-                ' Convergence Run from its menu; Body Potential Energy from the pre-processing window.
+                ' Convergence Run, Batch Processing and Animation from their menus; Body Potential Energy from the
+                ' pre-processing window.
                 M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
                 M.Invoke(M.Form("gfrmPreProcessing"), "btnGravEnergy_Click", Nothing, EventArgs.Empty)
-                UiThread.Pump(500)
+                M.Invoke(f, "mnuBatchScript_Click", Nothing, EventArgs.Empty)
+                M.Invoke(f, "mnuAnimation_Click", Nothing, EventArgs.Empty)
+                UiThread.Pump(1000)
                 Try
-                    For Each pair As String() In {New String() {"gfrmConvRunSetup", "btnRun"}, New String() {"gfrmConvRunSetup", "btnAdvSettings"}, New String() {"gfrmBodyEnergySetup", "btnAdd"}}
+                    For Each pair As String() In {New String() {"gfrmConvRunSetup", "btnRun"}, New String() {"gfrmConvRunSetup", "btnAdvSettings"}, New String() {"gfrmBodyEnergySetup", "btnAdd"},
+                                                   New String() {"gfrmBatchScript", "btnLoadScript"}, New String() {"gfrmBatchScript", "btnHelp"}, New String() {"gfrmBatchScript", "TextBox1"}, New String() {"gfrmAnimation", "TabCtrlAnimImgPatch"}}
                         Dim window As Form = M.Form(pair(0))
+                        Dim part As Control = CType(UiThread.Member(window, pair(1)), Control)
                         Assert.True(window.Visible)
-                        Assert.True(window.ClientRectangle.Contains(CType(UiThread.Member(window, pair(1)), Control).Bounds), pair(0) & "." & pair(1))
+                        Assert.True(window.ClientRectangle.Contains(part.Bounds), pair(0) & "." & pair(1))
+                        ' Not under a docked panel (the batch window's script panel), and a button shows its caption.
+                        Assert.False(window.Controls.Cast(Of Control)().Any(Function(c) c.Dock <> DockStyle.None AndAlso c.Bounds.IntersectsWith(part.Bounds)), pair(0) & "." & pair(1) & " covered")
+                        If TypeOf part Is Button Then
+                            Using shot As New Bitmap(part.Width, part.Height)
+                                part.DrawToBitmap(shot, New Rectangle(Point.Empty, part.Size))
+                                Assert.True(Enumerable.Range(4, part.Width - 8).Any(Function(x) Enumerable.Range(4, part.Height - 8).Any(Function(y) shot.GetPixel(x, y).ToArgb() <> shot.GetPixel(4, 4).ToArgb())), pair(0) & "." & pair(1) & " caption")
+                            End Using
+                        End If
                     Next
                 Finally
-                    M.Form("gfrmConvRunSetup").Hide()
-                    M.Form("gfrmBodyEnergySetup").Hide()
+                    For Each name As String In {"gfrmConvRunSetup", "gfrmBodyEnergySetup", "gfrmBatchScript", "gfrmAnimation"}
+                        M.Form(name).Hide()
+                    Next
                     M.SetG("gIsolatedConvergenceRun", False)
                 End Try
             End Sub)
