@@ -186,6 +186,7 @@ Public Class PluginTests
                     New String() {"3", "0.6665", "0", "vane", "minimum(abs(x^2 + y^2/0.6665^2 - 1), minimum(abs(abs(y) - 0.0395), minimum(abs(x - 0.6335), abs(x + 0.6005))))"},
                     New String() {"0", "1", "1", "", "x^2 + y^2 + z^2 - 1"},
                     New String() {"3", "0.6665", "0", "tube", "x^2 + y^2/0.6665^2 - 1", "rbClosedSurfCL"},
+                    New String() {"3", "0.6665", "0", "tube", "x^2 + y^2/0.6665^2 - 1", "rbClosedSurfCL", "0.3"},
                     New String() {"3", "0.6665", "0", "tube", "x^2 + y^2/0.6665^2 - 1", "rbTorusInterface"}}
                 Dim tb As Func(Of String, TextBox) = Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)
                 For Each c As String() In cases
@@ -197,18 +198,19 @@ Public Class PluginTests
                     CType(win.Controls.Find("rbUpperEllipse", True).Single(), RadioButton).Checked = True
                     CType(win.Controls.Find("rbLowerEllipse", True).Single(), RadioButton).Checked = True
                     tb("tbCATankWall").Text = "60"
-                    tb("tbFillRatio").Text = If(c.Length > 5, "0.9", "0.3")
+                    tb("tbFillRatio").Text = If(c.Length > 6, c(6), If(c.Length > 5, "0.9", "0.3"))
                     tb("tbCAVane").Text = "45"
                     CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = (c(3) = "vane")
                     CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = (c(3) = "tube")
                     Counts(Sub() Click(win, "btnPrevew"))
                     If c(3) <> "" Then Counts(Sub() Click(win, "btnPivVanePrev"))
-                    ' (The closed and torus surfaces hold the gas, body 1, of (1 - fill ratio) of the tank, a bubble at fill ratio 0.9.)
+                    ' (The closed and torus surfaces hold the gas, body 1, of (1 - fill ratio) of the tank, a bubble at fill ratio 0.9,
+                    ' the closed one also a large cap at 0.3.)
                     CType(win.Controls.Find(If(c.Length > 5, c(5), "rbCLInterface"), True).Single(), RadioButton).Checked = True
                     Counts(Sub() Click(win, "btnFreeSurfPrev"))
                     Counts(Sub() Click(win, "btnInitialize"))
                     Counts(Sub() UiThread.Module1.GetMethod("ConvergenceRun").Invoke(Nothing, Nothing))
-                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, " & If(c.Length > 5, "0.1", "0.3") & "*vol_total, " &
+                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, " & If(c.Length > 5, "(1 - " & tb("tbFillRatio").Text & ")", "0.3") & "*vol_total, " &
                         "sum(edge where valence == 1 and not fixed, 1), max(vertex vv where not fixed and sum(vv.edge ee where ee.valence == 1, 1) > 0, abs(" & c(4) & ")), T_cyl_tank_wall", M.G("gSEProcess")}))
                     Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_cl ") + 7).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
                     ' (The run ends with a mesh grooming, which moves the volume off its target a little.)
