@@ -473,7 +473,7 @@ Public Class frmConvRunSetup
         End If
     End Sub
 
-    Private Sub cbDMP_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbDMP_CheckedChanged(sender As Object, e As EventArgs) Handles cbDMP.CheckedChanged
         If cbDMP.Checked Then
             tbDMPFreq.Visible = True
             labDMPFreq.Visible = True
@@ -487,7 +487,7 @@ Public Class frmConvRunSetup
 
     End Sub
 
-    Private Sub rdVertNumber_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rdVertNumber_CheckedChanged(sender As Object, e As EventArgs) Handles rbVertNumber.CheckedChanged
         If rbVertNumber.Checked Then
             If gRoughMeshSettingIdx Then tbVertNumberC.Visible = True
             tbVertNumberF.Visible = True
@@ -500,7 +500,7 @@ Public Class frmConvRunSetup
         Call tbVertNumber_TextChanged(sender, e)
     End Sub
 
-    Private Sub rbMaxEdgeLen_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rbMaxEdgeLen_CheckedChanged(sender As Object, e As EventArgs) Handles rbMaxEdgeLen.CheckedChanged
         If rbMaxEdgeLen.Checked Then
             If gRoughMeshSettingIdx Then tbMaxEdgeLenC.Visible = True
             tbMaxEdgeLenF.Visible = True

@@ -9,7 +9,6 @@ Partial Public Class frmOutput
         ' load output text
         Try
             txtOutput.Clear()
-            txtOutput.Text = gOutputContent
 
             txtUserInput.Clear()
 

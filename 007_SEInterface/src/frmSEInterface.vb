@@ -257,8 +257,13 @@ Public Class frmSEInterface
         ' Under Mono a dialog (ShowDialog) disables every other window, hidden ones too, and one that ends by
         ' hiding itself leaves them so, the dialog that opened it too: hidden windows answer again (a disabled
         ' one cannot be shown as a dialog), and so does the last dialog still shown when none does (with no
-        ' dialog, every window).
+        ' dialog, every window). A message (show_message) stands on top of the dialogs: one open as a dialog's
+        ' loop begins, one from the dialog's Load too (whose Enabled still reads True), is disabled with the
+        ' rest, so the first tick after a dialog opens or closes turns it off and on.
         Dim dialogs As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Visible AndAlso w.Modal).ToArray()
+        Static dialogsSeen As Integer
+        If dialogs.Length <> dialogsSeen AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Enabled = False : gfrmMessageBox.Enabled = True
+        dialogsSeen = dialogs.Length
         For Each w As Form In Application.OpenForms
             If Not w.Visible OrElse If(dialogs.Length = 0, Not Enabled, w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
         Next
@@ -621,7 +626,10 @@ Public Class frmSEInterface
     End Sub
 
     Private Sub mnuOutput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOutput.Click
+        ' Filled once shown and sized: Mono wraps a hidden box's text again as it shows, and at the designer's
+        ' width (18 px before Load sizes the window) wrapping 200,000 characters takes minutes.
         gOutForm.Show()
+        gOutForm.txtOutput.Text = gOutputContent
     End Sub
 
     Private Sub mnuShowGraphingVariablesWindow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuShowGraphingVariablesWindow.Click

@@ -300,6 +300,16 @@ Public Class SweepJobsTests
                     press("btnAdvSettings")
                     Assert.True(adv.Visible)
                     adv.Hide()
+                    ' Vertex Number shows its box and Get button, and Run sends the number the box shows.
+                    CType(UiThread.Member(conv, "rbVertNumber"), RadioButton).Checked = True
+                    Assert.True(box("tbVertNumberF").Visible AndAlso CType(UiThread.Member(conv, "btnGetVertexNumber"), Button).Visible)
+                    box("tbVertNumberF").Text = "40"
+                    press("btnRun")
+                    UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cr22 %g %g\n"", resolution_idx, vertex_number", MainWindowTests.G("gSEProcess")})
+                    MainWindowTests.Sync(f)
+                    Assert.Contains("cr22 1 40", MainWindowTests.Output(f))
+                    MainWindowTests.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                    CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
                     ' Run with edge length 0.35 and tolerance 1E-5: the engine converges with them.
                     box("tbMaxEdgeLenF").Text = "0.35"
                     box("tbCompTolF").Text = "-5"

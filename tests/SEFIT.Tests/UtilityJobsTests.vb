@@ -73,6 +73,50 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
+    Public Sub MessageShownAsTheSweepDialogOpensAnswersItsCloseButton()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = ModuleTests.Started()
+                Dim fe As String = Path.Combine(Folder("msg"), "msgcube.fe")
+                File.WriteAllText(fe, M.CubeFe)
+                M.OpenFromFileList(f, fe)
+                M.WaitOutput(f, "loadFEDMPComplete")
+                ' Saved settings of a longer parameter list: the dialog's reader shows its error as the dialog opens.
+                File.WriteAllLines(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "communication", "history", "msgcube.txt"),
+                                   {"0"}.Concat(Enumerable.Repeat("", 45)).Concat({"0", "7"}))
+                Dim sweep As Form = M.Form("gfrmParIncRun")
+                Dim state As String = ""
+                WhileModal(Sub()
+                               ' Mono's own check before it passes a click on the window or its close button.
+                               Dim box As Form = M.Form("gfrmMessageBox")
+                               state = box.Visible & " " & GetType(Form).Assembly.GetType("System.Windows.Forms.XplatUI").GetMethod("IsEnabled", BindingFlags.Static Or BindingFlags.NonPublic).Invoke(Nothing, New Object() {box.Handle}).ToString
+                               box.Close()
+                               M.Invoke(sweep, "btnCancel_Click", Nothing, EventArgs.Empty)
+                           End Sub,
+                           Sub() M.Invoke(f, "mnuParIncRun_Click", Nothing, EventArgs.Empty))
+                Assert.Equal("True True", state)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OutputWindowOpensAtOnceWithTheWholeOutput()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = ModuleTests.Started()
+                ' The output of a long session, at its 200,000-character cap.
+                M.SetG("gOutputContent", String.Concat(Enumerable.Repeat("Enter command: g 10" & vbCrLf & "  9. area:  5.99903145963373 energy:  5.99903145963373" & vbCrLf, 2600)).Substring(0, 200000))
+                Dim clock As Stopwatch = Stopwatch.StartNew()
+                M.Invoke(f, "mnuOutput_Click", Nothing, EventArgs.Empty)
+                UiThread.Pump(100)
+                Dim output As Form = M.Form("gOutForm")
+                Assert.InRange(clock.ElapsedMilliseconds, 0, 5000)
+                Assert.True(output.Visible)
+                Assert.Equal(200000, CType(UiThread.Member(output, "txtOutput"), TextBox).Text.Length)
+                output.Close()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job8_EnergyTabPlotsTheIterationsAndResets()
         UiThread.Run(
             Sub()
