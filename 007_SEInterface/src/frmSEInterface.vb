@@ -265,7 +265,7 @@ Public Class frmSEInterface
         If dialogs.Length <> dialogsSeen AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Enabled = False : gfrmMessageBox.Enabled = True
         dialogsSeen = dialogs.Length
         For Each w As Form In Application.OpenForms
-            If Not w.Visible OrElse If(dialogs.Length = 0, Not Enabled, w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
+            If Not w.Visible OrElse dialogs.Length = 0 OrElse (w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
         Next
         ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
         ' with the fonts; ControlBox off takes the caption from the client): it grows to hold those that begin in
