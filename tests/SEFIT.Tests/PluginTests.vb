@@ -211,13 +211,27 @@ Public Class PluginTests
                     Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, " & If(c.Length > 5, "0.1", "0.3") & "*vol_total, " &
                         "sum(edge where valence == 1 and not fixed, 1), max(vertex vv where not fixed and sum(vv.edge ee where ee.valence == 1, 1) > 0, abs(" & c(4) & ")), T_cyl_tank_wall", M.G("gSEProcess")}))
                     Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_cl ") + 7).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
-                    ' (The run ends with a mesh grooming, which moves the volume off its target a little.)
                     Assert.Equal(v(2), v(1), 6)
-                    Assert.InRange(v(0), 0.995 * v(1), 1.005 * v(1))
+                    Assert.InRange(v(0), 0.999999 * v(1), 1.000001 * v(1))
                     Assert.True(v(3) > 0, String.Join(" ", c))
                     Assert.InRange(v(4), 0, 0.000001)
                     Assert.Equal(0.5, v(5), 6)
                 Next
+                ' The Parameters window's fill 0.4 -> 0.6 on the contact-line surface: body 1, the liquid, holds 0.6 of the tank.
+                tb("tbFillRatio").Text = "0.4"
+                CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = False
+                Counts(Sub() Click(win, "btnPrevew"))
+                CType(win.Controls.Find("rbCLInterface", True).Single(), RadioButton).Checked = True
+                Counts(Sub() Click(win, "btnFreeSurfPrev"))
+                Counts(Sub() Click(win, "btnInitialize"))
+                ModuleTests.Started().tsbParList_Click(Nothing, EventArgs.Empty)
+                Dim parameters As Form = M.Form("gfrmParameters")
+                CType(UiThread.Member(parameters, "txtName"), TextBox).Text = "fill_fraction"
+                CType(UiThread.Member(parameters, "txtValue"), TextBox).Text = "0.6"
+                Counts(Sub() M.Invoke(parameters, "btnParUpdate_Click", Nothing, EventArgs.Empty))
+                parameters.Hide()
+                Dim fill As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_fill %.9g\n"", body[1].volume/vol_total", M.G("gSEProcess")}))
+                Assert.InRange(Double.Parse(fill.Substring(fill.IndexOf(vbLf & "vc_fill ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture), 0.599999, 0.600001)
                 ' The window's own values again for the other tests.
                 tb("tbLength").Text = "3"
                 tb("tbRad_b").Text = "0.6665"
