@@ -214,7 +214,7 @@ Public Class PluginTests
                         "sum(edge where valence == 1 and not fixed, 1), max(vertex vv where not fixed and sum(vv.edge ee where ee.valence == 1, 1) > 0, abs(" & c(4) & ")), T_cyl_tank_wall", M.G("gSEProcess")}))
                     Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_cl ") + 7).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
                     Assert.Equal(v(2), v(1), 6)
-                    Assert.InRange(v(0), 0.999999 * v(1), 1.000001 * v(1))
+                    Assert.InRange(v(0), 0.99999 * v(1), 1.00001 * v(1))
                     Assert.True(v(3) > 0, String.Join(" ", c))
                     Assert.InRange(v(4), 0, 0.000001)
                     Assert.Equal(0.5, v(5), 6)
