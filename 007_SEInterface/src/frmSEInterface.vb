@@ -257,19 +257,33 @@ Public Class frmSEInterface
         ' Under Mono a dialog (ShowDialog) disables every other window, hidden ones too, and one that ends by
         ' hiding itself leaves them so, the dialog that opened it too: hidden windows answer again (a disabled
         ' one cannot be shown as a dialog), and so does the last dialog still shown when none does (with no
-        ' dialog, every window).
+        ' dialog, every window). A message (show_message) stands on top of the dialogs: one open as a dialog's
+        ' loop begins, one from the dialog's Load too (whose Enabled still reads True), is disabled with the
+        ' rest, so the first tick after a dialog opens or closes turns it off and on.
         Dim dialogs As Form() = Application.OpenForms.Cast(Of Form)().Where(Function(w) w.Visible AndAlso w.Modal).ToArray()
+        Static dialogsSeen As Integer
+        If dialogs.Length <> dialogsSeen AndAlso gfrmMessageBox.Visible Then gfrmMessageBox.Enabled = False : gfrmMessageBox.Enabled = True
+        dialogsSeen = dialogs.Length
         For Each w As Form In Application.OpenForms
-            If Not w.Visible OrElse If(dialogs.Length = 0, Not Enabled, w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
+            If Not w.Visible OrElse dialogs.Length = 0 OrElse (w Is dialogs.Last() AndAlso Not dialogs.Any(Function(d) d.Enabled)) Then w.Enabled = True
         Next
         ' Under Mono a window can open smaller than its controls (a size set in pixels while the controls scale
         ' with the fonts; ControlBox off takes the caption from the client): it grows to hold those that begin in
-        ' view, on the screen (those laid wholly outside the designer's size are out of view by design).
+        ' view beside the panels docked at its right and bottom, on the screen (those laid wholly outside the
+        ' designer's size are out of view by design), past a MaximumSize in pixels, which would clamp it back.
+        ' A button less than 8 px taller than its caption shows none (a form font that scales heights down):
+        ' it grows to hold it.
         For Each w As Form In Application.OpenForms
+            For Each b As Button In w.Controls.OfType(Of Button)().Where(Function(c) w.Visible AndAlso c.Text <> "" AndAlso c.Height < TextRenderer.MeasureText(c.Text, c.Font).Height + 8)
+                b.Height = TextRenderer.MeasureText(b.Text, b.Font).Height + 8
+            Next
             Dim parts As Control() = w.Controls.Cast(Of Control)().Where(Function(c) c.Visible AndAlso c.Left < w.ClientSize.Width AndAlso c.Top < w.ClientSize.Height).ToArray()
-            If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso parts.Length > 0 Then
-                Dim need As New Size(parts.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left), parts.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top))
+            Dim free As Control() = parts.Where(Function(c) c.Dock = DockStyle.None).ToArray()
+            If w.Visible AndAlso w.TopLevel AndAlso Not w.AutoScroll AndAlso free.Length > 0 Then
+                Dim need As New Size(free.Max(Function(c) c.Right) + parts.Min(Function(c) c.Left) + parts.Where(Function(c) c.Dock = DockStyle.Right).Sum(Function(c) c.Width),
+                                     free.Max(Function(c) c.Bottom) + parts.Min(Function(c) c.Top) + parts.Where(Function(c) c.Dock = DockStyle.Bottom).Sum(Function(c) c.Height))
                 If need.Width > w.ClientSize.Width OrElse need.Height > w.ClientSize.Height Then
+                    w.MaximumSize = Size.Empty
                     w.ClientSize = New Size(Math.Max(need.Width, w.ClientSize.Width), Math.Max(need.Height, w.ClientSize.Height))
                     Dim area As Rectangle = Screen.FromControl(w).WorkingArea
                     w.Location = New Point(Math.Max(area.Left, Math.Min(w.Left, area.Right - w.Width)), Math.Max(area.Top, Math.Min(w.Top, area.Bottom - w.Height)))
@@ -621,7 +635,10 @@ Public Class frmSEInterface
     End Sub
 
     Private Sub mnuOutput_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuOutput.Click
+        ' Filled once shown and sized: Mono wraps a hidden box's text again as it shows, and at the designer's
+        ' width (18 px before Load sizes the window) wrapping 200,000 characters takes minutes.
         gOutForm.Show()
+        gOutForm.txtOutput.Text = gOutputContent
     End Sub
 
     Private Sub mnuShowGraphingVariablesWindow_Click(ByVal sender As Object, ByVal e As EventArgs) Handles mnuShowGraphingVariablesWindow.Click
