@@ -108,8 +108,9 @@ Public Class PluginTests
 
     ''' <summary>
     ''' The contact-line free surface of the spherical tank, without and with the central tube: after
-    ''' Initialize the gas holds (1 - fill ratio) of the tank and the interface's edge lies on the wall;
-    ''' with the tube, the gravity energy at the start holds the wall's share.
+    ''' Initialize with gravity along -z the gas holds (1 - fill ratio) of the tank above the liquid and
+    ''' the interface's edge lies on the wall; with the tube, the gravity energy at the start holds the
+    ''' wall's share.
     ''' </summary>
     <Fact>
     Public Sub Job17_ClosedXTankContactLineSurfaceMeetsTheWallAtItsVolume()
@@ -120,7 +121,7 @@ Public Class PluginTests
                 Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_Closed_Tank.txt"
                 Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
                 Try
-                    Dim boxes As String() = {"tbRadius", "1", "tbLength", "0", "tbSemiMajorUp", "1", "tbSemiMajorLow", "1", "tbFillRatio", "0.3", "tbFSCent", "60"}
+                    Dim boxes As String() = {"tbRadius", "1", "tbLength", "0", "tbSemiMajorUp", "1", "tbSemiMajorLow", "1", "tbFillRatio", "0.3", "tbFSCent", "60", "tbBond", "2", "tbGphi", "90"}
                     For i As Integer = 0 To boxes.Length - 1 Step 2
                         win.Controls.Find(boxes(i), True).Single().Text = boxes(i + 1)
                     Next
@@ -144,13 +145,15 @@ Public Class PluginTests
                             Assert.InRange(Double.Parse(w(0)), Double.Parse(w(1)) - 0.002, Double.Parse(w(1)) + 0.002)
                         End If
                         Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
-                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0"), M.G("gSEProcess")}))
+                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d %f\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0") & ", zmc.value/body[1].volume", M.G("gSEProcess")}))
                         Assert.Contains(vbLf & "cl_check ", text)
                         Dim v As String() = text.Substring(text.IndexOf(vbLf & "cl_check ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c)
                         Assert.InRange(Double.Parse(v(0)), Double.Parse(v(1)) - 0.001, Double.Parse(v(1)) + 0.001)
                         Assert.True(Integer.Parse(v(2)) >= 16, text)
                         Assert.True(Double.Parse(v(3)) < 0.000001, text)
                         Assert.Equal(tube, Integer.Parse(v(4)) >= 32)
+                        ' Gravity along -z (bond 2, phi 90) has brought the liquid down and the gas up.
+                        Assert.True(Double.Parse(v(5)) > 0.15, text)
                     Next
                 Finally
                     win.Hide()
