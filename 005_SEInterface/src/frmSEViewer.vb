@@ -143,12 +143,14 @@ Public Class frmSEViewer
                 Me.txtBoxPath.Text = temp.Substring(0, temp.LastIndexOf(IO.Path.DirectorySeparatorChar))
                 gExtName = temp.Remove(0, temp.LastIndexOf(".") + 1)
                 ' Only a lower-case ".dmp" ending counts as a dump; any other ending ticks the fe
-                ' box. Either change runs feCheck_CheckedChanged, which refreshes the list.
+                ' box. The list is refreshed (also when the box was ticked already) and the file selected.
                 If temp.Substring(temp.Length - 4) = ".dmp" Then
                     Me.dmpCheck.Checked = True
                 Else
                     Me.feCheck.Checked = True
                 End If
+                feCheck_CheckedChanged(Nothing, EventArgs.Empty)
+                Me.fList.SelectedIndex = Me.fList.Items.IndexOf(temp)
                 temp = temp.Replace("\", "/")
                 Me.Text = "Surface Evolver Viewer" & " [" & temp & "]"
                 temp = "load " & Chr(34) & temp & Chr(34)

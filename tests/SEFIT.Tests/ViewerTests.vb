@@ -104,22 +104,23 @@ Public Class ViewerTests
             Sub()
                 Dim viewer As Assembly = Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SEViewer.exe"))
                 Dim module1 As Type = viewer.GetType("SE_Interface.Module1")
-                ' A fresh start: no browse has set the file type; the viewer's own command line holds a full path.
+                ' A fresh start: no browse has set the file type; the viewer's own command line holds two full paths.
                 Dim extName As Object = module1.GetField("gExtName").GetValue(Nothing)
                 module1.GetField("gExtName").SetValue(Nothing, Nothing)
                 Dim app As Object = viewer.GetType("SE_Interface.My.MyProject").GetProperty("Application", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
                 Dim commandLine As PropertyInfo = GetType(ApplicationServices.ConsoleApplicationBase).GetProperty("InternalCommandLine", BindingFlags.NonPublic Or BindingFlags.Instance)
-                commandLine.SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)({Path.Combine(folder, "a.fe")}))
+                commandLine.SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)({Path.Combine(folder, "a.fe"), Path.Combine(folder, "b.fe")}))
                 Dim form As Form = CType(Activator.CreateInstance(viewer.GetType("SE_Interface.frmSEViewer")), Form)
                 Dim engine As Process = Nothing
                 Try
                     form.Show()
                     engine = CType(module1.GetField("gSEProcess").GetValue(Nothing), Process)
                     Dim outFile As String = Path.Combine(Environment.CurrentDirectory, "communication", "out", CStr(module1.GetField("LayerFile").GetValue(Nothing)))
-                    Dim out As String = WaitForOut(outFile, 0, "load """ & Path.Combine(folder, "a.fe") & """")
+                    Dim deleted As String = Path.Combine(folder, "b.fe")
+                    Dim out As String = WaitForOut(outFile, 0, "load """ & deleted & """")
                     Dim list As ListBox = CType(UiThread.Member(form, "fList"), ListBox)
-                    Click(form, "btnFwd1")
-                    Dim deleted As String = CStr(list.SelectedItem)
+                    ' Delete at once: the list's selected entry is the file loaded last.
+                    Assert.Equal(deleted, CStr(list.SelectedItem))
                     Assert.Single(FITeditorTests.Answering(DialogResult.OK, Sub() Click(form, "btnDelete1")))
                     Assert.False(IO.File.Exists(deleted))
                     Assert.Equal(1, list.Items.Count)
