@@ -86,14 +86,17 @@ Namespace FastColoredTextBoxNS
 
         ''' <summary>
         ''' The selected text's true length: Mono's RichTextBox counts each selected line break twice, and
-        ''' its setter can drop the selection when the old one ends on the new end's line, so it starts from none.
+        ''' its setter can drop the selection when the old one ends on the new end's line, so it starts from none,
+        ''' and it counts from the anchor, the end of a selection made upwards, so the start is set with it.
         ''' </summary>
         Public Overrides Property SelectionLength As Integer
             Get
                 Return MyBase.SelectedText.Length
             End Get
             Set(value As Integer)
+                Dim start As Integer = SelectionStart
                 MyBase.SelectionLength = 0
+                MyBase.SelectionStart = start
                 MyBase.SelectionLength = value
             End Set
         End Property

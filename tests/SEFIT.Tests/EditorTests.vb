@@ -150,6 +150,13 @@ Public Class EditorTests
                 Assert.Equal("print 1" & vbLf & "//r" & vbLf & "//g 15" & vbLf & "print 2" & vbLf & "q" & vbLf, tb.Text)
                 Click(Editor, "tsbUncommentSelection")
                 Assert.Equal(text, tb.Text)
+                ' The same lines selected upwards, by a drag from the middle of line 3 to the start of line 2.
+                UiThread.Drag(tb, 12, 8)
+                Click(Editor, "tsbCommentSelection")
+                Assert.Equal("print 1" & vbLf & "//r" & vbLf & "//g 15" & vbLf & "print 2" & vbLf & "q" & vbLf, tb.Text)
+                UiThread.Drag(tb, 14, 8)
+                Click(Editor, "tsbUncommentSelection")
+                Assert.Equal(text, tb.Text)
                 tb.Select(8, 7)
                 Click(Editor, "tsbIndentAdd")
                 Assert.Equal("print 1" & vbLf & "    r" & vbLf & "    g 15" & vbLf & "print 2" & vbLf & "q" & vbLf, tb.Text)
@@ -228,6 +235,18 @@ Friend Module UiThread
             Application.DoEvents()
             Thread.Sleep(10)
         End While
+    End Sub
+
+    ''' <summary>Drags the mouse in a box from one character to another, as a user selects text.</summary>
+    Public Sub Drag(box As TextBoxBase, fromChar As Integer, toChar As Integer)
+        ' A press soon after the last one is a double click to Mono's text box.
+        Pump(SystemInformation.DoubleClickTime)
+        Dim wndProc As MethodInfo = GetType(Control).GetMethod("WndProc", BindingFlags.Instance Or BindingFlags.NonPublic)
+        For Each m In {(&H201, 1, fromChar), (&H200, 1, toChar), (&H202, 0, toChar)}
+            Dim p As Point = box.GetPositionFromCharIndex(m.Item3)
+            wndProc.Invoke(box, New Object() {Message.Create(box.Handle, m.Item1, New IntPtr(m.Item2), New IntPtr((p.Y + 3) << 16 Or (p.X + 1)))})
+        Next
+        Pump(100)
     End Sub
 
     ''' <summary>A form's control or menu item (Friend in the program) by its name.</summary>
