@@ -307,7 +307,14 @@ Partial Public Class frmEditor
     End Sub
 
     Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
-        RichTextEdits(TabControl2.SelectedIndex).Undo()
+        ' Right after Com / unCom the text before it comes back, highlighted as when loaded (Mono's
+        ' own undo damages that change).
+        If RichTextEdits(TabControl2.SelectedIndex).Text.Equals(textAfterComment) Then
+            RichTextEdits(TabControl2.SelectedIndex).Text = textBeforeComment
+            HighlightDocument(textBeforeComment.Split(Chr(10)), TabControl2.SelectedIndex)
+        Else
+            RichTextEdits(TabControl2.SelectedIndex).Undo()
+        End If
     End Sub
 
     Private Sub RedoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RedoToolStripMenuItem.Click
@@ -339,12 +346,16 @@ Partial Public Class frmEditor
 
 #Region "commenting"
 
+    ''' <summary>The text before and after the last Com or unCom, for Undo.</summary>
+    Private textBeforeComment, textAfterComment As String
+
     Private Sub CommentSelection()
         ' A caret at the very end, including in an empty box, has no line after it to comment.
         If RichTextEdits(TabControl2.SelectedIndex).SelectionStart = RichTextEdits(TabControl2.SelectedIndex).Text.Length Then
             Exit Sub
         End If
         Dim SStart, SEnd, origSLength, i As Integer
+        textBeforeComment = RichTextEdits(TabControl2.SelectedIndex).Text
         SStart = RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length
         ' The start is pulled back to the first character of its own line while the end stays
@@ -369,9 +380,10 @@ Partial Public Class frmEditor
                 SEnd = SEnd + 1
             End While
         End If
-        ' The old selection is dropped first; Mono sets a new one over it wrongly.
+        ' The old selection is dropped first; Mono sets a new one over it wrongly. Select sets both
+        ' ends: Mono counts a length alone from the anchor, the end of a selection made upwards.
         RichTextEdits(TabControl2.SelectedIndex).DeselectAll()
-        RichTextEdits(TabControl2.SelectedIndex).SelectionLength = SEnd - RichTextEdits(TabControl2.SelectedIndex).SelectionStart
+        RichTextEdits(TabControl2.SelectedIndex).Select(firstlineloc, SEnd - firstlineloc)
         Dim myString As String = RichTextEdits(TabControl2.SelectedIndex).SelectedText
         Dim words() As String = myString.Split(Chr(10))
         Dim newString As String = ""
@@ -390,6 +402,7 @@ Partial Public Class frmEditor
         ' The rewritten block is reselected so a following uncomment covers the same lines.
         RichTextEdits(TabControl2.SelectedIndex).SelectionStart = firstlineloc
         RichTextEdits(TabControl2.SelectedIndex).SelectionLength = newString.Length
+        textAfterComment = RichTextEdits(TabControl2.SelectedIndex).Text
     End Sub
 
     Private Sub tsmnuComment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmnuComment.Click
@@ -401,6 +414,7 @@ Partial Public Class frmEditor
             Exit Sub
         End If
         Dim SStart, SEnd, origSLength, i As Integer
+        textBeforeComment = RichTextEdits(TabControl2.SelectedIndex).Text
         SStart = RichTextEdits(TabControl2.SelectedIndex).SelectionStart
         origSLength = RichTextEdits(TabControl2.SelectedIndex).SelectedText.Length
         Dim firstlineloc As Integer = RichTextEdits(TabControl2.SelectedIndex).GetFirstCharIndexFromLine(RichTextEdits(TabControl2.SelectedIndex).GetLineFromCharIndex(SStart))
@@ -416,7 +430,7 @@ Partial Public Class frmEditor
             End While
         End If
         RichTextEdits(TabControl2.SelectedIndex).DeselectAll()
-        RichTextEdits(TabControl2.SelectedIndex).SelectionLength = SEnd - RichTextEdits(TabControl2.SelectedIndex).SelectionStart
+        RichTextEdits(TabControl2.SelectedIndex).Select(firstlineloc, SEnd - firstlineloc)
         Dim myString As String = RichTextEdits(TabControl2.SelectedIndex).SelectedText
         Dim words() As String = myString.Split(Chr(10))
         Dim newString As String = ""
@@ -437,6 +451,7 @@ Partial Public Class frmEditor
         RichTextEdits(TabControl2.SelectedIndex).SelectedText = newString
         RichTextEdits(TabControl2.SelectedIndex).SelectionStart = firstlineloc
         RichTextEdits(TabControl2.SelectedIndex).SelectionLength = newString.Length
+        textAfterComment = RichTextEdits(TabControl2.SelectedIndex).Text
     End Sub
 
     Private Sub tsmnuUncomment_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tsmnuUncomment.Click

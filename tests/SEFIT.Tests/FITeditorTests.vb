@@ -202,14 +202,29 @@ Public Class FITeditorTests
                 Dim ed As frmEditor = OpenEditor()
                 Try
                     Dim text As String = "line1" & vbLf & "line2" & vbLf & "line3" & vbLf & "line4" & vbLf & "line5" & vbLf & "line6"
-                    ed.file_Load(MakeFile("lines.txt", text))
+                    Dim commented As String = text.Replace("line3", "//line3").Replace("line4", "//line4").Replace("line5", "//line5")
+                    Dim file As String = MakeFile("lines.txt", text)
+                    ed.file_Load(file)
                     Dim box As RichTextBox = ed.RichTextEdits(1)
                     ' Lines 3-5 as Shift+Down selects them, up to the start of line 6.
                     box.Select(text.IndexOf("line3"), text.IndexOf("line6") - text.IndexOf("line3"))
                     Click(ed, "tsbCommentSelection")
-                    Assert.Equal(text.Replace("line3", "//line3").Replace("line4", "//line4").Replace("line5", "//line5"), box.Text)
+                    Assert.Equal(commented, box.Text)
                     Click(ed, "tsbUncommentSelection")
                     Assert.Equal(text, box.Text)
+                    ' Undo right after unCom or Com gives back the text before it (as saved).
+                    Click(ed, "UndoToolStripMenuItem")
+                    Assert.Equal(commented, box.Text)
+                    ' Lines 3-5 selected upwards, by a drag from the middle of line 5 to the start of line 3.
+                    UiThread.Drag(box, commented.IndexOf("ne5"), commented.IndexOf("//line3"))
+                    Click(ed, "tsbUncommentSelection")
+                    Assert.Equal(text, box.Text)
+                    UiThread.Drag(box, text.IndexOf("ne5"), text.IndexOf("line3"))
+                    Click(ed, "tsbCommentSelection")
+                    Assert.Equal(commented, box.Text)
+                    Click(ed, "UndoToolStripMenuItem")
+                    Click(ed, "SaveToolStripMenuItem")
+                    Assert.Equal(text, IO.File.ReadAllText(file))
                     ' Select All with the caret at the end, as after typing a new line there.
                     box.Select(text.Length, 0)
                     box.SelectedText = vbLf
