@@ -144,16 +144,21 @@ Public Class PluginTests
                             Dim w As String() = g.Substring(g.IndexOf(vbLf & "cl_grav ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c)
                             Assert.InRange(Double.Parse(w(0)), Double.Parse(w(1)) - 0.002, Double.Parse(w(1)) + 0.002)
                         End If
+                        ' With the tube, gravity along -x (phi 0) turns the interface upright across the tube's ends.
+                        If tube Then win.Controls.Find("tbGphi", True).Single().Text = "0"
                         Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
-                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d %f\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0") & ", zmc.value/body[1].volume", M.G("gSEProcess")}))
+                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cl_check %f %f %d %f %d %f %g\n"", body[1].volume, (1 - 0.3)*4/3*pi, count(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, id), max(vertex where on_constraint cl_wall_x or on_constraint cl_wall_s, abs(x^2 + y^2 + z^2 - 1)), " & If(tube, "count(vertex where on_constraint cl_tube, id)", "0") & ", " & If(tube, "xmc", "zmc") & ".value/body[1].volume, " &
+                            If(tube, "max(vertex where on_constraint cl_tube, maximum(ct_z_loc - z, z - ct_z_loc - ct_len))", "0"), M.G("gSEProcess")}))
                         Assert.Contains(vbLf & "cl_check ", text)
                         Dim v As String() = text.Substring(text.IndexOf(vbLf & "cl_check ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c)
                         Assert.InRange(Double.Parse(v(0)), Double.Parse(v(1)) - 0.001, Double.Parse(v(1)) + 0.001)
                         Assert.True(Integer.Parse(v(2)) >= 16, text)
                         Assert.True(Double.Parse(v(3)) < 0.000001, text)
                         Assert.Equal(tube, Integer.Parse(v(4)) >= 32)
-                        ' Gravity along -z (bond 2, phi 90) has brought the liquid down and the gas up.
+                        ' Gravity along -z (bond 2, phi 90; with the tube along -x, phi 0) has brought the liquid down and the gas up.
                         Assert.True(Double.Parse(v(5)) > 0.15, text)
+                        ' The tube's contact lines stay between its ends.
+                        Assert.True(Double.Parse(v(6), Globalization.CultureInfo.InvariantCulture) < 0.000001, text)
                     Next
                 Finally
                     win.Hide()
@@ -195,6 +200,7 @@ Public Class PluginTests
                     New String() {"3", "0.6665", "0", "", "x^2 + y^2/0.6665^2 - 1"},
                     New String() {"3", "0.6665", "0", "tube", "minimum(abs(x^2 + y^2/0.6665^2 - 1), abs(x^2 + y^2 - 0.01))"},
                     New String() {"3", "0.6665", "0", "vane", "minimum(abs(x^2 + y^2/0.6665^2 - 1), minimum(abs(abs(y) - 0.0395), minimum(abs(x - 0.6335), abs(x + 0.6005))))"},
+                    New String() {"3", "0.6665", "0", "vane tube", "minimum(abs(x^2 + y^2/0.6665^2 - 1), minimum(abs(x^2 + y^2 - 0.01), minimum(abs(abs(y) - 0.0395), minimum(abs(x - 0.6335), abs(x + 0.6005)))))"},
                     New String() {"0", "1", "1", "", "x^2 + y^2 + z^2 - 1"},
                     New String() {"3", "0.6665", "0", "tube", "x^2 + y^2/0.6665^2 - 1", "rbClosedSurfCL"},
                     New String() {"3", "0.6665", "0", "tube", "x^2 + y^2/0.6665^2 - 1", "rbClosedSurfCL", "0.3"},
@@ -210,9 +216,10 @@ Public Class PluginTests
                     CType(win.Controls.Find("rbLowerEllipse", True).Single(), RadioButton).Checked = True
                     tb("tbCATankWall").Text = "60"
                     tb("tbFillRatio").Text = If(c.Length > 6, c(6), If(c.Length > 5, "0.9", "0.3"))
+                    If c(3) = "vane tube" Then tb("tbFillRatio").Text = "0.4"
                     tb("tbCAVane").Text = "45"
-                    CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = (c(3) = "vane")
-                    CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = (c(3) = "tube")
+                    CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = c(3).StartsWith("vane")
+                    CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = c(3).EndsWith("tube")
                     Counts(Sub() Click(win, "btnPrevew"))
                     If c(3) <> "" Then Counts(Sub() Click(win, "btnPivVanePrev"))
                     ' (The closed and torus surfaces hold the gas, body 1, of (1 - fill ratio) of the tank, a bubble at fill ratio 0.9,
@@ -220,8 +227,9 @@ Public Class PluginTests
                     CType(win.Controls.Find(If(c.Length > 5, c(5), "rbCLInterface"), True).Single(), RadioButton).Checked = True
                     Counts(Sub() Click(win, "btnFreeSurfPrev"))
                     Counts(Sub() Click(win, "btnInitialize"))
+                    If c(3) = "vane tube" Then Counts(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"g 20", M.G("gSEProcess")}))
                     Counts(Sub() UiThread.Module1.GetMethod("ConvergenceRun").Invoke(Nothing, Nothing))
-                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, " & If(c.Length > 5, "(1 - " & tb("tbFillRatio").Text & ")", "0.3") & "*vol_total, " &
+                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cl %.9g %.9g %.9g %d %.9g %.9g\n"", body[1].volume, body[1].target, " & If(c.Length > 5, "(1 - " & tb("tbFillRatio").Text & ")", tb("tbFillRatio").Text) & "*vol_total, " &
                         "sum(edge where valence == 1 and not fixed, 1), max(vertex vv where not fixed and sum(vv.edge ee where ee.valence == 1, 1) > 0, abs(" & c(4) & ")), T_cyl_tank_wall", M.G("gSEProcess")}))
                     Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_cl ") + 7).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
                     Assert.Equal(v(2), v(1), 6)
@@ -229,6 +237,11 @@ Public Class PluginTests
                     Assert.True(v(3) > 0, String.Join(" ", c))
                     Assert.InRange(v(4), 0, 0.000001)
                     Assert.Equal(0.5, v(5), 6)
+                    ' The vane's surface cut by the inner cylinder (after g 20 and the run): its line on the cylinder stays between the cylinder's ends.
+                    If c(3) = "vane tube" Then
+                        Dim ends As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_ends %g\n"", max(vertex where on_constraint inner_cylinder_cl, abs(z - z_inner_cyl_center) - inner_cyl_length/2)", M.G("gSEProcess")}))
+                        Assert.InRange(Double.Parse(ends.Substring(ends.IndexOf(vbLf & "vc_ends ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture), -1, 0.000001)
+                    End If
                 Next
                 ' The Parameters window's fill 0.4 -> 0.6 on the contact-line surface: body 1, the liquid, holds 0.6 of the tank.
                 tb("tbFillRatio").Text = "0.4"
