@@ -300,14 +300,15 @@ Public Class SweepJobsTests
                     press("btnAdvSettings")
                     Assert.True(adv.Visible)
                     adv.Hide()
-                    ' Vertex Number shows its box and Get button, and Run sends the number the box shows.
+                    ' Vertex Number shows its box and Get button, and Run sends the number the box shows and
+                    ' refines the cube's 14 free vertices to at least that many (the edge trim keeps them).
                     CType(UiThread.Member(conv, "rbVertNumber"), RadioButton).Checked = True
                     Assert.True(box("tbVertNumberF").Visible AndAlso CType(UiThread.Member(conv, "btnGetVertexNumber"), Button).Visible)
-                    box("tbVertNumberF").Text = "40"
+                    box("tbVertNumberF").Text = "100"
                     press("btnRun")
-                    UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cr22 %g %g\n"", resolution_idx, vertex_number", MainWindowTests.G("gSEProcess")})
+                    UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""cr22 %g %g %d\n"", resolution_idx, vertex_number, count(vertex where not fixed, id) >= 100", MainWindowTests.G("gSEProcess")})
                     MainWindowTests.Sync(f)
-                    Assert.Contains("cr22 1 40", MainWindowTests.Output(f))
+                    Assert.Contains("cr22 1 100 1", MainWindowTests.Output(f))
                     MainWindowTests.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
                     CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
                     ' Run with edge length 0.35 and tolerance 1E-5: the engine converges with them.
