@@ -190,7 +190,8 @@ Public Class PluginTests
     ''' <summary>The contact-line free surface: the liquid's volume is the window's fill fraction of the tank,
     ''' the free surface's edge lies on the wall, which has the window's contact angle (cylindrical
     ''' tank alone, with its inner cylinder and with its vane, and the tank of two domes); the closed
-    ''' and torus interfaces with contact line hold the gas on the wall likewise.</summary>
+    ''' and torus interfaces with contact line hold the gas on the wall likewise, the closed one at angle 0 also
+    ''' through Initialize and a Convergence Run.</summary>
     <Fact>
     Public Sub Job17_ClosedZTankContactLineSurfaceHoldsTheFillOnTheWall()
         UiThread.Run(
@@ -243,6 +244,46 @@ Public Class PluginTests
                         Assert.InRange(Double.Parse(ends.Substring(ends.IndexOf(vbLf & "vc_ends ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture), -1, 0.000001)
                     End If
                 Next
+                ' The closed cap at the window's contact angle 0 (no contact-angle run after Initialize): Initialize ends with the gas at its
+                ' target inside the tank, and a run from the Convergence Run window with its Get values keeps it there with the cap whole.
+                Dim conv As Form = M.Form("gfrmConvRunSetup")
+                Dim box As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(conv, n), TextBox)
+                Dim before As String() = {box("tbMaxEdgeLenF").Text, box("tbCompTolF").Text, CStr(M.G("gResolutionIdxStringF")), CStr(M.G("gMeshResolutionStringF")), CStr(M.G("gErrorStringF"))}
+                tb("tbCATankWall").Text = "0"
+                CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = False
+                For Each capFill As String In {"0.5", "0.3"}
+                    tb("tbFillRatio").Text = capFill
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    Counts(Sub() Click(win, "btnPivVanePrev"))
+                    CType(win.Controls.Find("rbClosedSurfCL", True).Single(), RadioButton).Checked = True
+                    Counts(Sub() Click(win, "btnFreeSurfPrev"))
+                    For Each run As Boolean In {False, True}
+                        If run Then
+                            M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                            CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
+                            CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
+                            CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
+                            Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                        Else
+                            Counts(Sub() Click(win, "btnInitialize"))
+                        End If
+                        Dim capText As String = Engine(Sub()
+                                                           UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"vc_cap_cl := max(vertex where on_constraint cylinder_cl, abs(x^2 + y^2/0.6665^2 - 1))", M.G("gSEProcess")})
+                                                           UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_cap %g %g %g %g %g\n"", body[1].volume/body[1].target - 1, body[1].target/(1 - " & capFill & ")/vol_total - 1, " &
+                                                               "max(vertex where not fixed, maximum(x^2 + y^2/0.6665^2 - 1, abs(z) - 1.5)), vc_cap_cl, min(facet, area)", M.G("gSEProcess")})
+                                                       End Sub)
+                        Dim cap As Double() = capText.Substring(capText.IndexOf(vbLf & "vc_cap ") + 8).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
+                        Assert.InRange(cap(0), -0.000001, 0.000001)
+                        Assert.InRange(cap(1), -0.000001, 0.000001)
+                        Assert.True(cap(2) < 0.000001 AndAlso cap(3) < 0.000001 AndAlso cap(4) > 0, capFill & " " & capText)
+                    Next
+                Next
+                conv.Hide()
+                box("tbMaxEdgeLenF").Text = before(0)
+                box("tbCompTolF").Text = before(1)
+                M.SetG("gResolutionIdxStringF", before(2))
+                M.SetG("gMeshResolutionStringF", before(3))
+                M.SetG("gErrorStringF", before(4))
                 ' The Parameters window's fill 0.4 -> 0.6 on the contact-line surface: body 1, the liquid, holds 0.6 of the tank.
                 tb("tbFillRatio").Text = "0.4"
                 CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = False
