@@ -247,8 +247,7 @@ Public Class PluginTests
                 ' The closed cap at the window's contact angle 0 (no contact-angle run after Initialize): Initialize ends with the gas at its
                 ' target inside the tank, and a run from the Convergence Run window with its Get values keeps it there with the cap whole.
                 Dim conv As Form = M.Form("gfrmConvRunSetup")
-                Dim box As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(conv, n), TextBox)
-                Dim before As String() = {box("tbMaxEdgeLenF").Text, box("tbCompTolF").Text, CStr(M.G("gResolutionIdxStringF")), CStr(M.G("gMeshResolutionStringF")), CStr(M.G("gErrorStringF"))}
+                Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
                 tb("tbCATankWall").Text = "0"
                 CType(win.Controls.Find("cbRectVane", True).Single(), CheckBox).Checked = False
                 For Each capFill As String In {"0.5", "0.3"}
@@ -278,12 +277,7 @@ Public Class PluginTests
                         Assert.True(cap(2) < 0.000001 AndAlso cap(3) < 0.000001 AndAlso cap(4) > 0, capFill & " " & capText)
                     Next
                 Next
-                conv.Hide()
-                box("tbMaxEdgeLenF").Text = before(0)
-                box("tbCompTolF").Text = before(1)
-                M.SetG("gResolutionIdxStringF", before(2))
-                M.SetG("gMeshResolutionStringF", before(3))
-                M.SetG("gErrorStringF", before(4))
+                restore()
                 ' The Parameters window's fill 0.4 -> 0.6 on the contact-line surface: body 1, the liquid, holds 0.6 of the tank.
                 tb("tbFillRatio").Text = "0.4"
                 CType(win.Controls.Find("cbCylinder", True).Single(), CheckBox).Checked = False

@@ -274,6 +274,21 @@ Public Class SweepJobsTests
             End Sub)
     End Sub
 
+    ''' <summary>Keeps the Convergence Run window's mesh and tolerance boxes and the settings its Run sets; the
+    ''' result hides the window and puts them back for the other tests.</summary>
+    Friend Shared Function KeepConvRunWindow(conv As Form) As Action
+        Dim box As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(conv, n), TextBox)
+        Dim before As String() = {box("tbMaxEdgeLenF").Text, box("tbCompTolF").Text, CStr(MainWindowTests.G("gResolutionIdxStringF")), CStr(MainWindowTests.G("gMeshResolutionStringF")), CStr(MainWindowTests.G("gErrorStringF"))}
+        Return Sub()
+                   conv.Hide()
+                   box("tbMaxEdgeLenF").Text = before(0)
+                   box("tbCompTolF").Text = before(1)
+                   MainWindowTests.SetG("gResolutionIdxStringF", before(2))
+                   MainWindowTests.SetG("gMeshResolutionStringF", before(3))
+                   MainWindowTests.SetG("gErrorStringF", before(4))
+               End Sub
+    End Function
+
     <Fact>
     Public Sub Job5_ConvergenceRunWindowButtonsAndItsMeshAndToleranceReachTheEngine()
         UiThread.Run(
@@ -284,7 +299,7 @@ Public Class SweepJobsTests
                 Dim conv As Form = MainWindowTests.Form("gfrmConvRunSetup")
                 Dim box As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(conv, n), TextBox)
                 Dim press As Action(Of String) = Sub(n) CType(UiThread.Member(conv, n), Button).PerformClick()
-                Dim before As String() = {box("tbMaxEdgeLenF").Text, box("tbCompTolF").Text, CStr(MainWindowTests.G("gResolutionIdxStringF")), CStr(MainWindowTests.G("gMeshResolutionStringF")), CStr(MainWindowTests.G("gErrorStringF"))}
+                Dim restore As Action = KeepConvRunWindow(conv)
                 Try
                     CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
                     box("tbMaxEdgeLenF").Text = ""
@@ -319,12 +334,7 @@ Public Class SweepJobsTests
                     MainWindowTests.Sync(f)
                     Assert.Contains("cr21 0.35 1e-05", MainWindowTests.Output(f))
                 Finally
-                    conv.Hide()
-                    box("tbMaxEdgeLenF").Text = before(0)
-                    box("tbCompTolF").Text = before(1)
-                    MainWindowTests.SetG("gResolutionIdxStringF", before(2))
-                    MainWindowTests.SetG("gMeshResolutionStringF", before(3))
-                    MainWindowTests.SetG("gErrorStringF", before(4))
+                    restore()
                     MainWindowTests.SetG("gIsolatedConvergenceRun", False)
                 End Try
             End Sub)
