@@ -308,10 +308,11 @@ Partial Public Class frmEditor
 
     Private Sub UndoToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UndoToolStripMenuItem.Click
         ' Right after Com / unCom the text before it comes back, highlighted as when loaded (Mono's
-        ' own undo damages that change).
+        ' own undo damages that change, so its record is dropped too).
         If RichTextEdits(TabControl2.SelectedIndex).Text.Equals(textAfterComment) Then
             RichTextEdits(TabControl2.SelectedIndex).Text = textBeforeComment
             HighlightDocument(textBeforeComment.Split(Chr(10)), TabControl2.SelectedIndex)
+            RichTextEdits(TabControl2.SelectedIndex).ClearUndo()
         Else
             RichTextEdits(TabControl2.SelectedIndex).Undo()
         End If

@@ -212,7 +212,10 @@ Public Class FITeditorTests
                     Assert.Equal(commented, box.Text)
                     Click(ed, "tsbUncommentSelection")
                     Assert.Equal(text, box.Text)
-                    ' Undo right after unCom or Com gives back the text before it (as saved).
+                    ' Undo right after unCom or Com gives back the text before it (as saved); a second Undo
+                    ' leaves it so.
+                    Click(ed, "UndoToolStripMenuItem")
+                    Assert.Equal(commented, box.Text)
                     Click(ed, "UndoToolStripMenuItem")
                     Assert.Equal(commented, box.Text)
                     ' Lines 3-5 selected upwards, by a drag from the middle of line 5 to the start of line 3.
@@ -222,6 +225,7 @@ Public Class FITeditorTests
                     UiThread.Drag(box, text.IndexOf("ne5"), text.IndexOf("line3"))
                     Click(ed, "tsbCommentSelection")
                     Assert.Equal(commented, box.Text)
+                    Click(ed, "UndoToolStripMenuItem")
                     Click(ed, "UndoToolStripMenuItem")
                     Click(ed, "SaveToolStripMenuItem")
                     Assert.Equal(text, IO.File.ReadAllText(file))
