@@ -997,7 +997,7 @@ Public Class frmPreProcessing
       new_file.WriteLine("")
       new_file.WriteLine("constr_hit_count := 0")
       new_file.WriteLine("interf_merge_count := 0")
-      new_file.WriteLine("interf_merge_screen_inx := 1")
+      new_file.WriteLine("interf_merge_screen_inx := 0")
       new_file.WriteLine("interf_merge_op_inx := 0")
       new_file.WriteLine("")
 
@@ -1102,6 +1102,7 @@ Public Class frmPreProcessing
       new_file.WriteLine("                      {interf_bifur_op;             ")
       new_file.WriteLine("                       interf_bifur_op_inx :=0;      ")
       new_file.WriteLine("                       vertex_constr_adj_inx := 0;      ")
+      new_file.WriteLine("                       interf_merge_screen_inx := 1;      ")
       new_file.WriteLine("                      };")
 
       new_file.WriteLine("                    if interf_merge_screen_inx == 1 then")

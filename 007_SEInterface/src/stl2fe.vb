@@ -12,13 +12,13 @@ Public Class stl2fe
     ''' </summary>
     Private verticetree(16777216) As pointnode3d 'array for binary tree of vertices (zeroth is null and never used)
     Private vertices As Integer 'index of the last vertex added to the array
-    Private verticesmax As Integer
+    Private verticesmax As Integer = 16777216
     Private edgetree(33554432) As EdgeNode 'array for binary tree to collect set of all edges on facet boundaries
     Private edges As Integer 'index of the last edge added to the array "edgetree()"
-    Private edgesmax As Integer
+    Private edgesmax As Integer = 33554432
     Private facetlist(16777216) As Integer3D 'array for set of all facets
     Private facets As Integer
-    Private facetsmax As Integer
+    Private facetsmax As Integer = 16777216
 
 
     'Reads an input STL file (ascii only for now) and converts it to a font element SE file (assume single solid/body)

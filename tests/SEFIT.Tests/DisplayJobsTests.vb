@@ -105,6 +105,14 @@ Public Class DisplayJobsTests
                 Dim stl As String = Path.Combine(Work, "box.stl")
                 File.WriteAllText(stl, BoxStl())
                 ClearedOutput(f)
+                ' Pre-processing's Browse first, before File > Import STL has shown its window, converts the STL itself.
+                M.Invoke(f, "mnuPreProcessing_Click", Nothing, EventArgs.Empty)
+                Dim pre As Form = CType(M.G("gfrmPreProcessing"), Form)
+                Assert.Empty(FITeditorTests.Answering(DialogResult.OK, Sub() Choosing(stl, Sub() M.Invoke(pre, "btnBrowse_Click", Nothing, EventArgs.Empty))))
+                WaitEngine(f, "vb_walls_first")
+                Assert.Equal("6", M.G("gConstraintNumber"))
+                pre.Hide()
+                ClearedOutput(f)
                 ' File > Import STL: choose the file, then open the converted dump.
                 Choosing(stl, Sub() f.mnuImportSTL_Click(Nothing, EventArgs.Empty))
                 Assert.Equal(Path.Combine(Work, "box.dmp"), M.G("gOriginalFilename"))
@@ -113,7 +121,6 @@ Public Class DisplayJobsTests
 
                 ' Pre-processing: Browse imports it again and counts its plane walls.
                 M.Invoke(f, "mnuPreProcessing_Click", Nothing, EventArgs.Empty)
-                Dim pre As Form = CType(M.G("gfrmPreProcessing"), Form)
                 Assert.True(pre.Visible)
                 Choosing(stl, Sub() M.Invoke(pre, "btnBrowse_Click", Nothing, EventArgs.Empty))
                 M.WaitOutput(f, "loadFEDMPComplete")
@@ -133,10 +140,29 @@ Public Class DisplayJobsTests
                 M.WaitOutput(f, "loadFEDMPComplete")
                 WaitEngine(f, "vb_walls_again")
                 ClearedOutput(f)
+                CType(UiThread.Member(pre, "tbContactAngle"), TextBox).Text = "50"
                 M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty)
                 Assert.Equal("0.4 0.4 0.1", EngineValues(f, "vb_cl", "body[1].target, body[1].volume, h_freesurf"))
                 Assert.DoesNotContain("ERROR", M.Output(f))
-                pre.Hide()
+                ' Start Initialization, then a Convergence Run from its window with its Get values: the liquid stays on its target inside the box.
+                M.Invoke(pre, "btnOK_Click", Nothing, EventArgs.Empty)
+                Dim conv As Form = M.Form("gfrmConvRunSetup")
+                Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
+                M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
+                CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
+                CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
+                PluginTests.Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                restore()
+                Assert.Equal("1 1 1", EngineValues(f, "vb_run", "abs(body[1].volume/body[1].target - 1) < 1e-6, max(vertex, maximum(abs(x), abs(y))) < 1 + 1e-6, max(vertex, abs(z - 0.5)) < 0.5 + 1e-6"))
+                ' The Parameters window's fill 0.1 -> 0.15 gives the liquid, body 1, 0.15 of the box.
+                f.tsbParList_Click(Nothing, EventArgs.Empty)
+                Dim parameters As Form = M.Form("gfrmParameters")
+                CType(UiThread.Member(parameters, "txtName"), TextBox).Text = "fill_fraction"
+                CType(UiThread.Member(parameters, "txtValue"), TextBox).Text = "0.15"
+                PluginTests.Counts(Sub() M.Invoke(parameters, "btnParUpdate_Click", Nothing, EventArgs.Empty))
+                parameters.Hide()
+                Assert.Equal("0.6", EngineValues(f, "vb_fill", "body[1].target, 0, 0").Split(" "c)(0))
             End Sub)
     End Sub
 
