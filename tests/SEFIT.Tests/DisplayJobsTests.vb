@@ -126,7 +126,7 @@ Public Class DisplayJobsTests
                 M.WaitOutput(f, "loadFEDMPComplete")
                 WaitEngine(f, "vb_walls")
                 Assert.Equal("6", M.G("gConstraintNumber"))
-                Assert.Equal("4 -1 -1", EngineValues(f, "vb_base", "area_base, intersect_x[1], intersect_y[1]"))
+                Assert.Equal("4 -1 1", EngineValues(f, "vb_base", "area_base, intersect_x[1], intersect_y[1]"))
 
                 ' A closed free surface of fill fraction 0.1 holds a tenth of the volume.
                 CType(UiThread.Member(pre, "tbFillRatio"), TextBox).Text = "0.1"
