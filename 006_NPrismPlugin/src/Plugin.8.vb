@@ -1421,8 +1421,10 @@ Partial Public Class Plugin
                         objWriter.WriteLine("                                       interf_bifur_op_inx :=0;      ")
                         objWriter.WriteLine("                                       vertex_constr_adj_inx := 0;      ")
                         objWriter.WriteLine("                                      };")
+                        ' A split vertex held at its side's midpoint limit is on it only every other iteration (the
+                        ' engine's volume correction takes it off in between), so the screen looks once more after one step.
                         objWriter.WriteLine("                                  if interf_merge_screen_inx == 1 then")
-                        objWriter.WriteLine("                                      {printf " & Chr(34) & "stage interf_merge_screen" & "\n" & Chr(34) & "; interf_merge_screen};")
+                        objWriter.WriteLine("                                      {printf " & Chr(34) & "stage interf_merge_screen" & "\n" & Chr(34) & "; interf_merge_screen; g; interf_merge_screen};")
                         objWriter.WriteLine("                                  if interf_merge_op_inx == 1 then")
                         objWriter.WriteLine("                                      {printf " & Chr(34) & "stage interf_merge_op" & "\n" & Chr(34) & "; interf_merge_op;             ")
                         objWriter.WriteLine("                                       vertex_constr_adj_inx := 1;      ")

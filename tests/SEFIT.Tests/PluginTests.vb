@@ -324,18 +324,15 @@ Public Class PluginTests
                     Assert.Equal("n_side", CType(UiThread.Member(panel, "labPar01"), Label).Text)
                     Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
                 Next
-                ' The irregular prism, 24 x 3 x 4 mm, fill 0.2, all its angles 0: the liquid climbs the corners to the lid, splits there and
-                ' the split lines merge on the walls' top edges; two runs of the Convergence Run window with its Get values each end with the
-                ' liquid on target and every vertex inside the prism.
+                ' The square prism (radius 1, height 1, all its angles 0 as the window has them), fill 0.25: the liquid climbs the corners to the
+                ' lid, splits there and the split lines meet at the middles of the walls' top edges, where they merge; two runs of the Convergence
+                ' Run window with its Get values each end with the liquid on target and every vertex inside the prism.
                 Dim conv As Form = M.Form("gfrmConvRunSetup")
                 Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
-                Dim angles As TextBox() = {"tbIRBaseCA", "tbIRTopLidCA", "tbIRSideCA_01", "tbIRSideCA_02", "tbIRSideCA_03", "tbIRSideCA_04", "tbIRHeight"}.Select(Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)).ToArray()
-                Dim before As String() = angles.Select(Function(t) t.Text).ToArray()
-                For Each t As TextBox In angles
-                    t.Text = If(t.Name = "tbIRHeight", "0.004", "0")
-                Next
-                CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = "0.2"
-                Counts(Sub() Click(win, "btnIRPrevew"))
+                Dim sides As NumericUpDown = CType(win.Controls.Find("nudSideNumber", True).Single(), NumericUpDown)
+                sides.Value = 4
+                CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = "0.25"
+                Counts(Sub() Click(win, "btnPrevew"))
                 Counts(Sub() Click(win, "btnFreeSurfPrev"))
                 For run As Integer = 1 To 2
                     M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
@@ -344,16 +341,14 @@ Public Class PluginTests
                     CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
                     Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
                     Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_prism %g %g %d\n"", body[1].volume/body[1].target - 1, " &
-                        "max(vertex, maximum(maximum(abs(x) - 0.012, abs(y) - 0.0015), abs(z - 0.002) - 0.002)), interf_merge_count", M.G("gSEProcess")}))
+                        "max(vertex, maximum(maximum(abs(x), abs(y)) - sqrt(0.5), abs(z - 0.5) - 0.5)), interf_merge_count", M.G("gSEProcess")}))
                     Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_prism ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
                     Assert.InRange(v(0), -0.000001, 0.000001)
                     Assert.InRange(v(1), -1, 0.000000001)
                     Assert.True(v(2) > 0, text)
                 Next
                 restore()
-                For i As Integer = 0 To angles.Length - 1
-                    angles(i).Text = before(i)
-                Next
+                sides.Value = 3
                 win.Hide()
             End Sub)
     End Sub
