@@ -875,9 +875,9 @@ Public Class frmPreProcessing
 
       End If
 
-      ' Uses the solver's h_prism, the height. Vertices in the upper third go on top_limit unless
-      ' already on the lid, on constraint 5·side_num, or on top_limit.
-      new_file.WriteLine("                      if vv.z > 2/3*h_prism then")
+      ' Uses the solver's h_prism, the height. Vertices in the upper third, below the lid, go on
+      ' top_limit unless already on the lid, on constraint 5·side_num, or on top_limit.
+      new_file.WriteLine("                      if vv.z > 2/3*h_prism and vv.z < h_prism then")
       new_file.WriteLine("                          {if vv.on_constraint " & (5 * side_num + 1).ToString & " == 0 then")
       new_file.WriteLine("                              {if vv.on_constraint " & (5 * side_num).ToString & " == 0 then")
       new_file.WriteLine("                                  {if vv.on_constraint " & (5 * side_num + 2).ToString & " == 0 then")
@@ -1105,8 +1105,10 @@ Public Class frmPreProcessing
       new_file.WriteLine("                       interf_merge_screen_inx := 1;      ")
       new_file.WriteLine("                      };")
 
+      ' A split vertex held at its side's midpoint limit is on it only every other iteration, so the
+      ' screen looks once more after one step.
       new_file.WriteLine("                    if interf_merge_screen_inx == 1 then")
-      new_file.WriteLine("                      {interf_merge_screen};")
+      new_file.WriteLine("                      {interf_merge_screen; g; interf_merge_screen};")
       new_file.WriteLine("                    if interf_merge_op_inx == 1 then")
       new_file.WriteLine("                      {interf_merge_op;             ")
       new_file.WriteLine("                       interf_merge_op_inx := 0;      ")

@@ -140,11 +140,12 @@ Public Class DisplayJobsTests
                 M.WaitOutput(f, "loadFEDMPComplete")
                 WaitEngine(f, "vb_walls_again")
                 ClearedOutput(f)
-                CType(UiThread.Member(pre, "tbContactAngle"), TextBox).Text = "50"
+                CType(UiThread.Member(pre, "tbContactAngle"), TextBox).Text = "0"
                 M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty)
                 Assert.Equal("0.4 0.4 0.1", EngineValues(f, "vb_cl", "body[1].target, body[1].volume, h_freesurf"))
                 Assert.DoesNotContain("ERROR", M.Output(f))
-                ' Start Initialization, then a Convergence Run from its window with its Get values: the liquid stays on its target inside the box.
+                ' Start Initialization, then a Convergence Run from its window with its Get values: at angle 0 the liquid climbs the corners to the
+                ' lid, splits there and the split lines merge at the middles of the top edges; it ends on its target inside the box.
                 M.Invoke(pre, "btnOK_Click", Nothing, EventArgs.Empty)
                 Dim conv As Form = M.Form("gfrmConvRunSetup")
                 Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
