@@ -324,31 +324,42 @@ Public Class PluginTests
                     Assert.Equal("n_side", CType(UiThread.Member(panel, "labPar01"), Label).Text)
                     Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
                 Next
-                ' The square prism (radius 1, height 1, all its angles 0 as the window has them), fill 0.25: the liquid climbs the corners to the
-                ' lid, splits there and the split lines meet at the middles of the walls' top edges, where they merge; two runs of the Convergence
-                ' Run window with its Get values each end with the liquid on target and every vertex inside the prism.
+                ' Two prisms, all their angles 0, whose liquid climbs the corners to the lid, splits there and merges where the split lines meet
+                ' on the walls' top edges: the square (radius 1, height 1) at fill 0.25, and the irregular prism, 24 x 3 x 4 mm, at the window's
+                ' fill 0.2, where the free surface also presses on the base; two runs of the Convergence Run window with its Get values each end
+                ' with the liquid on target and every vertex inside the prism.
                 Dim conv As Form = M.Form("gfrmConvRunSetup")
                 Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
                 Dim sides As NumericUpDown = CType(win.Controls.Find("nudSideNumber", True).Single(), NumericUpDown)
                 sides.Value = 4
-                CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = "0.25"
-                Counts(Sub() Click(win, "btnPrevew"))
-                Counts(Sub() Click(win, "btnFreeSurfPrev"))
-                For run As Integer = 1 To 2
-                    M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
-                    CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
-                    CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
-                    CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
-                    Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
-                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_prism %g %g %d\n"", body[1].volume/body[1].target - 1, " &
-                        "max(vertex, maximum(maximum(abs(x), abs(y)) - sqrt(0.5), abs(z - 0.5) - 0.5)), interf_merge_count", M.G("gSEProcess")}))
-                    Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_prism ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
-                    Assert.InRange(v(0), -0.000001, 0.000001)
-                    Assert.InRange(v(1), -1, 0.000000001)
-                    Assert.True(v(2) > 0, text)
+                Dim angles As TextBox() = {"tbIRBaseCA", "tbIRTopLidCA", "tbIRSideCA_01", "tbIRSideCA_02", "tbIRSideCA_03", "tbIRSideCA_04", "tbIRHeight"}.Select(Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)).ToArray()
+                Dim before As String() = angles.Select(Function(t) t.Text).ToArray()
+                For Each t As TextBox In angles
+                    t.Text = If(t.Name = "tbIRHeight", "0.004", "0")
+                Next
+                For Each shape As String() In {New String() {"btnPrevew", "0.25", "sqrt(0.5)", "sqrt(0.5)", "0.5"}, New String() {"btnIRPrevew", "0.2", "0.012", "0.0015", "0.002"}}
+                    CType(win.Controls.Find("tbFillRatio", True).Single(), TextBox).Text = shape(1)
+                    Counts(Sub() Click(win, shape(0)))
+                    Counts(Sub() Click(win, "btnFreeSurfPrev"))
+                    For run As Integer = 1 To 2
+                        M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+                        CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
+                        CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
+                        CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
+                        Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_prism %g %g %d\n"", body[1].volume/body[1].target - 1, " &
+                            "max(vertex, maximum(maximum(abs(x) - " & shape(2) & ", abs(y) - " & shape(3) & "), abs(z - " & shape(4) & ") - " & shape(4) & ")), interf_merge_count", M.G("gSEProcess")}))
+                        Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_prism ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
+                        Assert.InRange(v(0), -0.000001, 0.000001)
+                        Assert.InRange(v(1), -1, 0.000000001)
+                        Assert.True(v(2) > 0, text)
+                    Next
                 Next
                 restore()
                 sides.Value = 3
+                For i As Integer = 0 To angles.Length - 1
+                    angles(i).Text = before(i)
+                Next
                 win.Hide()
             End Sub)
     End Sub
