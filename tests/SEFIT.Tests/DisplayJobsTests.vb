@@ -149,11 +149,7 @@ Public Class DisplayJobsTests
                 M.Invoke(pre, "btnOK_Click", Nothing, EventArgs.Empty)
                 Dim conv As Form = M.Form("gfrmConvRunSetup")
                 Dim restore As Action = SweepJobsTests.KeepConvRunWindow(conv)
-                M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
-                CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
-                CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
-                CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
-                PluginTests.Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                PluginTests.RunConvWithGetValues(conv)
                 restore()
                 Assert.Equal("1 1 1", EngineValues(f, "vb_run", "abs(body[1].volume/body[1].target - 1) < 1e-6, max(vertex, maximum(abs(x), abs(y))) < 1 + 1e-6, max(vertex, abs(z - 0.5)) < 0.5 + 1e-6"))
                 ' The Parameters window's fill 0.1 -> 0.15 gives the liquid, body 1, 0.15 of the box.

@@ -56,6 +56,15 @@ Public Class PluginTests
         Return text
     End Function
 
+    ''' <summary>Mesh-run > Convergence Run: Maximal Edge Length, both Get buttons, Run (no ERROR).</summary>
+    Friend Shared Sub RunConvWithGetValues(conv As Form)
+        M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
+        CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
+        CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
+        CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
+        Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+    End Sub
+
     ''' <summary>Steps that must leave no engine error; then the engine's counts.</summary>
     Friend Shared Function Counts(steps As Action) As Integer()
         Dim text As String = Engine(steps)
@@ -258,11 +267,7 @@ Public Class PluginTests
                     Counts(Sub() Click(win, "btnFreeSurfPrev"))
                     For Each run As Boolean In {False, True}
                         If run Then
-                            M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
-                            CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
-                            CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
-                            CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
-                            Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                            RunConvWithGetValues(conv)
                         Else
                             Counts(Sub() Click(win, "btnInitialize"))
                         End If
@@ -342,11 +347,7 @@ Public Class PluginTests
                     Counts(Sub() Click(win, shape(0)))
                     Counts(Sub() Click(win, "btnFreeSurfPrev"))
                     For run As Integer = 1 To 2
-                        M.Invoke(ModuleTests.Started(), "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
-                        CType(UiThread.Member(conv, "rbMaxEdgeLen"), RadioButton).Checked = True
-                        CType(UiThread.Member(conv, "btnGetEdgeLength"), Button).PerformClick()
-                        CType(UiThread.Member(conv, "btnGetCompTol"), Button).PerformClick()
-                        Counts(Sub() CType(UiThread.Member(conv, "btnRun"), Button).PerformClick())
+                        RunConvWithGetValues(conv)
                         Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_prism %g %g %d\n"", body[1].volume/body[1].target - 1, " &
                             "max(vertex, maximum(maximum(abs(x) - " & shape(2) & ", abs(y) - " & shape(3) & "), abs(z - " & shape(4) & ") - " & shape(4) & ")), interf_merge_count", M.G("gSEProcess")}))
                         Dim v As Double() = text.Substring(text.IndexOf(vbLf & "vc_prism ") + 10).Split(ControlChars.Cr, ControlChars.Lf)(0).Split(" "c).Select(Function(x) Double.Parse(x, Globalization.CultureInfo.InvariantCulture)).ToArray()
