@@ -356,7 +356,7 @@ Partial Public Class Plugin
                          "_ie_nonpos then vv_att_count += 1;")
             sw.WriteLine("				             if vv.edge[e_id].vertex[1].x >= " & x_ringbaf & " then")
             sw.WriteLine("                              {if vv.z > 0 then   ")
-            sw.WriteLine("                                  {if (vv.edge[e_id].vertex[1].z >0 && vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
+            sw.WriteLine("                                  {if vv.edge[e_id].vertex[1].z >0 && (vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
             sw.WriteLine("						                {vni_idx += 1;")
             sw.WriteLine("						                 v_nei_id[vni_idx] := vv.edge[e_id].vertex[1].id")
             sw.WriteLine("						                }")
@@ -374,7 +374,7 @@ Partial Public Class Plugin
             sw.WriteLine("                  print vni_idx; ")
             ' 0 contact neighbours means vv is isolated, and 1 means it ends a chain. Vertices
             ' with 2 or more are left alone.
-            sw.WriteLine("		            if vv_att_count == 0 then")
+            sw.WriteLine("		            if vv_att_count == 0 && vni_idx > 0 then")
             sw.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             sw.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             ' Among the candidates the lowest x wins. On a tie the later candidate in v_nei_id is
