@@ -52,6 +52,10 @@ Partial Public Class Plugin
             objHost.PlugInShowMessage("Please enter a real number for the length of the cylindrical tube!", "Prebuilt Closed Container")
             Exit Sub
         End If
+        If tbCTOffset.TextLength = 0 Then
+            objHost.PlugInShowMessage("Please enter a real number for the offset of the cylindrical tube!", "Prebuilt Closed Container")
+            Exit Sub
+        End If
         ' Starts from the baffled geometry when baffles exist, so the tube is added to it.
         If ring_baf_idx = False Then
             objHost.PlugInSendCommand("quietload on")
@@ -64,7 +68,7 @@ Partial Public Class Plugin
         End If
         objHost.PlugInSendCommand("ct_rad := " & tbCTRad.Text)
         objHost.PlugInSendCommand("ct_len := " & tbCTLen.Text)
-        ' The offset is sent without an emptiness check, unlike the three fields above.
+        ' The offset is sent after the same emptiness check as the three fields above.
         objHost.PlugInSendCommand("ct_x_offset := " & tbCTOffset.Text)
         objHost.PlugInSendCommand("ct_z_loc := " & tbCTZLoc.Text)
         objHost.PlugInSimpleLoad("read " & Chr(34) + fwdPath + "prebuilt/cyl_section_ellip_cone_dome/preb_cyltube_xyz.ses" + Chr(34))
@@ -123,6 +127,11 @@ Partial Public Class Plugin
             objHost.PlugInSendCommand("read " & Chr(34) + fwdPath + "prebuilt/cyl_section_ellip_cone_dome/preb_cl_sph_ct_xyz_gcs.ses" & Chr(34))
         End If
         If rbCLInterface.Checked = True Then
+            Dim dblLength As Double
+            If Not Double.TryParse(tbLength.Text, dblLength) Then
+                objHost.PlugInShowMessage("Please enter a real number for the Length of the cylindrical section!", "Prebuilt Closed Container")
+                Exit Sub
+            End If
             gFreeSrfCfg = 2
             objHost.PlugInPassFreeSrfCfg(2)
             objHost.PlugInSendCommand("quietload on")
@@ -134,7 +143,7 @@ Partial Public Class Plugin
             objHost.PlugInSendCommand("fill_fraction_ini := " & tbFillRatio.Text)
             objHost.PlugInSendCommand("ca_tank := " & tbFSCent.Text)
             objHost.PlugInSendCommand("ca_cyl := " & tbFSCent.Text)
-            If Convert.ToDouble(tbLength.Text) = 0 Then
+            If dblLength = 0 Then
                 If tbSemiMajorUp.Text = tbSemiMajorLow.Text Then
                     If tbRadius.Text = tbSemiMajorUp.Text Then
                         If cyl_tube_idx = True Then
@@ -148,7 +157,7 @@ Partial Public Class Plugin
             End If
             ' With a positive Length, the yzx script is read only when there is no tube. With a
             ' tube, or with a negative Length, no free-surface script is read here.
-            If Convert.ToDouble(tbLength.Text) > 0 Then
+            If dblLength > 0 Then
                 If tbSemiMajorUp.Text = tbSemiMajorLow.Text Then
                     If tbRadius.Text = tbSemiMajorUp.Text Then
                         If cyl_tube_idx = True Then
@@ -682,10 +691,12 @@ Partial Public Class Plugin
             val = ((-100 * Math.Sqrt(k))).ToString
             If val.LastIndexOf(".") > 0 Then
                 val = val.Substring(0, val.LastIndexOf("."))
+                val = "-" & val.Substring(1).PadLeft(3, "0"c)
                 tbCTZLoc.Text = val.Insert(val.Length - 2, ".")
             Else
                 ' A whole-number result such as "-100" gets the same point insertion and becomes
                 ' "-1.00".
+                val = "-" & val.Substring(1).PadLeft(3, "0"c)
                 tbCTZLoc.Text = val.Insert(val.Length - 2, ".")
             End If
         Else
