@@ -18,7 +18,7 @@ Partial Public Class Plugin
         objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString & ".dmp""")
         Call Save_Prebuilt_NCTank()
 
-        If tbFillRatio.TextLength = 0 Then
+        If tbFillRatio.TextLength = 0 OrElse Not IsNumeric(tbFillRatio.Text) Then
             objHost.PlugInShowMessage("Please enter a real number for Fill Ratio!", "Cylindrical/Spherical container")
             Exit Sub
         ElseIf CDbl(tbFillRatio.Text) < 0 Then
@@ -329,7 +329,7 @@ Partial Public Class Plugin
                 objHost.PlugInConvergenceRun()
 
                 'Update the boundary to proper size
-                If CDbl(tbCATankWall.Text) > 30 Then
+                If IsNumeric(tbCATankWall.Text) AndAlso CDbl(tbCATankWall.Text) > 30 Then
                     objHost.PlugInSendCommand("contact_angle_tank_wall := 30 ")
                 End If
                 objHost.PlugInSendCommand("contact_angle_setup")
