@@ -44,18 +44,22 @@ Partial Public Class Plugin
         Dim baf_cl_v_check As String = "{"
         Dim Show_ringbaf As String = "{"
         Dim Hide_ringbaf As String = "{"
+        Dim baf_count As Short
 
         dmpName = dmpName & "_baffle"
         Save_Prebuilt_NCTank()
 
-        ' Convert.ToInt16 throws on non-numeric text or on values outside the Int16 range. Zero is
+        ' Non-numeric text, values outside the Int16 range and more than 12 baffles are rejected. Zero is
         ' accepted: the loop below then does not run, but the header and the overall scripts are
         ' still written.
         If (tbNumberRingBaf.TextLength = 0) Then
             objHost.PlugInShowMessage("Please enter an integer for number of baffles!", "Prebuilt Cylindrical Container")
             Exit Sub
-        ElseIf (Convert.ToInt16(tbNumberRingBaf.Text) < 0) Then
+        ElseIf (Not Short.TryParse(tbNumberRingBaf.Text, baf_count) OrElse baf_count < 0) Then
             objHost.PlugInShowMessage("Please enter a positive integer for number of baffles!", "Prebuilt Cylindrical Container")
+            Exit Sub
+        ElseIf (baf_count > 12) Then
+            objHost.PlugInShowMessage("Please enter at most 12 baffles!", "Prebuilt Cylindrical Container")
             Exit Sub
         End If
 
@@ -79,10 +83,8 @@ Partial Public Class Plugin
 
         'Iterate through the baffle number, inner radius, and x location. Get values and create attributes, vertex loop
         While (rbcount <> Convert.ToInt16(tbNumberRingBaf.Text) + 1)
-            ' Only the row whose index equals rbcount writes the ByRef values. When no row
-            ' matches, for example beyond 12 baffles, the values from the previous pass stay in
-            ' place. If no row has ever matched, Sindx and const_width_eta_idx stay 0 and neither
-            ' branch below writes anything.
+            ' Only the row whose index equals rbcount writes the ByRef values; counts above 12, for
+            ' which no row matches, are rejected above.
             txtbox_getxt(tbInnerRad_1, tbMultipZLoc_1, 1, rbcount, radInner, baf_width, ZLoc, rad_const_width_eta, Sindx, const_width_eta_idx)
             txtbox_getxt(tbInnerRad_2, tbMultipZLoc_2, 2, rbcount, radInner, baf_width, ZLoc, rad_const_width_eta, Sindx, const_width_eta_idx)
             txtbox_getxt(tbInnerRad_3, tbMultipZLoc_3, 3, rbcount, radInner, baf_width, ZLoc, rad_const_width_eta, Sindx, const_width_eta_idx)
@@ -159,9 +161,9 @@ Partial Public Class Plugin
                     ' also holds inside the upper cap, so the third line has to come after it to
                     ' override the value there. Each line sets the inner radius to the local wall
                     ' radius minus the baffle width.
-                    writer.WriteLine("if " & etaLabel & "* vol_total < 2/3*pi*rad^2*lower_cap_half_z then " & RadInnerLabel & ":= rad*sqrt(1-(" & xringbafLabel & "+len_cyl)^2/lower_cap_half_z^2)-" & baf_width.ToString.Replace(",", "."))
-                    writer.WriteLine("if " & etaLabel & "* vol_total > 2/3*pi*rad^2*lower_cap_half_z then " & RadInnerLabel & ":= rad-" & baf_width.ToString.Replace(",", "."))
-                    writer.WriteLine("if " & etaLabel & "* vol_total > (2/3*pi*rad^2*lower_cap_half_z + pi*rad^2*2*len_cyl) then " & RadInnerLabel & ":= rad* sqrt(1-(" & xringbafLabel & "-len_cyl)^2/upper_cap_half_z^2)-" & baf_width.ToString.Replace(",", "."))
+                    writer.WriteLine("if " & xringbafLabel & " < -len_cyl then " & RadInnerLabel & ":= rad*sqrt(1-(" & xringbafLabel & "+len_cyl)^2/lower_cap_half_z^2)-" & baf_width.ToString.Replace(",", "."))
+                    writer.WriteLine("if " & xringbafLabel & " >= -len_cyl then " & RadInnerLabel & ":= rad-" & baf_width.ToString.Replace(",", "."))
+                    writer.WriteLine("if " & xringbafLabel & " > len_cyl then " & RadInnerLabel & ":= rad* sqrt(1-(" & xringbafLabel & "-len_cyl)^2/upper_cap_half_z^2)-" & baf_width.ToString.Replace(",", "."))
 
                 End If
 
