@@ -349,7 +349,7 @@ Partial Public Class Plugin
             sw.WriteLine("				            {if vv.edge[e_id].vertex[1] on_constraint ringbaf_" + counter.ToString + "_ie_nonpos then vv_att_count += 1;")
             sw.WriteLine("				             if vv.edge[e_id].vertex[1].x >= " + x_ringbaf + " then")
             sw.WriteLine("                              {if vv.z > 0 then   ")
-            sw.WriteLine("                                  {if (vv.edge[e_id].vertex[1].z >0 && vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
+            sw.WriteLine("                                  {if vv.edge[e_id].vertex[1].z >0 && (vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
             sw.WriteLine("						                {vni_idx += 1;")
             sw.WriteLine("						                 v_nei_id[vni_idx] := vv.edge[e_id].vertex[1].id")
             sw.WriteLine("						                }")
@@ -367,7 +367,7 @@ Partial Public Class Plugin
             sw.WriteLine("                  print vni_idx; ")
             ' From the qualifying neighbours, the one with the smallest x is picked. A tie goes to
             ' the later entry, because the id is also updated on equality.
-            sw.WriteLine("		            if vv_att_count == 0 then")
+            sw.WriteLine("		            if vv_att_count == 0 && vni_idx > 0 then")
             sw.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             sw.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             sw.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
@@ -390,7 +390,7 @@ Partial Public Class Plugin
             sw.WriteLine("			            };")
             ' A loose end is treated the same way as an isolated vertex. Vertices with two or more
             ' neighbours on the line are left as they are.
-            sw.WriteLine("		            if vv_att_count == 1 then")
+            sw.WriteLine("		            if vv_att_count == 1 && vni_idx > 0 then")
             sw.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             sw.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             sw.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
