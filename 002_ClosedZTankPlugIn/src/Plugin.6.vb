@@ -88,6 +88,9 @@ Partial Public Class Plugin
             ElseIf (tbPivVaneAngle.TextLength = 0) Then
                 objHost.PlugInShowMessage("Please enter a real number for Vane Angle!", "Cylindrical/Spherical container")
                 Return
+            ElseIf (tbCAVane.TextLength = 0) Then
+                objHost.PlugInShowMessage("Please enter a real number for Vane Contact Angle!", "Cylindrical/Spherical container")
+                Return
             End If
 
             ' Only emptiness is checked above, so the text goes to the host exactly as typed, with
@@ -99,8 +102,8 @@ Partial Public Class Plugin
             objHost.PlugInSendCommand("epsilon_1 := " & tbPivVaneHT1.Text)
             objHost.PlugInSendCommand("epsilon_2 := " & tbPivVaneHT2.Text)
             objHost.PlugInSendCommand("piv_vane_alpha := " & tbPivVaneAngle.Text)
-            ' tbCAVane is not among the checked fields, so an empty box sends this assignment with
-            ' nothing after the operator.
+            ' tbCAVane is among the checked fields, so this assignment always carries a value after
+            ' the operator.
             objHost.PlugInSendCommand("ca_piv_vane := " & tbCAVane.Text)
 
             objHost.PlugInSimpleLoad("read """ & fwdPath & "prebuilt/cyl_section_ellip_dome_xyz/preb_piv_vane_xyz_1.ses""")
@@ -147,6 +150,9 @@ Partial Public Class Plugin
             ElseIf (tbCylLength.Text.Length() = 0) Then
                 objHost.PlugInShowMessage("Please enter a real number for the length of the cylinder!", "Cylindrical/Spherical container")
                 Return
+            ElseIf (tbCAInnerCylinder.Text.Length() = 0) Then
+                objHost.PlugInShowMessage("Please enter a real number for the contact angle of the cylinder!", "Cylindrical/Spherical container")
+                Return
             End If
 
             objHost.PlugInSendCommand("x_inner_cyl_center := " & tbCircleCenterX.Text)
@@ -191,11 +197,14 @@ Partial Public Class Plugin
 
     ''' <summary>
     ''' Steps back one numbered snapshot; after a preview this goes from 1 to 0 and reloads the base
-    ''' state. Nothing here stops the count going below zero, and the file name then carries a
-    ''' negative number such as Preb_fueltank_tmp_-1.dmp.
+    ''' state. Nothing happens when the count is already zero, so the file name never carries a
+    ''' negative number.
     ''' </summary>
     Private Sub btnPivVaneRem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPivVaneRem.Click
 
+        If (built_block_count <= 0) Then
+            Return
+        End If
         built_block_count -= 1
         objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString() & ".dmp""")
 
