@@ -85,9 +85,10 @@ Partial Public Class Plugin
             Exit Sub
         End If
 
-        ' Convert.ToInt16 throws on non-numeric text or on values outside -32768 to 32767. A
+        ' Non-numeric text or values outside -32768 to 32767 are reported as invalid. A
         ' negative count passes this check.
-        If (Convert.ToInt16(tbVaneCount.Text) = 0) Then
+        Dim vaneCount As Short
+        If (Not Int16.TryParse(tbVaneCount.Text, vaneCount)) OrElse (vaneCount = 0) Then
             objHost.PlugInShowMessage("Please enter a non-zero integer for the vane count", "Cylindrical/Spherical container sponge 2")
             excFound = True
             Exit Sub
