@@ -48,8 +48,13 @@ Partial Public Class Plugin
         sw.WriteLine("   for (idx1 := 3; idx1 < 6; idx1 += 1)")
         sw.WriteLine("      {set vertex[freesurf_v_id[5 * (idx - 1) + idx1]] constraint initialize_z};")
         sw.WriteLine("  };")
-        sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 1] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) + vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) - vane_t/2*cos((vane_ct - 1)*beta),   freesurf_z_ini);")
-        sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 2] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) - vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) + vane_t/2*cos((vane_ct - 1)*beta),   freesurf_z_ini);")
+        If lower_cap_half_z = 0 Then
+            sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 1] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) + vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) - vane_t/2*cos((vane_ct - 1)*beta),   -len_cyl/2);")
+            sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 2] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) - vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) + vane_t/2*cos((vane_ct - 1)*beta),   -len_cyl/2);")
+        Else
+            sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 1] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) + vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) - vane_t/2*cos((vane_ct - 1)*beta),   freesurf_z_ini);")
+            sw.WriteLine("freesurf_v_id[5 * (vane_ct - 1) + 2] := new_vertex((disp + freesurf_transv_sc*vane_w)*cos((vane_ct - 1)*beta) - vane_t/2*sin((vane_ct - 1)*beta),  (disp + freesurf_transv_sc*vane_w)*sin((vane_ct - 1)*beta) + vane_t/2*cos((vane_ct - 1)*beta),   freesurf_z_ini);")
+        End If
         sw.WriteLine("for (idx1 := 1; idx1 < 3; idx1 += 1)")
         sw.WriteLine("  {set vertex[freesurf_v_id[5 * (vane_ct - 1) + idx1]] constraint lowcap_cl;")
         sw.WriteLine("   set vertex[freesurf_v_id[5 * (vane_ct - 1) + idx1]] constraint initialize_xy};")
@@ -112,6 +117,10 @@ Partial Public Class Plugin
         sw.WriteLine("   for (idx1 := 2; idx1 < 6; idx1 += 1)")
         sw.WriteLine("      {set edge[freesurf_e_id[10 * (idx - 1) + idx1]] constraint lowcap_in;")
         sw.WriteLine("      };")
+        sw.WriteLine("   for (idx1 := 2; idx1 < 6; idx1 += 1)")
+        sw.WriteLine("      {set edge[freesurf_e_id[10 * (idx - 1) + idx1]] constraint cylinder_in;")
+        sw.WriteLine("      };")
+        sw.WriteLine("   set edge[freesurf_e_id[10 * (idx - 1) + 9]] constraint cylinder_in;")
         sw.WriteLine("   set edge[freesurf_e_id[10 * (idx - 1) + 9]] constraint lowcap_in;")
         sw.WriteLine("   set edge[freesurf_e_id[10 * (idx - 1) + 7]] constraint z_zone;")
         sw.WriteLine("   set edge[freesurf_e_id[10 * (idx - 1) + 10]] constraint z_zone;")
