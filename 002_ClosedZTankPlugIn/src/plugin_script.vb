@@ -140,7 +140,11 @@ Partial Public Class Plugin
         End If
 
         sw.WriteLine("")
-        sw.WriteLine("local_op := {if op_count == 1 then {constr_reassign}}")
+        If Me.rbVaneTopFlat.Checked Then
+            sw.WriteLine("local_op := {if op_count == 1 then {constr_reassign}}")
+        Else
+            sw.WriteLine("local_op := {}")
+        End If
     End Sub
     Private Sub vane_connected_zero_thickness(sw As StreamWriter, vane_ct As Integer)    ' geometry script for the problem of vane connected with a given zero wall thickness 
         ' Two vertices per vane (outer base on the lower cap, then top), plus two axis vertices at
