@@ -148,13 +148,13 @@ Partial Public Class frmEditor
                 MessageBox.Show("Click ""Ok"" to continue.", "Error encountered opening file.", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
+            ' Loading and highlighting changed the text, so the tab is marked unmodified once they
+            ' finish.
+            changed(TabControl2.SelectedIndex) = False
         End If
         ' These lines run even when no tab was added because 15 were already open. In that case
-        ' they clear the changed flag of the selected tab and focus it.
+        ' they focus the selected tab.
         IgnoreChanges = False
-        ' Loading and highlighting changed the text, so the tab is marked unmodified once they
-        ' finish.
-        changed(TabControl2.SelectedIndex) = False
         Cursor = Cursors.Default
         RichTextEdits(TopPage).Visible = True
         RichTextEdits(TabControl2.SelectedIndex).Focus()
@@ -165,7 +165,7 @@ Partial Public Class frmEditor
         Dim btemp As Boolean
         btemp = updatecheck
         updatecheck = False
-        If TopPage < 15 And OpenFileDialog1.ShowDialog() = DialogResult.OK Then
+        If TopPage < 15 AndAlso OpenFileDialog1.ShowDialog() = DialogResult.OK Then
             IgnoreChanges = True
             TopPage += 1
             TabPages(TopPage) = New TabPage
@@ -174,6 +174,7 @@ Partial Public Class frmEditor
             RichTextEdits(TopPage).AcceptsTab = True
             RichTextEdits(TopPage).WordWrap = False
             AddHandler RichTextEdits(TopPage).DoubleClick, AddressOf RichTextEdit_DoubleClick
+            AddHandler RichTextEdits(TopPage).KeyDown, AddressOf myKeydown
             AddHandler RichTextEdits(TopPage).TextChanged, AddressOf myTextChanged
             AddHandler RichTextEdits(TopPage).KeyUp, AddressOf myKeyup
             AddHandler RichTextEdits(TopPage).MouseClick, AddressOf myClick
@@ -245,9 +246,9 @@ Partial Public Class frmEditor
                 MessageBox.Show("Click ""Ok"" to continue.", "Error encountered opening file.", _
                         MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
+            changed(TabControl2.SelectedIndex) = False
         End If
         IgnoreChanges = False
-        changed(TabControl2.SelectedIndex) = False
         Cursor = Cursors.Default
         RichTextEdits(TopPage).Visible = True
         RichTextEdits(TopPage).Focus()
@@ -415,10 +416,9 @@ Partial Public Class frmEditor
             Cursor = Cursors.Default
             RichTextEdits(TopPage).Visible = True
             RichTextEdits(TabControl2.SelectedIndex).Focus()
+            changed(TabControl2.SelectedIndex) = False
         End If
-        ' Runs even when the 15-tab limit blocked the open.
         IgnoreChanges = False
-        changed(TabControl2.SelectedIndex) = False
     End Sub
 
     Private Sub mnuShortcut2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnuShortcut2.Click
@@ -476,9 +476,9 @@ Partial Public Class frmEditor
             Cursor = Cursors.Default
             RichTextEdits(TopPage).Visible = True
             RichTextEdits(TabControl2.SelectedIndex).Focus()
+            changed(TabControl2.SelectedIndex) = False
         End If
         IgnoreChanges = False
-        changed(TabControl2.SelectedIndex) = False
     End Sub
 
 #End Region
