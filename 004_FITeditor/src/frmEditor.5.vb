@@ -67,11 +67,10 @@ Partial Public Class frmEditor
                 Me.Cursor = Cursors.Default
                 RichTextEdits(TopPage).Visible = True
                 RichTextEdits(TabControl2.SelectedIndex).Focus()
+                IgnoreChanges = False
+                ' A freshly opened file starts unmodified, even if loading raised TextChanged.
+                changed(TabControl2.SelectedIndex) = False
             End If
-
-            IgnoreChanges = False
-            ' A freshly opened file starts unmodified, even if loading raised TextChanged.
-            changed(TabControl2.SelectedIndex) = False
 
         End If
     End Sub
@@ -129,10 +128,9 @@ Partial Public Class frmEditor
                 Me.Cursor = Cursors.Default
                 RichTextEdits(TopPage).Visible = True
                 RichTextEdits(TabControl2.SelectedIndex).Focus()
+                IgnoreChanges = False
+                changed(TabControl2.SelectedIndex) = False
             End If
-
-            IgnoreChanges = False
-            changed(TabControl2.SelectedIndex) = False
 
         End If
     End Sub
@@ -190,10 +188,9 @@ Partial Public Class frmEditor
                 Me.Cursor = Cursors.Default
                 RichTextEdits(TopPage).Visible = True
                 RichTextEdits(TabControl2.SelectedIndex).Focus()
+                IgnoreChanges = False
+                changed(TabControl2.SelectedIndex) = False
             End If
-
-            IgnoreChanges = False
-            changed(TabControl2.SelectedIndex) = False
 
         End If
     End Sub
@@ -277,8 +274,8 @@ Partial Public Class frmEditor
                 RichTextEdits(inPlace).SelectionStart = RichTextEdits(inPlace + 1).SelectionStart
                 RichTextEdits(inPlace).SelectionLength = RichTextEdits(inPlace + 1).SelectionLength
                 TabPages(inPlace).Text = TabPages(inPlace + 1).Text
-                inPlace = inPlace + 1
                 HighlightFlags(inPlace) = HighlightFlags(inPlace + 1)
+                inPlace = inPlace + 1
             End While
             ' The page at TopPage is the one removed, whichever tab was closed.
             TabPages(TopPage).Controls.Remove(RichTextEdits(TopPage))
