@@ -293,7 +293,7 @@ Partial Module Module1
     ''' </summary>
     Public Sub ReadScriptFileForCount(ByVal FN As String)
         Dim pvFlag As Boolean = False
-        Dim file As System.IO.StreamReader
+        Dim file As System.IO.StreamReader = Nothing
         Dim aLine As String
         Try
             file = System.IO.File.OpenText(FN)
@@ -321,6 +321,8 @@ Partial Module Module1
             Loop
         Catch ex As Exception
             show_message(ex.ToString, "Read script file for counting the number of script")
+        Finally
+            If file IsNot Nothing Then file.Close()
         End Try
     End Sub
     ''' <summary>
@@ -329,7 +331,7 @@ Partial Module Module1
     ''' </summary>
     Public Sub ReadScriptFile(ByVal FN As String)
         Dim pvFlag As Boolean = False
-        Dim file As System.IO.StreamReader
+        Dim file As System.IO.StreamReader = Nothing
         Dim aLine As String, tmpLine As String = ""
         Try
             file = System.IO.File.OpenText(FN)
@@ -358,6 +360,8 @@ Partial Module Module1
             Loop
         Catch ex As Exception
             show_message(ex.ToString, "Read script file for getting the name of the scripts")
+        Finally
+            If file IsNot Nothing Then file.Close()
         End Try
     End Sub
     Public Sub RemoveComments(ByRef inputLine As String)
