@@ -209,10 +209,9 @@ Partial Module Module1
         Dim xyz_stable_variable As Double = 0
         Dim xyz_linear As Double = 0
 
-        ' This Static pair hides the module-level checkInflectionSlope and is shared by all twelve
-        ' parameters, so the sign test compares against the slope left by whichever parameter ran
-        ' last.
-        Static checkInflectionSlope(1) As Double
+        ' This Static array hides the module-level checkInflectionSlope and keeps one slope pair
+        ' per parameter row, so the sign test compares slopes of the same parameter.
+        Static checkInflectionSlope(11, 1) As Double
         Static linear_estimation_min_max(,) As Double
         Static lagrange_estimation_min_max(,) As Double
         Static err_linear_estimation_min_max(,) As Double
@@ -232,11 +231,10 @@ Partial Module Module1
 
                 ReDim Preserve Min_Max_control_variable(MinMaxCount + 1)
 
-                ' Only positions where count is at least gMinMax_control_count are copied; the
-                ' others remain zero.
-                For count As Int32 = 0 To MinMaxCount Step 1
-                    If gMinMax_control_count <= count Then
-                        Min_Max_control_variable(MinMaxCount - count) = gMinMax_control_variable(gMinMax_control_count + 1 - count)
+                ' Positions with no matching global control value remain zero.
+                For count As Int32 = 0 To MinMaxCount + 1 Step 1
+                    If count <= gMinMax_control_count + 1 Then
+                        Min_Max_control_variable(MinMaxCount + 1 - count) = gMinMax_control_variable(gMinMax_control_count + 1 - count)
                     End If
                 Next
             End If
@@ -280,14 +278,14 @@ Partial Module Module1
 
                 If MinMaxCount > 0 Then
                     If Min_Max_control_variable(MinMaxCount) - Min_Max_control_variable(MinMaxCount - 1) <> 0 Then
-                        checkInflectionSlope(0) = checkInflectionSlope(1)
-                        checkInflectionSlope(1) = (MinMaxArray(MinMaxCount) - MinMaxArray(MinMaxCount - 1)) / (Min_Max_control_variable(MinMaxCount) - Min_Max_control_variable(MinMaxCount - 1))
+                        checkInflectionSlope(array_idx, 0) = checkInflectionSlope(array_idx, 1)
+                        checkInflectionSlope(array_idx, 1) = (MinMaxArray(MinMaxCount) - MinMaxArray(MinMaxCount - 1)) / (Min_Max_control_variable(MinMaxCount) - Min_Max_control_variable(MinMaxCount - 1))
                     End If
                 End If
 
                 ' Keeps only the last two samples of this parameter and writes them back to the
                 ' caller.
-                If ((checkInflectionSlope(0) < 0 And checkInflectionSlope(1) > 0) Or (checkInflectionSlope(0) > 0 And checkInflectionSlope(1) < 0)) And MinMaxCount > 0 Then
+                If ((checkInflectionSlope(array_idx, 0) < 0 And checkInflectionSlope(array_idx, 1) > 0) Or (checkInflectionSlope(array_idx, 0) > 0 And checkInflectionSlope(array_idx, 1) < 0)) And MinMaxCount > 0 Then
                     MinMaxArray(0) = MinMaxArray(MinMaxCount - 1)
                     MinMaxArray(1) = MinMaxArray(MinMaxCount)
                     MinMaxCount = 1
@@ -299,7 +297,7 @@ Partial Module Module1
                 End If
 
                 If gMinMax_control_count > 0 Then
-                    xyz_linear = checkInflectionSlope(1) * gMinMax_control_variable(gMinMax_control_count + 1) + MinMaxArray(MinMaxCount) - checkInflectionSlope(1) * gMinMax_control_variable(gMinMax_control_count)
+                    xyz_linear = checkInflectionSlope(array_idx, 1) * gMinMax_control_variable(gMinMax_control_count + 1) + MinMaxArray(MinMaxCount) - checkInflectionSlope(array_idx, 1) * gMinMax_control_variable(gMinMax_control_count)
                     linear_estimation_min_max(array_idx, gMinMax_control_count) = xyz_linear
                     err_linear_estimation_min_max(array_idx, gMinMax_control_count) = linear_estimation_min_max(array_idx, gMinMax_control_count - 1) - MinMaxArray(MinMaxCount)
                 End If
@@ -356,7 +354,7 @@ Partial Module Module1
                     err_lagrange_estimation_minmax(array_idx, gMinMax_control_count) = 0
                 End If
 
-                If Abs(err_linear_estimation_min_max(array_idx, MinMaxCount)) < Abs(err_lagrange_estimation_minmax(array_idx, MinMaxCount)) Then
+                If Abs(err_linear_estimation_min_max(array_idx, gMinMax_control_count)) < Abs(err_lagrange_estimation_minmax(array_idx, gMinMax_control_count)) Then
 
                     SendCommand(parameter + "_p:= " + CStr(linear_estimation_min_max(array_idx, gMinMax_control_count) * gPCVS_XYZ_limit_lagrange_scale), gSEProcess)
                     ' The engine applies the estimate only when it does not exceed the original
