@@ -114,9 +114,9 @@ Partial Friend Module Module1
         ValidDouble = True
         Try
             ' InvariantCulture makes "." the only decimal separator whatever the user's locale.
-            ' NumberStyles.Any allows group separators, so "1,5" parses as 15 rather than 1.5, and
-            ' "1.5e3" gives 1500.
-            v = Double.Parse(s, NumberStyles.Any, CultureInfo.InvariantCulture)
+            ' NumberStyles.Float allows no group separators, so "1,5" is rejected rather than read
+            ' as 15, and "1.5e3" gives 1500.
+            v = Double.Parse(s, NumberStyles.Float, CultureInfo.InvariantCulture)
         Catch ex As Exception
             MsgBox("There was an error converting the following string:" & Chr(13) _
                    & Chr(10) & s)
