@@ -397,6 +397,7 @@ Partial Module Module1
         If gSavete Then
             ss1 = New System.IO.FileStream(FileName, System.IO.FileMode.Create)
             sw1 = New System.IO.BinaryWriter(ss1)
+            Try
 
             ' File layout: Int32 size, two Doubles, three Int32 values, then always 2000 Doubles,
             ' whatever the size. That is 16032 bytes in all, and Open_Total_Energy reads back the
@@ -413,26 +414,32 @@ Partial Module Module1
                 sw1.Write(CDbl(tearray(i)))
             Next
 
-            sw1.Close()
-            ss1.Close()
+            Finally
+                sw1.Close()
+                ss1.Close()
+            End Try
 
 
         End If 'gSave
 
-        ' The companion name is made by replacing every ".te" in the whole path, folders included.
+        ' The companion name is made by replacing every ".te" in the file name part only.
         ' The .gv file is written whenever its window menu is checked, even when gSavete is False.
         If frmSEInterface.mnuShowGraphingVariablesWindow.Checked = True Then
-            Call Save_Graphing_Variables(FileName.Replace(".te", ".gv"))
+            Call Save_Graphing_Variables(CompanionFileName(FileName, ".gv"))
         End If
         If frmSEInterface.mnuShow2DGraphingVariablesWindow.Checked = True Then
             ' The .2gv file needs both its menu checked and gSave2gv set.
             If gSave2gv Then  'force .2gv to be saved
-                Call Save_2D_Graphing_Variables(FileName.Replace(".te", ".2gv"))
+                Call Save_2D_Graphing_Variables(CompanionFileName(FileName, ".2gv"))
             End If
         End If
 
 
     End Sub
+
+    Private Function CompanionFileName(ByVal FileName As String, ByVal ext As String) As String
+        Return Path.Combine(Path.GetDirectoryName(FileName), Path.GetFileName(FileName).Replace(".te", ext))
+    End Function
 
     Public Sub Save_Graphing_Variables(ByVal FileName As String)
         Dim ss1 As System.IO.FileStream
@@ -508,6 +515,7 @@ Partial Module Module1
 
         ss = New System.IO.FileStream(FileName, System.IO.FileMode.Open, System.IO.FileAccess.Read)
         sr = New System.IO.BinaryReader(ss)
+        Try
 
         tearraysize = sr.ReadInt32()
         total_energy = sr.ReadDouble()
@@ -524,13 +532,15 @@ Partial Module Module1
         ' history to continue.
         tabPageEnergyGraph.Invalidate()
 
-        sr.Close()
-        ss.Close()
+        Finally
+            sr.Close()
+            ss.Close()
+        End Try
 
         ' Companion files are loaded only if they exist, so a lone .te file restores just the
         ' energy history.
-        If File.Exists(FileName.Replace(".te", ".gv")) Then Call Open_Graphing_Variables(FileName.Replace(".te", ".gv"))
-        If File.Exists(FileName.Replace(".te", ".2gv")) Then Call Open_2D_Graphing_Variables(FileName.Replace(".te", ".2gv"))
+        If File.Exists(CompanionFileName(FileName, ".gv")) Then Call Open_Graphing_Variables(CompanionFileName(FileName, ".gv"))
+        If File.Exists(CompanionFileName(FileName, ".2gv")) Then Call Open_2D_Graphing_Variables(CompanionFileName(FileName, ".2gv"))
 
     End Sub
 
@@ -784,6 +794,9 @@ Partial Module Module1
 
         End If
 
+        br1.Dispose()
+        plotFont.Dispose()
+        linePen.Dispose()
 
     End Sub
 
