@@ -42,8 +42,8 @@ Partial Module Module1
                         ParIncMachineLine(ParIncMachinei) = sr.ReadLine()
                         ' The value line is read before the unused_variable check, so each
                         ' parameter always uses exactly two lines and the later name/value pairs
-                        ' stay aligned.
-                        ParIncMachines = sr.ReadLine.Trim
+                        ' stay aligned. A decimal comma is read as a point, as the sweep window reads it.
+                        ParIncMachines = sr.ReadLine.Trim.Replace(",", ".")
 
                         If ParIncMachineLine(ParIncMachinei).Contains("unused_variable") Then
                             ParIncMachinevalues_count(ParIncMachinei) = 1
@@ -134,9 +134,9 @@ Partial Module Module1
 NextParameter:
                     Next
                 Catch ex As IndexOutOfRangeException
-                    ' After this message the method carries on and starts the study with the
-                    ' values read up to the failing line.
+                    ' After this message the method leaves without starting the study.
                     show_message("Index of array out of range", "Parameter Sweep Function")
+                    Exit Sub
                 End Try
             End Using 'Good programming practice: closes the file and disposes of the object
         End If
@@ -235,8 +235,9 @@ NextParameter:
         Dim a As String()
         Dim s As String
         Dim istream As Integer
+        Dim outfile As StreamWriter = Nothing
         Try
-            Dim outfile As StreamWriter = New StreamWriter(Script_automation_Output_htm)
+            outfile = New StreamWriter(Script_automation_Output_htm)
             outfile.WriteLine("<!DOCTYPE html>")
             outfile.WriteLine("<html>")
             outfile.WriteLine("<body>")
@@ -275,6 +276,7 @@ NextParameter:
             outfile.Close()
 
         Catch ex As Exception
+            If outfile IsNot Nothing Then outfile.Close()
             show_message("Error trying to write html file in 'csv2Htm()'", "Parameter Sweep Function")
         End Try
     End Sub
@@ -456,7 +458,7 @@ NextParameter:
             p1p2p3p4p5print = p1p2p3p4p5print & "Ymin" & ","
         End If
 
-        If gMaxYOnConstraintPrint = True Then
+        If gMinYOnConstraintPrint = True Then
             ConstraintListForPrint(gfrmParIncRun.tbYMinOnConstraint.Text, gPSFYMinOnConstraintList, p1p2p3p4p5print, "Ymin ")
         End If
 
