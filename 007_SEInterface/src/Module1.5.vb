@@ -310,7 +310,7 @@ Partial Module Module1
             Call SendCommand("chdir " & Chr(34) & gCurrentPath & Chr(34), gSEProcess)
 
             'file name change
-            Dim gOutputFileNameFullName As String = bwdpath & gOutputFileName
+            Dim gOutputFileNameFullName As String = bwdpath & gWorkPath & gParStudyFolderName & "\" & gOutputFileName
             ' This takes the full path, while the per-run outputs below rely on the current
             ' directory set just above.
             Call SendCommand("output_file_name := " & Chr(34) & gOutputFileNameFullName.Replace("\", "/") & Chr(34) & ";", gSEProcess)
