@@ -106,10 +106,10 @@ Partial Module Module1
 
         new_line = ""
         new_line_0 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString
-        new_line_1 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString
-        new_line_2 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString
-        new_line_3 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString & ParIncMachinevalues(3, ParIncMachinevalues_index_3).ToString
-        new_line_4 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString & ParIncMachinevalues(3, ParIncMachinevalues_index_3).ToString & ParIncMachinevalues(4, ParIncMachinevalues_index_4).ToString
+        new_line_1 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ", " & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString
+        new_line_2 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ", " & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ", " & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString
+        new_line_3 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ", " & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ", " & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString & ", " & ParIncMachinevalues(3, ParIncMachinevalues_index_3).ToString
+        new_line_4 = ParIncMachinevalues(0, ParIncMachinevalues_index_0).ToString & ", " & ParIncMachinevalues(1, ParIncMachinevalues_index_1).ToString & ", " & ParIncMachinevalues(2, ParIncMachinevalues_index_2).ToString & ", " & ParIncMachinevalues(3, ParIncMachinevalues_index_3).ToString & ", " & ParIncMachinevalues(4, ParIncMachinevalues_index_4).ToString
 
 
         Select Case gSwpParCnt
