@@ -219,7 +219,7 @@ Partial Module Module1
                                 'calculate guess_variable_diff
                                 Lagrange_minmax_go()
 
-                                SendCommand("rough_mesh_convergence", gSEProcess)
+                                SendCommand("medium_mesh_convergence", gSEProcess)
 
                             End If
                         End If
