@@ -83,9 +83,9 @@ Partial Module Module1
         If gPCVS_USMaxPar1Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMaxName1 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
         If gPCVS_USMaxPar2Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMaxName2 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
         If gPCVS_USMaxPar3Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMaxName3 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
-        If gPCVS_USMinPar1Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMinName1 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
-        If gPCVS_USMinPar2Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMinName2 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
-        If gPCVS_USMinPar3Check = True Then SendCommand("printf "", %11.6f"",max(vertex where not fixed, " & gPCVS_USParMinName3 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
+        If gPCVS_USMinPar1Check = True Then SendCommand("printf "", %11.6f"",min(vertex where not fixed, " & gPCVS_USParMinName1 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
+        If gPCVS_USMinPar2Check = True Then SendCommand("printf "", %11.6f"",min(vertex where not fixed, " & gPCVS_USParMinName2 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
+        If gPCVS_USMinPar3Check = True Then SendCommand("printf "", %11.6f"",min(vertex where not fixed, " & gPCVS_USParMinName3 & ") >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
         ' Ends the row. The marker printed next follows the row, not the dump.
         SendCommand("printf ""\n"" >> """ & gPSF_XYZ_limits_Output.Replace("\", "/") & """", gSEProcess)
 
