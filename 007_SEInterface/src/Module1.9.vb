@@ -420,7 +420,7 @@ Partial Module Module1
     ''' 
     Public Sub sm_guess_variable_print(ByVal do_print As Boolean)
 
-        If System.IO.Directory.Exists(bwdpath & gWorkPath & gParStudyFolderName) Then
+        If do_print AndAlso System.IO.Directory.Exists(bwdpath & gWorkPath & gParStudyFolderName) Then
             ' Appends one "iterated, state, guess" line per call. Nothing is written when the
             ' study folder is missing.
             Using sw As StreamWriter = File.AppendText(gPSF_control_variable_Output)
