@@ -45,7 +45,7 @@ Public Class ParameterSweepCustomControl
                     Try
                         ' More entries than the 1001 slots throw here and mark the value Invalid.
                         ' Slots past the current count keep numbers from earlier text.
-                        Values(i) = Double.Parse(StringValues(i), NumberStyles.Any, CultureInfo.InvariantCulture)
+                        Values(i) = Double.Parse(StringValues(i).Replace(",", "."), NumberStyles.Any, CultureInfo.InvariantCulture)
                     Catch ex As Exception
                         ValueType = ValueTypes.Invalid
                     End Try
