@@ -145,8 +145,8 @@ Public Class frm2DGraphingVar
             For i = 0 To xysize - 1
                 ' Maps minx to ScreenXStart and maxx to ScreenXEnd, and maxy to the top. For x
                 ' from 0 to 10 across 45 to 619, x = 5 lands at 45 + 574 * 0.5 = 332.
-                screenx = ScreenXStart + ((ScreenXEnd - ScreenXStart) * (x(i) - minx) / rangex)
-                screeny = ScreenYStart + ((ScreenYEnd - ScreenYStart) * (maxy - y(i)) / rangey)
+                screenx = ScreenXStart + ((ScreenXEnd - ScreenXStart) * If(rangex = 0.0, 0.5, (x(i) - minx) / rangex))
+                screeny = ScreenYStart + ((ScreenYEnd - ScreenYStart) * If(rangey = 0.0, 0.5, (maxy - y(i)) / rangey))
 
                 ' These four lines draw a square of side gfxsize centred on the point.
                 e.Graphics.DrawLine(Pens.Red, screenx - gfxsize / 2, screeny + gfxsize / 2, screenx + gfxsize / 2, screeny + gfxsize / 2)
@@ -157,6 +157,9 @@ Public Class frm2DGraphingVar
             Next
 
         End If
+        Variablefont.Dispose()
+        VariableBrush.Dispose()
+        Maintitle.Dispose()
     End Sub
 
     Private Sub frm2DGraphingVar_SizeChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.SizeChanged
