@@ -55,8 +55,7 @@ Public Class frmBatchScript
         Catch ex As Exception
 
             ' Let the user know what went wrong.
-            Console.WriteLine("The file could not be read:")
-            Console.WriteLine(ex.Message)
+            show_message("The file could not be read:" & vbCrLf & ex.Message, "Batch Processing")
         End Try
 
     End Sub
@@ -89,13 +88,12 @@ Public Class frmBatchScript
                     Loop While Not sFileName Is Nothing
                     objReader.Close()
                 End Using
+                ' Generate is enabled only when the settings file was read.
+                btnGenerateScript.Enabled = True
             Catch ex As Exception
                 ' Let the user know what went wrong.
-                Console.WriteLine("The file could not be read:")
-                Console.WriteLine(ex.Message)
+                show_message("The file could not be read:" & vbCrLf & ex.Message, "Batch Processing")
             End Try
-            ' Generate is enabled even when the settings file could not be read.
-            btnGenerateScript.Enabled = True
         End If
         gfrmPSSetup.Text = titleHolder
     End Sub
@@ -276,7 +274,7 @@ Public Class frmBatchScript
 
         Try
             ' The core script is saved beside the batch script under the same prefix; write errors
-            ' in both saves are ignored.
+            ' in the core save are ignored.
             objWriter = New System.IO.StreamWriter(tbPath.Text & "\" & timeHolder & "batch_script_core.ses", False)
             objWriter.WriteLine(TextBox2.Text)
             objWriter.Close()
@@ -289,8 +287,10 @@ Public Class frmBatchScript
             objWriter = New System.IO.StreamWriter(tbPath.Text & "\" & timeHolder & "batch_script.ses", False)
             objWriter.WriteLine(TextBox3.Text)
             objWriter.Close()
-        Catch
+        Catch ex As Exception
             If Not (objWriter Is Nothing) Then objWriter.Close()
+            show_message("The batch script could not be written:" & vbCrLf & ex.Message, "Batch Processing")
+            Exit Sub
         End Try
         frmSEInterface.tsbParList_Click(sender, e)
         ' This is the same path written just above, passed to Log_Run.
