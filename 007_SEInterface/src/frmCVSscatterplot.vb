@@ -140,5 +140,6 @@ Public Class frmCVSscatterplot
                 e.Graphics.DrawLine(Pens.Red, xval + gfxsize / 2, yval - gfxsize / 2, xval + gfxsize / 2, yval + gfxsize / 2)
             Next
         End If
+        fnt.Dispose()
     End Sub
 End Class
