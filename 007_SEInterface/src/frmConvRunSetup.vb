@@ -132,7 +132,7 @@ Public Class frmConvRunSetup
                 ' e.g. "C:\runs\drop.fe" gives "C:/runs/drop" and then "drop".
                 If gLastFEDMP.Length > 0 Then
                     filename = gLastFEDMP
-                    If gLastFEDMP.Contains(".") Then filename = filename.Substring(0, filename.LastIndexOf("."c))
+                    If filename.LastIndexOf("."c) > filename.LastIndexOfAny({"\"c, "/"c}) Then filename = filename.Substring(0, filename.LastIndexOf("."c))
                     If filename.Contains("\") Then filename = filename.Replace("\", "/")
                     If filename.Contains("/") Then filename = filename.Substring(filename.LastIndexOf("/"c) + 1, filename.Length - (filename.LastIndexOf("/"c) + 1))
                 End If
@@ -154,6 +154,9 @@ Public Class frmConvRunSetup
             End If
         Catch ex As Exception
             show_message(ex.ToString, "An error occurred in creating a directory!")
+            SaveResult = False
+            sw_2.WriteLine("dumppath :=  """"")
+            sw_2.WriteLine("output_file_name := datafilename")
             ' Me.Close only hides this form (see the Closing handler), so the rest of SESgen still
             ' runs after this message.
             Me.Close()
