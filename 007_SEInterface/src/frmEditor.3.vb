@@ -93,11 +93,11 @@ Partial Public Class frmEditor
                             Dim ii As Integer
                             Dim dupname As Boolean = False
                             For ii = 0 To TopPage
-                                ' If another tab already holds the chosen path, that tab's changed
-                                ' flag is cleared. This tab then keeps its "<new>" title, so the
-                                ' path stays held by one tab only.
+                                ' If another tab already holds the chosen path, nothing is written
+                                ' and a message is shown. This tab then keeps its "<new>" title, so
+                                ' the path stays held by one tab only.
                                 If i <> ii AndAlso TabControl2.TabPages(ii).ToolTipText = SaveFileDialog1.FileName Then
-                                    changed(ii) = False
+                                    show_message("This file is already open in the editor", "Error")
                                     dupname = True
                                     Exit For
                                 End If
@@ -107,8 +107,8 @@ Partial Public Class frmEditor
                                 ' "C:\models\cube.fe" gives "cube.fe". With no backslash,
                                 ' LastIndexOf returns -1 and the whole name is kept.
                                 Dim shortname As String = SaveFileDialog1.FileName.Substring(SaveFileDialog1.FileName.LastIndexOf("\"c) + 1)
-                                File.WriteAllText(SaveFileDialog1.FileName, RichTextEdits(i).Text)
                                 If Not dupname Then
+                                    File.WriteAllText(SaveFileDialog1.FileName, RichTextEdits(i).Text)
                                     TabControl2.TabPages(i).Text = shortname
                                     TabControl2.TabPages(i).ToolTipText = SaveFileDialog1.FileName
                                     addmenu(SaveFileDialog1.FileName)
@@ -164,6 +164,7 @@ Partial Public Class frmEditor
                     End If
                 Next
             End If
+            Dim oldTop As Integer = TopPage
             Try
                 Try
                     ' FilterIndex 1 selects the .fe template and 3 the .ses template. Any other
@@ -188,6 +189,7 @@ Partial Public Class frmEditor
                     RichTextEdits(TopPage).Clear()
                     updatecheck = saveupdate
                 End Try
+                If TopPage = oldTop Then GoTo Creation_Done
                 Dim indx As Integer = SaveFileDialog1.FileName.LastIndexOf("\"c)
                 Dim shortname As String = SaveFileDialog1.FileName.Substring(indx + 1)
                 OpenFileDialog1.FileName = shortname
@@ -354,23 +356,25 @@ Creation_Done:
         ' the file failed.
         popupMenu(TopPage) = New AutocompleteMenu(RichTextEdits(TopPage))
         popupMenu(TopPage).Items.SetAutocompleteItems(AutocompleteItems)
+        changed(TabControl2.SelectedIndex) = False
 EXIT_SUB:
         IgnoreChanges = False
-        changed(TabControl2.SelectedIndex) = False
         Me.Cursor = Cursors.Default
-        RichTextEdits(TopPage).Visible = True
-        RichTextEdits(TabControl2.SelectedIndex).Focus()
+        If TopPage >= 0 Then
+            RichTextEdits(TopPage).Visible = True
+            RichTextEdits(TabControl2.SelectedIndex).Focus()
+        End If
         updatecheck = saveupdatecheck
     End Sub
     Public Sub Open_Click(ByVal sender As Object, ByVal e As EventArgs) Handles OpenToolStripMenuItem.Click, tsbFileOpen.Click
+        Dim saveupdatecheck As Boolean = updatecheck
         Try
             initializing = True
-            Dim saveupdatecheck As Boolean = updatecheck
             updatecheck = False
             OpenFileDialog1.FileName = ""
             ' The open dialog starts in the folder of the current tab's file.
             If TopPage >= 0 Then OpenFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText)
-            If TopPage < 15 And OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+            If TopPage < 15 AndAlso OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                 file_Load(OpenFileDialog1.FileName)
                 OpenFileDialog1.InitialDirectory = System.IO.Path.GetDirectoryName(OpenFileDialog1.FileName)
                 If File.Exists(openedfilehistory) Then
@@ -388,19 +392,20 @@ EXIT_SUB:
         Catch exit0 As Exception
             show_message("Opening this file caused an .NET exception error." & vbNewLine & "You may need to restart Surface Evolver or SE-FIT", "Recoverable Error")
         End Try
+        updatecheck = saveupdatecheck
     End Sub
     Private Sub save_file()
         File.WriteAllText(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText, Me.RichTextEdits(TabControl2.SelectedIndex).Text)
-        filedate(TopPage) = System.IO.File.GetLastWriteTime(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText)
-        filedate2(TopPage) = System.IO.File.GetLastWriteTime(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText)
+        filedate(TabControl2.SelectedIndex) = System.IO.File.GetLastWriteTime(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText)
+        filedate2(TabControl2.SelectedIndex) = System.IO.File.GetLastWriteTime(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText)
 
         changed(TabControl2.SelectedIndex) = False
         tsbFileSave.Enabled = False
     End Sub
     Private Sub Save_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SaveToolStripMenuItem.Click, tsbFileSave.Click
+        If TopPage < 0 Then Exit Sub
         Dim savepreference As Boolean = updatecheck
         updatecheck = False
-        If TopPage < 0 Then Exit Sub
         ' Tabs titled "<new>" or "<new>.fe" have no path yet, so saving them goes through Save As.
         If TabControl2.TabPages(TabControl2.SelectedIndex).Text = "<new>" Or TabControl2.TabPages(TabControl2.SelectedIndex).Text = "<new>.fe" Then
             SaveAs_Click(sender, e)
@@ -451,6 +456,7 @@ EXIT_SUB:
                 If TabControl2.SelectedIndex <> ii Then
                     If TabControl2.TabPages(ii).ToolTipText = SaveFileDialog1.FileName Then
                         show_message("This file is already open in the editor", "Error")
+                        updatecheck = saveupdatecheck
                         Exit Sub
                     End If
                 End If
