@@ -21,7 +21,7 @@ Partial Public Class frmEditor
         ' a save dialog first, and cancelling it keeps the tab open.
         Dim orignial_update As Boolean = updatecheck
         updatecheck = False
-        If TopPage < 0 Then Return
+        If TopPage < 0 Then updatecheck = orignial_update : Return
         Dim i As Integer
         If changed(TabControl2.SelectedIndex) Then
             ' Any answer but Yes closes the tab without saving.
@@ -36,6 +36,7 @@ Partial Public Class frmEditor
                         ' written to below.
                         TabControl2.TabPages(TabControl2.SelectedIndex).Text = SaveFileDialog1.FileName
                     Else
+                        updatecheck = orignial_update
                         Return
                     End If
                 ElseIf TabControl2.TabPages(TabControl2.SelectedIndex).Text = "<new>.fe" Then
@@ -44,6 +45,7 @@ Partial Public Class frmEditor
                     If SaveFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
                         TabControl2.TabPages(TabControl2.SelectedIndex).Text = SaveFileDialog1.FileName
                     Else
+                        updatecheck = orignial_update
                         Return
                     End If
                 End If
@@ -53,6 +55,7 @@ Partial Public Class frmEditor
                     ' Answering No keeps the tab open so it can be saved under another name. Yes
                     ' closes it and drops the changes.
                     If MessageBox.Show("Click ""Yes"" to close the file without saving changes or ""No"" to save as some other filename.", "Error encountered saving file. Abandon changes?", MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = Windows.Forms.DialogResult.No Then
+                        updatecheck = orignial_update
                         Return
                     End If
                 End Try
@@ -701,7 +704,11 @@ Partial Public Class frmEditor
         ' "\b" on each side limits matches to whole words.
         Dim r As Range = RichTextEdits(TabControl2.SelectedIndex).Selection.GetFragment("\w")
         Dim word As String = r.Text
-        If word.Length = 0 Then Exit Sub
+        If word.Length = 0 Then
+            Me.Cursor = Cursors.Default
+            IgnoreChanges = tmp
+            Exit Sub
+        End If
         Dim ranges() As Range = RichTextEdits(TabControl2.SelectedIndex).VisibleRange.GetRanges("\b" & word & "\b").ToArray
 
         ' A word with a single visible occurrence, the one at the caret, is not marked. Only the
@@ -748,9 +755,13 @@ Partial Public Class frmEditor
             ' message.
             If Not File.Exists(TabControl2.TabPages(TabControl2.SelectedIndex).ToolTipText) Then
                 Call show_message("The file must be saved before running", "Recoverable Error")
+                updatecheck = original_update
+                gLoadReadState = False
                 Exit Sub
             End If
         Catch
+            updatecheck = original_update
+            gLoadReadState = False
             Exit Sub
         End Try
 
