@@ -173,7 +173,7 @@ Partial Public Class frmEditor
     Private Sub TabControl2_SelectedIndexChanged(sender As Object, e As EventArgs) Handles TabControl2.SelectedIndexChanged
         ' Copy the per-tab state into the controls the tabs share: highlight toggle, window title
         ' and save button.
-        If (TopPage <= 0) Then Exit Sub
+        If (TopPage < 0 OrElse TabControl2.SelectedIndex < 0) Then Exit Sub
         RichTextEdits(TabControl2.SelectedIndex).Focus()
         Me.HighlightKeywordsToolStripMenuItem.Checked = HighlightFlags(TabControl2.SelectedIndex)
         ' The tab tooltip holds the script's path; printing and btnExplore read it too.
@@ -195,6 +195,7 @@ Partial Public Class frmEditor
     End Sub
 
     Private Sub btnExplore_Click(sender As Object, e As EventArgs) Handles btnExplore.Click
+        If (TopPage < 0) Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         ' The script's folder becomes the current path, which the main window then adds to its
         ' path list and lists.
@@ -327,7 +328,7 @@ Partial Public Class frmEditor
             If (TabChanged) Then
                 TabChanged = False
                 Dim LineLength As Integer = RichTextEdits(TabControl2.SelectedIndex).LinesCount - 1
-                If (e.ChangedRange.Start.iChar = 0 AndAlso e.ChangedRange.[End].iChar = 0 AndAlso e.ChangedRange.Start.iLine = 0 AndAlso e.ChangedRange.[End].iChar = 0) Then
+                If (e.ChangedRange.Start.iChar = 0 AndAlso e.ChangedRange.[End].iChar = 0 AndAlso e.ChangedRange.Start.iLine = 0 AndAlso e.ChangedRange.[End].iLine = LineLength) Then
                     Exit Sub
                 End If
             End If
@@ -356,7 +357,7 @@ Partial Public Class frmEditor
         iFirstVisibleLineNumber = Math.Max(0, RichTextEdits(TabControl2.SelectedIndex).VisibleRange.Start.iLine - 2000)
         iLastVisibleLineNumber = Math.Min(RichTextEdits(TabControl2.SelectedIndex).LinesCount - 1, RichTextEdits(TabControl2.SelectedIndex).VisibleRange.[End].iLine + 2000)
 
-        r = New Range(RichTextEdits(TabControl2.SelectedIndex), 0, iFirstVisibleLineNumber, 0, iLastVisibleLineNumber)
+        r = New Range(RichTextEdits(TabControl2.SelectedIndex), 0, iFirstVisibleLineNumber, RichTextEdits(TabControl2.SelectedIndex).GetLineLength(iLastVisibleLineNumber), iLastVisibleLineNumber)
         ' Keywords are joined into one alternation without escaping, so each entry must be a valid
         ' regex fragment. Element 0 is read directly, so each array needs at least one entry.
         Dim cyankeywords As String = "\b" & Me.cyankeywords(0) & "\b"
@@ -375,7 +376,7 @@ Partial Public Class frmEditor
         ' Cleared even when highlighting is off for this tab, so switching it off removes folding
         ' markers and the comment and keyword colours.
         r.ClearFoldingMarkers()
-        r.ClearStyle({GreenStyle, OrangeStyle, BlueStyle, RedStyle})
+        r.ClearStyle({GreenStyle, OrangeStyle, BlueStyle, RedStyle, MaroonStyle})
         If (HighlightFlags(TabControl2.SelectedIndex)) Then
             ' comment highlighting
             r.SetStyle(GreenStyle, "//.*\n", RegexOptions.Compiled Or RegexOptions.Multiline)
@@ -416,7 +417,7 @@ Partial Public Class frmEditor
         End If
         Dim iFirstVisibleLineNumber As Integer = Math.Max(0, RichTextEdits(TabControl2.SelectedIndex).VisibleRange.Start.iLine - 2000)
         Dim iLastVisibleLineNumber As Integer = Math.Min(RichTextEdits(TabControl2.SelectedIndex).LinesCount - 1, RichTextEdits(TabControl2.SelectedIndex).VisibleRange.[End].iLine + 2000)
-        Dim range As Range = New Range(RichTextEdits(TabControl2.SelectedIndex), 0, iFirstVisibleLineNumber, 0, iLastVisibleLineNumber)
+        Dim range As Range = New Range(RichTextEdits(TabControl2.SelectedIndex), 0, iFirstVisibleLineNumber, RichTextEdits(TabControl2.SelectedIndex).GetLineLength(iLastVisibleLineNumber), iLastVisibleLineNumber)
         'find ranges for same words
         Dim ranges() As Range = range.GetRanges("\b" & text & "\b").ToArray()
         ' Mark only when the word occurs more than once, so a lone word under the caret is not
