@@ -7,6 +7,7 @@ Public Class frmGeoConvert
         ellipse = 3
         circlefromspline = 5
         unknown = 6
+        unsupported = 7
     End Enum
     Public Enum SurfaceTypes
         cone = 1
@@ -215,6 +216,8 @@ Public Class frmGeoConvert
                                     & CheckedListBox1.Items(i).ToString)
                 End If
                 i += 1
+                Primarycounter = 0
+                Secondarycounter = 0
                 Do While i < glist.Count AndAlso Not CheckedListBox1.Items(i).ToString.StartsWith("Report")
                     If CheckedListBox1.GetItemCheckState(i) = CheckState.Checked Then
                         Primarycounter = i
@@ -253,7 +256,7 @@ Public Class frmGeoConvert
             ' The closing parenthesis in the search keeps "Point(1)" from matching "Point(11)".
             ' Only the first three fields are read, and the third ends at the next comma or at
             ' "}".
-            If TextBox1.Lines(i).Contains("Point(" & l & ")") Then
+            If TextBox1.Lines(i).StartsWith("Point(" & l & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 minx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -264,7 +267,7 @@ Public Class frmGeoConvert
                 n = astring.IndexOf(",")
                 If n = -1 Then n = astring.IndexOf("}")
                 minz = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
-            ElseIf TextBox1.Lines(i).Contains("Point(" & R & ")") Then
+            ElseIf TextBox1.Lines(i).StartsWith("Point(" & R & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 maxx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -329,7 +332,7 @@ Public Class frmGeoConvert
         'Find start/stop point of each line
         '
         For i = 0 To TextBox1.Lines.Length - 1
-            If TextBox1.Lines(i).Contains("Point(" & p1string & ")") Then
+            If TextBox1.Lines(i).StartsWith("Point(" & p1string & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 p2Dx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -340,7 +343,7 @@ Public Class frmGeoConvert
                 n = astring.IndexOf(",")
                 If n = -1 Then n = astring.IndexOf("}")
                 p2Dz = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
-            ElseIf TextBox1.Lines(i).Contains("Point(" & p2string & ")") Then
+            ElseIf TextBox1.Lines(i).StartsWith("Point(" & p2string & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 p3Dx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -351,7 +354,7 @@ Public Class frmGeoConvert
                 n = astring.IndexOf(",")
                 If n = -1 Then n = astring.IndexOf("}")
                 p3Dz = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
-            ElseIf TextBox1.Lines(i).Contains("Point(" & p3string & ")") Then
+            ElseIf TextBox1.Lines(i).StartsWith("Point(" & p3string & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 p4Dx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -427,7 +430,7 @@ Public Class frmGeoConvert
             p3string = reststring.Substring(0, n).Trim
             reststring = reststring.Substring(n + 1).Trim
             For i = 0 To TextBox1.Lines.Length - 1
-                If TextBox1.Lines(i).Contains("Point(" & p3string & ")") Then
+                If TextBox1.Lines(i).StartsWith("Point(" & p3string & ")") Then
                     astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                     n = astring.IndexOf(",")
                     p4Dx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -485,7 +488,7 @@ Public Class frmGeoConvert
         'Find start/stop point of each line
         '
         For i = 0 To TextBox1.Lines.Length - 1
-            If TextBox1.Lines(i).Contains("Point(" & p1 & ")") Then
+            If TextBox1.Lines(i).StartsWith("Point(" & p1 & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 cx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -496,7 +499,7 @@ Public Class frmGeoConvert
                 n = astring.IndexOf(",")
                 If n = -1 Then n = astring.IndexOf("}")
                 cz = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
-            ElseIf TextBox1.Lines(i).Contains("Point(" & p2 & ")") Then
+            ElseIf TextBox1.Lines(i).StartsWith("Point(" & p2 & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 bx = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -507,7 +510,7 @@ Public Class frmGeoConvert
                 n = astring.IndexOf(",")
                 If n = -1 Then n = astring.IndexOf("}")
                 bz = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
-            ElseIf TextBox1.Lines(i).Contains("Point(" & p3 & ")") Then
+            ElseIf TextBox1.Lines(i).StartsWith("Point(" & p3 & ")") Then
                 astring = TextBox1.Lines(i).Substring(TextBox1.Lines(i).IndexOf("{") + 1).Trim()
                 n = astring.IndexOf(",")
                 px = Double.Parse(astring.Substring(0, n), NumberStyles.Any, CultureInfo.InvariantCulture)
@@ -657,7 +660,7 @@ Public Class frmGeoConvert
                 ElseIf TextBox2.Lines(i).StartsWith("Ellipse") Then
                     temp_object.type = GeoInfoTypes.ellipse
                 Else
-                    temp_object.type = GeoInfoTypes.unknown
+                    temp_object.type = GeoInfoTypes.unsupported
                 End If
                 If CL.Count = 0 Then
                     CL.Add(New geoinfo(temp_object))
