@@ -289,7 +289,7 @@ Partial Public Class Plugin
                         sr2.WriteLine("")
                     Else
                         sr2.WriteLine("constraint " & (5 * (i - 1) + 1).ToString & " nonpositive")
-                        sr2.WriteLine("formula: (x-x_1)*(y_" & i.ToString & "-y_1)")
+                        sr2.WriteLine("formula: (x-x_1)*(y_1-y_" & i.ToString & ")")
                         sr2.WriteLine("")
                     End If
                     sr2.WriteLine("constraint " & (5 * (i - 1) + 2).ToString & " // side_" & i.ToString & "_cl")
