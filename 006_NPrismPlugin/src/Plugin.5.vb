@@ -10,14 +10,15 @@ Partial Public Class Plugin
         ' stops the preview.
         objHost.PlugInSendCommand("chdir """ & currentPath & """")
 
-        ' Only empty fields are rejected here. The texts are copied verbatim into PARAMETER lines,
+        ' Only empty fields are rejected here, except that the half angle, which both builders
+        ' parse, must be a number. The texts are copied verbatim into PARAMETER lines,
         ' so anything typed ends up in the file as written.
         If tbPYSideLength.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for the base side length of the pyramid!", "Prebuilt NPrism")
             Exit Sub
         End If
 
-        If tbPYHalfAngle.TextLength = 0 Then
+        If Not Double.TryParse(tbPYHalfAngle.Text, Nothing) Then
             objHost.PlugInShowMessage("Please enter a real number for the base half angle of the pyramid!", "Prebuilt NPrism")
             Exit Sub
         End If
