@@ -217,8 +217,8 @@ Partial Public Class Plugin
             sw.WriteLine("q1:0")
             sw.WriteLine("q2:0")
             ' The divergence of (0,0,z^2/2) is z, so this facet integral gives the gravity
-            ' potential of the volume. It uses the literal 9.80665, not gz.
-            sw.WriteLine("q3:rho*9.80665/sigma*z^2/2")
+            ' potential of the volume. It uses gz, as the contact-line terms do.
+            sw.WriteLine("q3:rho*gz/sigma*z^2/2")
             sw.WriteLine("")
             sw.WriteLine("vertices")
 
