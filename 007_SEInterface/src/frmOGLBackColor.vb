@@ -311,19 +311,19 @@ Public Class frmOGLBackColor
         If rbEAll.Checked = True Then
             ' Integer "/" in VB gives a Double. For example, R = 128 gives 128 / 255.0 ≈ 0.50196,
             ' R = 255 gives 1, and R = 0 gives 0.
-            Call ProcessCommand("set edge ergb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set edge ergb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set edge ergb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set edge ergb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge ergb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge ergb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         If rbEFixed.Checked = True Then
-            Call ProcessCommand("set edge where fixed ergb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set edge where fixed ergb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set edge where fixed ergb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set edge where fixed ergb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge where fixed ergb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge where fixed ergb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         If rbEUnfixed.Checked = True Then
-            Call ProcessCommand("set edge where not fixed ergb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set edge where not fixed ergb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set edge where not fixed ergb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set edge where not fixed ergb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge where not fixed ergb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set edge where not fixed ergb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         ' This is sent last, after the ergb values are in place.
         Call ProcessCommand("rgb_colors on")
@@ -522,19 +522,19 @@ Public Class frmOGLBackColor
         Call ProcessCommand("define facet attribute fbrgb real[3]")
       
         If rbFAll.Checked = True Then
-            Call ProcessCommand("set facet frgb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set facet frgb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set facet frgb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set facet frgb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet frgb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet frgb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         If rbFFixed.Checked = True Then
-            Call ProcessCommand("set facet where fixed frgb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set facet where fixed frgb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set facet where fixed frgb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set facet where fixed frgb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet where fixed frgb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet where fixed frgb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         If rbFunFixed.Checked = True Then
-            Call ProcessCommand("set facet where not fixed frgb[1] " & (cR / 255.0).ToString)
-            Call ProcessCommand("set facet where not fixed frgb[2] " & (cG / 255.0).ToString)
-            Call ProcessCommand("set facet where not fixed frgb[3] " & (cB / 255.0).ToString)
+            Call ProcessCommand("set facet where not fixed frgb[1] " & (cR / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet where not fixed frgb[2] " & (cG / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
+            Call ProcessCommand("set facet where not fixed frgb[3] " & (cB / 255.0).ToString(System.Globalization.CultureInfo.InvariantCulture))
         End If
         ' This is sent only after all three frgb channels are set.
         Call ProcessCommand("rgb_colors on")
