@@ -467,7 +467,7 @@ Partial Public Class frmOpenStar
             .WriteLine("foreach facet ff where not fixed do {set ff frontbody body_id}")
             .WriteLine("body[body_id].target := " + tbVolume.Text)
 
-            If cbCentralCylinder.Checked = True Then
+            If cbCentralCylinder.Checked = True AndAlso ComboBox.SelectedIndex = 0 Then
                 ' Central Cylinder Section
                 .WriteLine("body[body_id].volconst := -pi*" + tbCylinderRadius.Text + "^2*vane_l")
                 .WriteLine("{refine edge where on_constraint central_cylinder}3")
