@@ -440,6 +440,8 @@ Partial Public Class frmOpenStar
                     str.WriteLine("formula: x - x_m_" & i.ToString)
                 ElseIf (2 * (i - 1) / vane_ct) = 0.5 Then
                     str.WriteLine("formula: y - y_m_" & i.ToString)
+                ElseIf (2 * (i - 1) / vane_ct) = 1 Then
+                    str.WriteLine("formula: x - x_m_" & i.ToString)
                 ElseIf (2 * (i - 1) / vane_ct) = 1.5 Then
                     str.WriteLine("formula: y - y_m_" & i.ToString)
                 Else
@@ -620,37 +622,37 @@ Partial Public Class frmOpenStar
 
                     If cbCentralCylinder.Checked Then
                         ' Create cylinder points - OPTIONAL
-                        str.WriteLine((10 * vane_ct + 3).ToString & "   " & tbCylinderRadius.Text & "    0   vane_l  fixed")
-                        str.WriteLine((10 * vane_ct + 4).ToString & "   0    " & tbCylinderRadius.Text & "    vane_l  fixed")
-                        str.WriteLine((10 * vane_ct + 5).ToString & "   -" & tbCylinderRadius.Text & "    0   vane_l  fixed")
-                        str.WriteLine((10 * vane_ct + 6).ToString & "   0    -" & tbCylinderRadius.Text & "    vane_l  fixed")
+                        str.WriteLine((22 * vane_ct + 3).ToString & "   " & tbCylinderRadius.Text & "    0   vane_l  fixed")
+                        str.WriteLine((22 * vane_ct + 4).ToString & "   0    " & tbCylinderRadius.Text & "    vane_l  fixed")
+                        str.WriteLine((22 * vane_ct + 5).ToString & "   -" & tbCylinderRadius.Text & "    0   vane_l  fixed")
+                        str.WriteLine((22 * vane_ct + 6).ToString & "   0    -" & tbCylinderRadius.Text & "    vane_l  fixed")
 
-                        str.WriteLine((10 * vane_ct + 7).ToString & "   " & tbCylinderRadius.Text & "    0   vane_l + " & tbCylinderHeight.Text & "  fixed")
-                        str.WriteLine((10 * vane_ct + 8).ToString & "   0    " & tbCylinderRadius.Text & "    vane_l + " & tbCylinderHeight.Text & "  fixed")
-                        str.WriteLine((10 * vane_ct + 9).ToString & "   -" & tbCylinderRadius.Text & "    0   vane_l + " & tbCylinderHeight.Text & "  fixed")
-                        str.WriteLine((10 * vane_ct + 10).ToString & "   0    -" & tbCylinderRadius.Text & "    vane_l + " & tbCylinderHeight.Text & "  fixed")
+                        str.WriteLine((22 * vane_ct + 7).ToString & "   " & tbCylinderRadius.Text & "    0   vane_l + " & tbCylinderHeight.Text & "  fixed")
+                        str.WriteLine((22 * vane_ct + 8).ToString & "   0    " & tbCylinderRadius.Text & "    vane_l + " & tbCylinderHeight.Text & "  fixed")
+                        str.WriteLine((22 * vane_ct + 9).ToString & "   -" & tbCylinderRadius.Text & "    0   vane_l + " & tbCylinderHeight.Text & "  fixed")
+                        str.WriteLine((22 * vane_ct + 10).ToString & "   0    -" & tbCylinderRadius.Text & "    vane_l + " & tbCylinderHeight.Text & "  fixed")
 
-                        str.WriteLine((10 * vane_ct + 11).ToString & "    " & tbCylinderRadius.Text & "*cos(0*pi/3)   " & tbCylinderRadius.Text & "*sin(0*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
-                        str.WriteLine((10 * vane_ct + 12).ToString & "    " & tbCylinderRadius.Text & "*cos(1*pi/3)   " & tbCylinderRadius.Text & "*sin(1*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
-                        str.WriteLine((10 * vane_ct + 13).ToString & "    " & tbCylinderRadius.Text & "*cos(2*pi/3)   " & tbCylinderRadius.Text & "*sin(2*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
-                        str.WriteLine((10 * vane_ct + 14).ToString & "    " & tbCylinderRadius.Text & "*cos(3*pi/3)   " & tbCylinderRadius.Text & "*sin(3*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
-                        str.WriteLine((10 * vane_ct + 15).ToString & "    " & tbCylinderRadius.Text & "*cos(4*pi/3)   " & tbCylinderRadius.Text & "*sin(4*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
-                        str.WriteLine((10 * vane_ct + 16).ToString & "    " & tbCylinderRadius.Text & "*cos(5*pi/3)   " & tbCylinderRadius.Text & "*sin(5*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 11).ToString & "    " & tbCylinderRadius.Text & "*cos(0*pi/3)   " & tbCylinderRadius.Text & "*sin(0*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 12).ToString & "    " & tbCylinderRadius.Text & "*cos(1*pi/3)   " & tbCylinderRadius.Text & "*sin(1*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 13).ToString & "    " & tbCylinderRadius.Text & "*cos(2*pi/3)   " & tbCylinderRadius.Text & "*sin(2*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 14).ToString & "    " & tbCylinderRadius.Text & "*cos(3*pi/3)   " & tbCylinderRadius.Text & "*sin(3*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 15).ToString & "    " & tbCylinderRadius.Text & "*cos(4*pi/3)   " & tbCylinderRadius.Text & "*sin(4*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
+                        str.WriteLine((22 * vane_ct + 16).ToString & "    " & tbCylinderRadius.Text & "*cos(5*pi/3)   " & tbCylinderRadius.Text & "*sin(5*pi/3)  vane_l + " & tbCylinderHeight.Text & "/2 constraints central_cylinder even_distri")
                     End If
 
                 Case eCurvature.CONVEX
                     For i As Integer = 1 To vane_ct
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 1).ToString & "   disp*cos(" & (i - 1).ToString & "*beta)    disp*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint z_zone wall_" & i.ToString & " wall_inner_edge_" & i.ToString)
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 2).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 3).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 4).ToString & "   disp*cos(" & (i - 1).ToString & "*beta)    disp*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint z_zone wall_" & i.ToString & " wall_inner_edge_" & i.ToString)
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 5).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
-                        str.WriteLine((4 * vane_ct + 6 * (i - 1) + 6).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 1).ToString & "   disp*cos(" & (i - 1).ToString & "*beta)    disp*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint z_zone wall_" & i.ToString & " wall_inner_edge_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 2).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 3).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 4).ToString & "   disp*cos(" & (i - 1).ToString & "*beta)    disp*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint z_zone wall_" & i.ToString & " wall_inner_edge_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 5).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.1*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
+                        str.WriteLine((8 * vane_ct + 6 * (i - 1) + 6).ToString & "   0.9*(disp + vane_w)*cos(" & (i - 1).ToString & "*beta)   0.9*(disp + vane_w)*sin(" & (i - 1).ToString & "*beta)   0.9*vane_l    constraint lid_outer_edge_in z_zone wall_" & i.ToString)
                     Next
 
                     ' DISPLACEMENT POINTS
-                    str.WriteLine((10 * vane_ct + 1).ToString & "   0   0   0.1*vane_l    constraint x_center y_center")
-                    str.WriteLine((10 * vane_ct + 2).ToString & "   0   0   0.9*vane_l    constraint x_center y_center")
+                    str.WriteLine((14 * vane_ct + 1).ToString & "   0   0   0.1*vane_l    constraint x_center y_center")
+                    str.WriteLine((14 * vane_ct + 2).ToString & "   0   0   0.9*vane_l    constraint x_center y_center")
             End Select
             str.WriteLine("")
 
@@ -784,58 +786,58 @@ Partial Public Class frmOpenStar
 
                     If cbCentralCylinder.Checked Then
                         ' main lid walls
-                        str.WriteLine((40 * vane_ct + 1).ToString & " " & (10 * vane_ct + 3).ToString & " " & (10 * vane_ct + 4).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 2).ToString & " " & (10 * vane_ct + 4).ToString & " " & (10 * vane_ct + 5).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 3).ToString & " " & (10 * vane_ct + 5).ToString & " " & (10 * vane_ct + 6).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 4).ToString & " " & (10 * vane_ct + 6).ToString & " " & (10 * vane_ct + 3).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 1).ToString & " " & (22 * vane_ct + 3).ToString & " " & (22 * vane_ct + 4).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 2).ToString & " " & (22 * vane_ct + 4).ToString & " " & (22 * vane_ct + 5).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 3).ToString & " " & (22 * vane_ct + 5).ToString & " " & (22 * vane_ct + 6).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 4).ToString & " " & (22 * vane_ct + 6).ToString & " " & (22 * vane_ct + 3).ToString & "  constraint central_cylinder upper_lid color red fixed bare")
 
-                        str.WriteLine((40 * vane_ct + 5).ToString & " " & (10 * vane_ct + 7).ToString & " " & (10 * vane_ct + 8).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 6).ToString & " " & (10 * vane_ct + 8).ToString & " " & (10 * vane_ct + 9).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 7).ToString & " " & (10 * vane_ct + 9).ToString & " " & (10 * vane_ct + 10).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
-                        str.WriteLine((40 * vane_ct + 8).ToString & " " & (10 * vane_ct + 10).ToString & " " & (10 * vane_ct + 7).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 5).ToString & " " & (22 * vane_ct + 7).ToString & " " & (22 * vane_ct + 8).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 6).ToString & " " & (22 * vane_ct + 8).ToString & " " & (22 * vane_ct + 9).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 7).ToString & " " & (22 * vane_ct + 9).ToString & " " & (22 * vane_ct + 10).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
+                        str.WriteLine((40 * vane_ct + 8).ToString & " " & (22 * vane_ct + 10).ToString & " " & (22 * vane_ct + 7).ToString & "  constraint central_cylinder cylinder_upper_rim color red fixed bare")
 
-                        str.WriteLine((40 * vane_ct + 9).ToString & " " & (10 * vane_ct + 3).ToString & " " & (10 * vane_ct + 7).ToString & "  color red fixed no_refine bare")
-                        str.WriteLine((40 * vane_ct + 10).ToString & " " & (10 * vane_ct + 4).ToString & " " & (10 * vane_ct + 8).ToString & "  color red fixed no_refine bare")
-                        str.WriteLine((40 * vane_ct + 11).ToString & " " & (10 * vane_ct + 5).ToString & " " & (10 * vane_ct + 9).ToString & "  color red fixed no_refine bare")
-                        str.WriteLine((40 * vane_ct + 12).ToString & " " & (10 * vane_ct + 6).ToString & " " & (10 * vane_ct + 10).ToString & "  color red fixed no_refine bare")
+                        str.WriteLine((40 * vane_ct + 9).ToString & " " & (22 * vane_ct + 3).ToString & " " & (22 * vane_ct + 7).ToString & "  color red fixed no_refine bare")
+                        str.WriteLine((40 * vane_ct + 10).ToString & " " & (22 * vane_ct + 4).ToString & " " & (22 * vane_ct + 8).ToString & "  color red fixed no_refine bare")
+                        str.WriteLine((40 * vane_ct + 11).ToString & " " & (22 * vane_ct + 5).ToString & " " & (22 * vane_ct + 9).ToString & "  color red fixed no_refine bare")
+                        str.WriteLine((40 * vane_ct + 12).ToString & " " & (22 * vane_ct + 6).ToString & " " & (22 * vane_ct + 10).ToString & "  color red fixed no_refine bare")
 
                         ' Six-edge loop around the cylinder at half height, on central_cylinder_cl
                         ' and even_distri.
-                        str.WriteLine((40 * vane_ct + 13).ToString & " " & (10 * vane_ct + 11).ToString & " " & (10 * vane_ct + 12).ToString & " constraint central_cylinder_cl even_distri")
-                        str.WriteLine((40 * vane_ct + 14).ToString & " " & (10 * vane_ct + 12).ToString & " " & (10 * vane_ct + 13).ToString & " constraint central_cylinder_cl even_distri")
-                        str.WriteLine((40 * vane_ct + 15).ToString & " " & (10 * vane_ct + 13).ToString & " " & (10 * vane_ct + 14).ToString & " constraint central_cylinder_cl even_distri")
-                        str.WriteLine((40 * vane_ct + 16).ToString & " " & (10 * vane_ct + 14).ToString & " " & (10 * vane_ct + 15).ToString & " constraint central_cylinder_cl even_distri")
-                        str.WriteLine((40 * vane_ct + 17).ToString & " " & (10 * vane_ct + 15).ToString & " " & (10 * vane_ct + 16).ToString & " constraint central_cylinder_cl even_distri")
-                        str.WriteLine((40 * vane_ct + 18).ToString & " " & (10 * vane_ct + 16).ToString & " " & (10 * vane_ct + 11).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 13).ToString & " " & (22 * vane_ct + 11).ToString & " " & (22 * vane_ct + 12).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 14).ToString & " " & (22 * vane_ct + 12).ToString & " " & (22 * vane_ct + 13).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 15).ToString & " " & (22 * vane_ct + 13).ToString & " " & (22 * vane_ct + 14).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 16).ToString & " " & (22 * vane_ct + 14).ToString & " " & (22 * vane_ct + 15).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 17).ToString & " " & (22 * vane_ct + 15).ToString & " " & (22 * vane_ct + 16).ToString & " constraint central_cylinder_cl even_distri")
+                        str.WriteLine((40 * vane_ct + 18).ToString & " " & (22 * vane_ct + 16).ToString & " " & (22 * vane_ct + 11).ToString & " constraint central_cylinder_cl even_distri")
                     End If
 
                 Case eCurvature.CONVEX
                     For i As Integer = 1 To vane_ct - 1
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 1).ToString & " " & (10 * vane_ct + 1).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 1).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 2).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (4 * vane_ct + 6 * i + 1).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 3).ToString & " " & (10 * vane_ct + 2).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 4).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 4).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 4).ToString & " " & (4 * vane_ct + 6 * i + 4).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 5).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 6).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 2).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 7).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 3).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 8).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 9).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 10).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 11).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (4 * vane_ct + 6 * i + 2).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 12).ToString & " " & (4 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (4 * vane_ct + 6 * i + 3).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * i + 1).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * i + 4).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * i + 2).ToString & "  ")
+                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * i + 3).ToString & "  ")
                     Next
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & " " & (10 * vane_ct + 1).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (4 * vane_ct + 1).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & " " & (10 * vane_ct + 2).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & " " & (4 * vane_ct + 4).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 5).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 6).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 7).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (4 * vane_ct + 2).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & " " & (4 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (4 * vane_ct + 3).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 1).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 4).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 2).ToString & "  ")
+                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 3).ToString & "  ")
 
             End Select
             str.WriteLine("")
@@ -892,7 +894,7 @@ Partial Public Class frmOpenStar
 
                     If cbCentralCylinder.Checked Then
                         ' cylinder squares
-                        str.WriteLine((11 * vane_ct + 1).ToString & "   " & (20 * vane_ct + 13).ToString & "   " & (20 * vane_ct + 14).ToString & "   " & (20 * vane_ct + 15).ToString & "   " & (20 * vane_ct + 16).ToString & "   " & (20 * vane_ct + 17).ToString & "  " & (20 * vane_ct + 18).ToString & "   frontcolor lightblue gEnergy")
+                        str.WriteLine((11 * vane_ct + 1).ToString & "   " & (40 * vane_ct + 13).ToString & "   " & (40 * vane_ct + 14).ToString & "   " & (40 * vane_ct + 15).ToString & "   " & (40 * vane_ct + 16).ToString & "   " & (40 * vane_ct + 17).ToString & "  " & (40 * vane_ct + 18).ToString & "   frontcolor lightblue gEnergy")
                     End If
 
                 Case eCurvature.CONVEX
@@ -943,7 +945,7 @@ Partial Public Class frmOpenStar
             ' height vane_l. vane_ct = 4, area_omit = 0.1 and vane_l = 2 give 0.8.
             str.WriteLine("body[body_id].volconst := vane_ct*area_omit*vane_l")
 
-            If cbCentralCylinder.Checked Then
+            If cbCentralCylinder.Checked AndAlso ComboBox.SelectedIndex = eCurvature.STAR Then
                 ' This replaces the value set just above and also removes the cylinder column
                 ' pi*R^2*vane_l.
                 str.WriteLine("body[body_id].volconst := -pi*" & tbCylinderRadius.Text & "^2*vane_l + vane_ct*area_omit*vane_l")
