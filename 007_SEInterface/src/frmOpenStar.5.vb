@@ -10,17 +10,20 @@ Partial Public Class frmOpenStar
         If (ComboBox.SelectedIndex = 0) Then
             cbCentralCylinder.Visible = True
             cbCentralCylinder_CheckedChanged(sender, e)
+        Else
+            cbCentralCylinder.Visible = False
+            cbCentralCylinder_CheckedChanged(sender, e)
         End If
     End Sub
 
     ''' <summary>
     ''' Each branch places every field below the cylinder fields at fixed coordinates, so a field
-    ''' added or moved there needs a position in both branches. Checked shifts the rows down to make
+    ''' added or moved there needs a position in both branches. Checked with index 0 shifts the rows down to make
     ''' room for the radius and height fields: the vane count label goes from y 112 to 164, a gap of
     ''' 52, or two rows of 26.
     ''' </summary>
     Private Sub cbCentralCylinder_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cbCentralCylinder.CheckedChanged
-        If (cbCentralCylinder.Checked) Then
+        If (cbCentralCylinder.Checked AndAlso ComboBox.SelectedIndex = 0) Then
             labCylinderRadius.Visible = True
             tbCylinderRadius.Visible = True
             labCylinderHeight.Visible = True
