@@ -72,7 +72,7 @@ Partial Public Class frmOutput
             ghistoryindex += 1
             ' Down clamps at the last item instead of running past the end of the list.
             If (ghistoryindex > lstCommandHistory.Items.Count - 1) Then ghistoryindex = lstCommandHistory.Items.Count - 1
-            txtUserInput.Text = lstCommandHistory.Items(ghistoryindex).ToString
+            If (ghistoryindex > 0) Then txtUserInput.Text = lstCommandHistory.Items(ghistoryindex).ToString
         End If
     End Sub
 
