@@ -95,7 +95,9 @@ Partial Public Class frmParIncRun
 
         If n1 <= n2 Then
 
+            txtBox.Visible = True
             txtBox.Text = ""
+            chkBox.Visible = True
             chkBox.Enabled = True
             chkBox.Checked = False
 
@@ -154,10 +156,10 @@ Partial Public Class frmParIncRun
                         lbControl.Items.Add(gParName(i - 1))
 
                         If gParName(i - 1).ToUpper.Contains("BOND") Then
-                            lbControl.SelectedIndex = i - 1
+                            lbControl.SelectedIndex = lbControl.Items.Count - 1
                         End If
                         If gParName(i - 1).ToUpper.Contains("CONTACTANGLE") OrElse gParName(i - 1).ToUpper.Contains("CONTACT_ANGLE") Then
-                            lbVariable.SelectedIndex = i - 1
+                            lbVariable.SelectedIndex = lbVariable.Items.Count - 1
                         End If
                     Else
                         customcontrols(i).Visible = False
@@ -173,10 +175,10 @@ Partial Public Class frmParIncRun
             Next
         End If
 
-        ' With two or more parameters both lists get a selection, and the two are kept apart. For
-        ' example, if the variable list sits on 0, the control list goes to 1. With one parameter
+        ' With two or more listed parameters both lists get a selection, and the two are kept
+        ' apart. For example, if the variable list sits on 0, the control list goes to 1. With one
         ' or none, the first tab is forced because tab 1 needs two different selections.
-        If gParNameSiz > 1 Then
+        If lbVariable.Items.Count > 1 Then
             If lbControl.SelectedIndex = -1 Then
                 If lbVariable.SelectedIndex = 0 Then
                     lbControl.SelectedIndex = 1
@@ -197,7 +199,7 @@ Partial Public Class frmParIncRun
 
 
         ' Quantity rows are cleared or hidden first, and the names are filled in below. Rows in
-        ' range are not made visible again, so a row hidden earlier stays hidden.
+        ' range are made visible again.
         tbCleanUp2(tbQuant1, cbQuant1, 1, gQuantitySize)
         tbCleanUp2(tbQuant2, cbQuant2, 2, gQuantitySize)
         tbCleanUp2(tbQuant3, cbQuant3, 3, gQuantitySize)
@@ -311,7 +313,7 @@ Partial Public Class frmParIncRun
         gfrmConvRunSetup_fine.PSFdirectory = ""
 
         ' The sweep button is enabled when either settings dialog was not cancelled.
-        If gfrmConvRunSetup_fine.myDialogResult <> DialogResult.Cancel Or gfrmPSSetup.myDialogResult <> DialogResult.Cancel Then
+        If gfrmConvRunSetup_fine.myDialogResult <> DialogResult.Cancel OrElse (tcPSFtype.SelectedIndex = 0 AndAlso gfrmPSSetup.myDialogResult <> DialogResult.Cancel) Then
             btnSweepRun.Enabled = True
         End If
 
@@ -341,7 +343,7 @@ Partial Public Class frmParIncRun
         Using regeln_text As System.IO.StreamWriter = File.CreateText(txbBatchInputFileName)
             For idx As Integer = 1 To 15
 
-                If tcPSFtype.SelectedIndex = 1 AndAlso customcontrols(idx).Visible AndAlso lbVariable.SelectedIndex <> idx - 1 _
+                If tcPSFtype.SelectedIndex = 1 AndAlso customcontrols(idx).Visible AndAlso Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) _
                 AndAlso (customcontrols(idx).ValueType = ValueTypes.Iteration OrElse customcontrols(idx).ValueType = ValueTypes.List) Then
                     If customcontrols(idx).Name_.Text.ToUpper = "BODY[1].TARGET" Then
                         regeln_text.WriteLine(customcontrols(idx).Name_.Text)
@@ -367,7 +369,7 @@ Partial Public Class frmParIncRun
 
                 If tcPSFtype.SelectedIndex = 1 Then
                     'par inc run
-                    If customcontrols(idx).Visible AndAlso lbVariable.SelectedIndex <> idx - 1 _
+                    If customcontrols(idx).Visible AndAlso Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) _
                     AndAlso (customcontrols(idx).ValueType = ValueTypes.Iteration OrElse customcontrols(idx).ValueType = ValueTypes.List) Then
                         If customcontrols(idx).Name_.Text.ToUpper <> "BODY[1].TARGET" Then
                             regeln_text.WriteLine(customcontrols(idx).Name_.Text)
@@ -380,7 +382,7 @@ Partial Public Class frmParIncRun
                         End If
                     Else
                         'par
-                        If lbVariable.SelectedIndex <> idx - 1 Then
+                        If Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) Then
                             parameterValueChange(customcontrols(idx).Name_.Text, customcontrols(idx).Value.Text)
                             gFixedParCnt += 1
                         End If
