@@ -106,25 +106,25 @@ Partial Public Class frmParIncRun
             ' uses.
             gParStudyID = 2 ' update the parameter study ID in order to use a value different from that generated from the iteration value
             Try
-                ' customcontrols rows are numbered 1 to 15 while list indexes start at 0, hence
-                ' the +1. InvariantCulture makes "1.5" parse the same under every locale.
-                guess_variable_value_initial = Double.Parse(Me.customcontrols(lbControl.SelectedIndex + 1).Value.Text, Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture)
+                ' Hidden rows have no list entry, so the row is found by its name. InvariantCulture
+                ' makes "1.5" parse the same under every locale; "1,5" is 1.5, as in the row's Values.
+                guess_variable_value_initial = Double.Parse(Me.customcontrols(RowOf(lbControl)).Value.Text.Replace(",", "."), Globalization.NumberStyles.Any, Globalization.CultureInfo.InvariantCulture)
             Catch
                 show_message("Error in selected 'Control' text", "Parameter Sweep Function")
                 Exit Sub
             End Try
 
             guess_variable_value = guess_variable_value_initial
-            guess_variable_name = Me.customcontrols(lbControl.SelectedIndex + 1).Name_.Text
+            guess_variable_name = Me.customcontrols(RowOf(lbControl)).Name_.Text
             gVarParSel = True
             ' The Variable row must hold an iteration, whose Values are (0) start, (1) increment
             ' and (2) end.
-            If Me.customcontrols(lbVariable.SelectedIndex + 1).ValueType = ValueTypes.Iteration Then
-                iterated_variable_value = Me.customcontrols(lbVariable.SelectedIndex + 1).Values(0)
-                iterated_variable_start = Me.customcontrols(lbVariable.SelectedIndex + 1).Values(0)
-                iterated_variable_inc = Me.customcontrols(lbVariable.SelectedIndex + 1).Values(1)
-                iterated_variable_end = Me.customcontrols(lbVariable.SelectedIndex + 1).Values(2)
-                iterated_variable_name = Me.customcontrols(lbVariable.SelectedIndex + 1).Name_.Text
+            If Me.customcontrols(RowOf(lbVariable)).ValueType = ValueTypes.Iteration Then
+                iterated_variable_value = Me.customcontrols(RowOf(lbVariable)).Values(0)
+                iterated_variable_start = Me.customcontrols(RowOf(lbVariable)).Values(0)
+                iterated_variable_inc = Me.customcontrols(RowOf(lbVariable)).Values(1)
+                iterated_variable_end = Me.customcontrols(RowOf(lbVariable)).Values(2)
+                iterated_variable_name = Me.customcontrols(RowOf(lbVariable)).Name_.Text
                 'now include the setting of the initial,increment and end value of an iteration value.  This information is currently not
                 'use in the PSF, but may be needed in future updates
             Else
@@ -182,9 +182,8 @@ Partial Public Class frmParIncRun
             If Me.customcontrols(i).Visible AndAlso Me.customcontrols(i).ValueType = ValueTypes.Constant AndAlso Me.customcontrols(i).UIF.Checked Then
 
                 ' In a sweep every checked constant is collected. In a critical search the Control
-                ' and Variable rows are left out, since the search drives those values. i - 1 is
-                ' the matching list index.
-                If ((tcPSFtype.SelectedIndex = 0) OrElse ((i - 1 <> Me.lbControl.SelectedIndex) AndAlso (i - 1 <> Me.lbVariable.SelectedIndex))) Then
+                ' and Variable rows are left out, since the search drives those values.
+                If ((tcPSFtype.SelectedIndex = 0) OrElse ((i <> RowOf(lbControl)) AndAlso (i <> RowOf(lbVariable)))) Then
                     gConstName(gSelectParCnt) = Me.customcontrols(i).Name_.Text
                     gConstValue(gSelectParCnt) = Me.customcontrols(i).Value.Text
                     gSelectParCnt += 1
@@ -193,6 +192,17 @@ Partial Public Class frmParIncRun
             End If
         Next
     End Sub
+
+    ''' <summary>
+    ''' Row of the parameter selected in the list box, or 0 with none. Rows hidden by tbIntlz have
+    ''' no list entry, so list positions and row numbers can differ.
+    ''' </summary>
+    Private Function RowOf(ByVal lb As ListBox) As Integer
+        For i As Integer = 1 To 15
+            If customcontrols(i).Name_.Text.Equals(lb.SelectedItem) Then Return i
+        Next
+        Return 0
+    End Function
 
     Private Sub chkSelectPar(ByVal cb As Boolean, ByVal tb1 As TextBox, ByVal tb2 As TextBox)
         If cb Then
@@ -309,8 +319,8 @@ Partial Public Class frmParIncRun
         filename = filename.Remove(0, filename.LastIndexOf("/") + 1)
         Dim extIndex As Integer = filename.LastIndexOf(".")
         ' Example: "C:\runs\drop.fe" becomes "drop.txt". With no "." in the name, extIndex is -1
-        ' and Remove throws, and this call sits outside any Try.
-        filename = filename.Remove(extIndex) + ".txt"
+        ' and ".txt" is simply appended to the whole name.
+        filename = If(extIndex >= 0, filename.Remove(extIndex), filename) + ".txt"
 
         Using sw As New StreamWriter(bwdpath & "communication\history\" & filename) 'file used to store last used parsweep setting 
             ' The file is positional, with one value per line in a fixed order. Any reader must
