@@ -23,7 +23,7 @@ Partial Public Class frmParIncRun
     fn = gOriginalFilename.Remove(0, gOriginalFilename.LastIndexOf("\") + 1)
     fn = fn.Remove(0, fn.LastIndexOf("/") + 1)
     idx = fn.LastIndexOf(".")
-    fn = fn.Remove(idx) & ".txt"
+    fn = If(idx >= 0, fn.Remove(idx), fn) & ".txt"
 
 
     If File.Exists(bwdpath & "communication\history\" & fn) Then
@@ -46,10 +46,9 @@ Partial Public Class frmParIncRun
             lbVariable.SelectedIndex = sr.ReadLine()
             lbControl.SelectedIndex = sr.ReadLine()
             For idx = 1 To 15
-              ' The list boxes are 0-based and the controls are 1-based, so control idx is list
-              ' entry idx - 1. On tab 1, the parameters picked as variable and control cannot be
+              ' On tab 1, the parameters picked as variable and control cannot be
               ' included in the folder name.
-              If tcPSFtype.SelectedIndex = 1 AndAlso (lbVariable.SelectedIndex = idx - 1 Or lbControl.SelectedIndex = idx - 1) Then
+              If tcPSFtype.SelectedIndex = 1 AndAlso (RowOf(lbVariable) = idx Or RowOf(lbControl) = idx) Then
                 customcontrols(idx).DisableUIFCheckbox = True
               Else
                 customcontrols(idx).DisableUIFCheckbox = False
@@ -177,7 +176,7 @@ Partial Public Class frmParIncRun
             Else
               cbEquation1.Checked = False
             End If
-            tbEquation2.Text = sr.ReadLine
+            tbEquation1.Text = sr.ReadLine
 
             If sr.ReadLine() = "Equation2 = 1" Then
               cbEquation2.Checked = True
@@ -467,8 +466,8 @@ Partial Public Class frmParIncRun
         If customcontrols(idx).UIF.Checked AndAlso _
             customcontrols(idx).ValueType = ValueTypes.Constant AndAlso _
         (tcPSFtype.SelectedIndex = 0 OrElse _
-         (idx - 1 <> lbControl.SelectedIndex AndAlso _
-          idx - 1 <> lbVariable.SelectedIndex)) Then
+         (idx <> RowOf(lbControl) AndAlso _
+          idx <> RowOf(lbVariable))) Then
           s_folder_name += "_" & customcontrols(idx).Name_.Text & "_" & customcontrols(idx).Value.Text
         End If
       Next
@@ -477,8 +476,8 @@ Partial Public Class frmParIncRun
         If customcontrols(idx).UIF.Checked AndAlso _
             customcontrols(idx).ValueType = ValueTypes.Constant AndAlso _
         (tcPSFtype.SelectedIndex = 0 OrElse _
-         (idx - 1 <> lbControl.SelectedIndex AndAlso _
-          idx - 1 <> lbVariable.SelectedIndex)) Then
+         (idx <> RowOf(lbControl) AndAlso _
+          idx <> RowOf(lbVariable))) Then
           s_folder_name += "_" & customcontrols(idx).Name_.Text & "_" & customcontrols(idx).Value.Text
         End If
       Next
@@ -528,7 +527,7 @@ Partial Public Class frmParIncRun
   Private Sub lbControl_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tcPSFtype.SelectedIndexChanged, lbControl.SelectedIndexChanged, lbVariable.SelectedIndexChanged
     Dim idx As Integer
     For idx = 1 To 15
-      If tcPSFtype.SelectedIndex = 1 And (lbVariable.SelectedIndex = idx - 1 Or lbControl.SelectedIndex = idx - 1) Then
+      If tcPSFtype.SelectedIndex = 1 And (RowOf(lbVariable) = idx Or RowOf(lbControl) = idx) Then
         customcontrols(idx).DisableUIFCheckbox = True
       Else
         customcontrols(idx).DisableUIFCheckbox = False
