@@ -42,6 +42,7 @@ Public Class frmParameters
 
         ' The row is split on any character at or below a space. Missing words stay Nothing, which
         ' VB compares as equal to "".
+        If plist.SelectedItem Is Nothing Then Return
         S = plist.SelectedItem.ToString().TrimEnd()
         While (i < S.Length)
             If (S.Chars(i) <= " ") Then
@@ -78,9 +79,9 @@ Public Class frmParameters
                 End If
             End If
 
-            ' Trailing zeros are dropped only after a decimal point, and a bare point goes too:
-            ' "2.500" gives "2.5", "3.00" gives "3", "100" is unchanged.
-            Do While (txtValue.Text.Length > 0 AndAlso txtValue.Text(txtValue.Text.Length - 1) = "0" And txtValue.Text.Contains("."))
+            ' Trailing zeros are dropped only after a decimal point and with no exponent, and a bare
+            ' point goes too: "2.500" gives "2.5", "3.00" gives "3", "100" and "2.50e-10" are unchanged.
+            Do While (txtValue.Text.Length > 0 AndAlso txtValue.Text(txtValue.Text.Length - 1) = "0" And txtValue.Text.Contains(".") AndAlso Not txtValue.Text.ToUpper().Contains("E"))
                 txtValue.Text = txtValue.Text.Substring(0, txtValue.Text.Length - 1)
                 If (txtValue.Text(txtValue.Text.Length - 1) = ".") Then
                     txtValue.Text = txtValue.Text.Substring(0, txtValue.Text.Length - 1)
@@ -141,7 +142,7 @@ Public Class frmParameters
         SendCommand("printf ""  Non-Fixed Vertices : %d\n"", count(vertex where not fixed, id)", gSEProcess)
         SendCommand("printf ""     Non-Fixed Edges : %d\n"", count(edge where not fixed, id)", gSEProcess)
         SendCommand("printf ""    Non-Fixed Facets : %d\n"", count(facet where not fixed, id)", gSEProcess)
-        SendCommand("printf ""Non-Fixed facet Area : %d\n"", sum(facet where not fixed, area)", gSEProcess)
+        SendCommand("printf ""Non-Fixed facet Area : %f\n"", sum(facet where not fixed, area)", gSEProcess)
         SendCommand("printf ""\n""", gSEProcess)
         SendCommand("printf ""\n""", gSEProcess)
         SendCommand("print ""Geometric limits of vertices that are not fixed""", gSEProcess)
