@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Globalization
 
 ''' <summary>
 ''' Dialog driving the solver process. Browse imports and measures the geometry, the two
@@ -222,8 +223,8 @@ Public Class frmPreProcessing
 
     End Using
 
-    ' Each pass writes at most one block, the one whose fixed index equals side_counter. So sides
-    ' 1 to min(side_num, 15) each get one ca_sidewall and sidewall_tension pair, all from the same
+    ' Each pass writes one block, the one whose index equals side_counter. So sides
+    ' 1 to side_num each get one ca_sidewall and sidewall_tension pair, all from the same
     ' contact angle.
     For side_counter = 1 To side_num
 
@@ -242,6 +243,7 @@ Public Class frmPreProcessing
       txtbox_getxt(tbContactAngle, 13, side_counter)
       txtbox_getxt(tbContactAngle, 14, side_counter)
       txtbox_getxt(tbContactAngle, 15, side_counter)
+      If side_counter > 15 Then txtbox_getxt(tbContactAngle, side_counter, side_counter)
 
     Next
 
@@ -644,7 +646,8 @@ Public Class frmPreProcessing
     d_theta = 2.0 * Math.PI / side_num
     h_prism = side_num Mod 2
 
-    If Convert.ToDouble(tbFillRatio.Text) < 0.0 Then
+    Dim fill_ratio As Double
+    If Not Double.TryParse(tbFillRatio.Text, fill_ratio) OrElse fill_ratio < 0.0 Then
 
       show_message("Please enter a positive real number for Fill Ratio!", "PreProcessing")
       Exit Sub
@@ -735,13 +738,13 @@ Public Class frmPreProcessing
 
         ' Wedges are bounded by lines through the origin at angle pi/2 + theta. Comparing y with
         ' x·tan(...) flips for negative x, so the tests split on the sign of x, and the wedge that
-        ' crosses the y axis is tested on both halves. theta.ToString writes the current culture's
-        ' decimal separator into the script.
+        ' crosses the y axis is tested on both halves. theta is written with the invariant
+        ' culture's decimal separator into the script.
         theta = d_theta
 
         For num As Integer = 1 To side_num
           If num = 1 Then
-            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" + theta.ToString + ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" + theta.ToString(CultureInfo.InvariantCulture) + ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 1) + 1).ToString)
@@ -751,7 +754,7 @@ Public Class frmPreProcessing
 
           ElseIf 2 * num - 1 < side_num Then
 
-            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" & theta.ToString & ") && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" & theta.ToString(CultureInfo.InvariantCulture) & ") && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 1) + 1).ToString)
@@ -761,14 +764,14 @@ Public Class frmPreProcessing
 
           ElseIf 2 * num - 1 = side_num Then
 
-            new_file.WriteLine("                       if vv.x < 0 && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  { set vv constraint " & (5 * (num - 1) + 1).ToString)
             new_file.WriteLine("                                  };")
             new_file.WriteLine("                              };")
             new_file.WriteLine("                          };")
-            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" + theta.ToString + ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" + theta.ToString(CultureInfo.InvariantCulture) + ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 1) + 1).ToString)
@@ -778,7 +781,7 @@ Public Class frmPreProcessing
 
           ElseIf num = side_num Then
 
-            new_file.WriteLine("                       if vv.x > 0 && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 1) + 1).ToString)
@@ -788,7 +791,7 @@ Public Class frmPreProcessing
 
           Else
 
-            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" & theta.ToString & ") && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" & theta.ToString(CultureInfo.InvariantCulture) & ") && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 1) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 1) + 1).ToString)
@@ -812,7 +815,7 @@ Public Class frmPreProcessing
 
         For num As Integer = 1 To side_num + 1
           If num = 1 Then
-            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" + theta.ToString + ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" + theta.ToString(CultureInfo.InvariantCulture) + ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (side_num - 1) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (side_num - 1) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (side_num - 1) + 1).ToString)
@@ -822,7 +825,7 @@ Public Class frmPreProcessing
 
           ElseIf 2 * num - 2 < side_num Then
 
-            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" & theta.ToString & ") && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y > vv.x*tan(pi/2+" & theta.ToString(CultureInfo.InvariantCulture) & ") && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 2) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 2) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 2) + 1).ToString)
@@ -832,14 +835,14 @@ Public Class frmPreProcessing
 
           ElseIf 2 * num - 2 = side_num Then
 
-            new_file.WriteLine("                       if vv.x < 0 && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x < 0 && vv.y < vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 2) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 2) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 2) + 1).ToString)
             new_file.WriteLine("                                  };")
             new_file.WriteLine("                              };")
             new_file.WriteLine("                          };")
-            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" + theta.ToString + ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" + theta.ToString(CultureInfo.InvariantCulture) + ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 2) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 2) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 2) + 1).ToString)
@@ -849,7 +852,7 @@ Public Class frmPreProcessing
 
           ElseIf num = side_num + 1 Then
 
-            new_file.WriteLine("                       if vv.x > 0 && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 2) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 2) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 2) + 1).ToString)
@@ -859,7 +862,7 @@ Public Class frmPreProcessing
 
           Else
 
-            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" & theta.ToString & ") && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString & ") then")
+            new_file.WriteLine("                       if vv.x > 0 && vv.y < vv.x*tan(pi/2+" & theta.ToString(CultureInfo.InvariantCulture) & ") && vv.y > vv.x*tan(pi/2+" & (theta - d_theta).ToString(CultureInfo.InvariantCulture) & ") then")
             new_file.WriteLine("                          {if vv.on_constraint " & (5 * (num - 2) + 2).ToString & " == 0 then ")
             new_file.WriteLine("                              {if vv.on_constraint " & (5 * (num - 2) + 1).ToString & " == 0 then")
             new_file.WriteLine("                                  {set vv constraint " & (5 * (num - 2) + 1).ToString)
