@@ -23,6 +23,7 @@ Partial Public Class frmPrebNCTank
         rbCLInterface.Enabled = True
         inner_cylinder_load = False
         built_block_count = 0
+        vane_base_block = -1
 
         ' Fields are checked in order and only the first empty one is reported; nothing is sent to
         ' the solver until every check passes.
@@ -37,14 +38,18 @@ Partial Public Class frmPrebNCTank
 
         ElseIf tbSemiMajorLow.TextLength = 0 Then
             show_message("Please enter a real number for Semimajor Axis (lower)!", "Cylindrical/Spherical container")
-        ElseIf tbRad_a.Text < 0 Then
+        ElseIf Not IsNumeric(tbRad_a.Text) Or Not IsNumeric(tbRad_b.Text) Or Not IsNumeric(tbLength.Text) Or Not IsNumeric(tbSemiMajorUp.Text) Or Not IsNumeric(tbSemiMajorLow.Text) Then
+            show_message("Please enter real numbers for Radius, Length and Semimajor Axes!", "Cylindrical/Spherical container")
+        ElseIf tbRad_a.Text <= 0 Then
             show_message("Please enter a positive real number for Semimajor axis!", "Cylindrical/Spherical container")
 
-        ElseIf tbRad_b.Text < 0 Then
+        ElseIf tbRad_b.Text <= 0 Then
             show_message("Please enter a positive real number for Semiminor axis!", "Cylindrical/Spherical container")
 
         ElseIf tbLength.Text < 0 Then
             show_message("Please enter a positive real number or zero for Length!", "Cylindrical/Spherical container")
+        ElseIf Not rbCentrCyl.Checked AndAlso CDbl(tbLength.Text) > 2 * CDbl(tbRad_a.Text) Then
+            show_message("The Length is greater than twice the Radius of the spherical section, input a valid value please!", "Cylindrical/Spherical container")
 
         Else
             ' The solver's own output is silenced only when commands are not being echoed.
