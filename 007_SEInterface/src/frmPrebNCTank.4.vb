@@ -30,11 +30,17 @@ Partial Public Class frmPrebNCTank
             Exit Sub
         End If
 
-        ' Zero passes this check and is allowed. Only negative counts are rejected.
-        If Convert.ToInt16(tbNumberRingBaf.Text) < 0 Then
+        ' Zero passes this check and is allowed. Negative counts, text that is not an integer and
+        ' counts above 12 are rejected.
+        Dim nBaf As Short
+        If Not Short.TryParse(tbNumberRingBaf.Text, nBaf) OrElse nBaf < 0 Then
             show_message("Please enter a positive integer for number of baffles!", "Prebuilt Cylindrical Container")
             Exit Sub
+        ElseIf nBaf > 12 Then
+            show_message("Please enter at most 12 baffles!", "Prebuilt Cylindrical Container")
+            Exit Sub
         Else
+            Try
             ' Reloads the saved tank dump so each run adds baffles to the same starting model and
             ' not on top of a previous run.
             SendCommand("quietload on", gSEProcess)
@@ -58,12 +64,12 @@ Partial Public Class frmPrebNCTank
             End Using
 
             ' A count of 0 skips the loop, but the header, the zero-length arrays and the overall
-            ' commands are still written and read. Text that is not an integer, or is above Int16
-            ' range, throws here or at the check above.
+            ' commands are still written and read. Text that is not an integer is rejected by the
+            ' check above.
             Do Until countVar = Convert.ToInt16(tbNumberRingBaf.Text) + 1
                 ' Only the call whose index equals countVar assigns anything. The ByRef values are
                 ' declared outside the loop, so a value that is not set keeps the previous
-                ' baffle's value. Above 12 no box matches, so baffle 12's inputs repeat.
+                ' baffle's value. Counts above 12, for which no box matches, are rejected above.
                 txtbox_getxt(tbInnerRad_1, tbMultipZLoc_1, 1, countVar, rad_in, width, ZLoc, eta_inp, Sidx, Lidx)
                 txtbox_getxt(tbInnerRad_2, tbMultipZLoc_2, 2, countVar, rad_in, width, ZLoc, eta_inp, Sidx, Lidx)
                 txtbox_getxt(tbInnerRad_3, tbMultipZLoc_3, 3, countVar, rad_in, width, ZLoc, eta_inp, Sidx, Lidx)
@@ -133,9 +139,15 @@ Partial Public Class frmPrebNCTank
                         ' For the upper cap both the second and third conditions hold, so the
                         ' third line must stay last to override the cylinder value. Inner radius
                         ' is the local wall radius minus width.
+                        If Lidx = 1 Then
+                            sw.WriteLine("if " & x_ringbaf_ite & " < -len_cyl then " & rad_in_x & ":= rad*sqrt(1-(" & x_ringbaf_ite & "+len_cyl)^2/lower_cap_half_z^2)-" & width.ToString.Replace(",", "."))
+                            sw.WriteLine("if " & x_ringbaf_ite & " >= -len_cyl then " & rad_in_x & ":= rad-" & width.ToString.Replace(",", "."))
+                            sw.WriteLine("if " & x_ringbaf_ite & " > len_cyl then " & rad_in_x & ":= rad* sqrt(1-(" & x_ringbaf_ite & "-len_cyl)^2/upper_cap_half_z^2)-" & width.ToString.Replace(",", "."))
+                        Else
                         sw.WriteLine("if " & eta & "* vol_total < 2/3*pi*rad^2*lower_cap_half_z then " & rad_in_x & ":= rad*sqrt(1-(" & x_ringbaf_ite & "+len_cyl)^2/lower_cap_half_z^2)-" & width.ToString.Replace(",", "."))
                         sw.WriteLine("if " & eta & "* vol_total > 2/3*pi*rad^2*lower_cap_half_z then " & rad_in_x & ":= rad-" & width.ToString.Replace(",", "."))
                         sw.WriteLine("if " & eta & "* vol_total > (2/3*pi*rad^2*lower_cap_half_z" & " + pi*rad^2*2*len_cyl) then " & rad_in_x & ":= rad* sqrt(1-(" & x_ringbaf_ite & "-len_cyl)^2/upper_cap_half_z^2)-" & width.ToString.Replace(",", "."))
+                        End If
                     End If
 
                     sw.WriteLine("x_min_unfix := min(vertex where not fixed,x)")
@@ -261,6 +273,10 @@ Partial Public Class frmPrebNCTank
             ProcessCommand("showq")
 
             SendCommand("quiet off", gSEProcess)
+            Catch ex As FormatException
+                show_message("Please enter a real number for each baffle's size and location!", "Prebuilt Cylindrical Container")
+                SendCommand("quiet off", gSEProcess)
+            End Try
         End If
     End Sub
 
