@@ -20,6 +20,7 @@ Partial Public Class frmPrebNCTank
         rect_vane_loaded = False
         inner_cylinder_loaded = False
         built_block_count = 0
+        vane_base_block = -1
         ' Every preview restarts from snapshot 0, so clicking it again replaces the earlier
         ' preview instead of adding to it. The count is reset to 0 first, so this line always
         ' loads Preb_fueltank_tmp_0.dmp.
@@ -56,6 +57,10 @@ Partial Public Class frmPrebNCTank
             End If
             If tbPivVaneAngle.TextLength = 0 Then
                 show_message("Please enter a real number for Vane Angle!", "Cylindrical/Spherical container")
+                Exit Sub
+            End If
+            If tbCAVane.TextLength = 0 Then
+                show_message("Please enter a real number for Vane Contact Angle!", "Cylindrical/Spherical container")
                 Exit Sub
             End If
             SendCommand("x_pv_center := " & tbVaneCenterX.Text, gSEProcess)
@@ -112,6 +117,10 @@ Partial Public Class frmPrebNCTank
                 show_message("Please enter a real number for the length of the cylinder!", "Cylindrical/Spherical container")
                 Exit Sub
             End If
+            If tbCAInnerCylinder.Text.Length = 0 Then
+                show_message("Please enter a real number for the contact angle of the cylinder!", "Cylindrical/Spherical container")
+                Exit Sub
+            End If
             SendCommand("x_inner_cyl_center := " & tbCircleCenterX.Text, gSEProcess)
             SendCommand("y_inner_cyl_center := " & tbCircleCenterY.Text, gSEProcess)
             SendCommand("z_inner_cyl_center := " & tbCircleCenterZ.Text, gSEProcess)
@@ -152,9 +161,10 @@ Partial Public Class frmPrebNCTank
 
     Private Sub btnPivVaneRem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnPivVaneRem.Click
         SendCommand("quietload on ", gSEProcess)
-        ' The count goes down by one before the load, so this steps back one snapshot. For
-        ' example, after a preview the count is 1, and this click loads Preb_fueltank_tmp_0.dmp.
-        built_block_count = built_block_count - 1
+        ' The count goes down by one, but never below 0, before the load, so this steps back one
+        ' snapshot. For example, after a preview the count is 1, and this click loads Preb_fueltank_tmp_0.dmp.
+        If built_block_count > 0 Then built_block_count = built_block_count - 1
+        vane_base_block = -1
         SendCommand("load """ & fwdpath & "work/Preb_fueltank_tmp_" & built_block_count.ToString() & ".dmp""", gSEProcess)
         SendCommand("quietload off ", gSEProcess)
     End Sub
