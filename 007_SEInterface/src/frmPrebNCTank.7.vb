@@ -23,8 +23,9 @@ Partial Public Class frmPrebNCTank
 load:
         ' Restarts from the last dump, so each press rebuilds on the same saved state instead of
         ' stacking vanes onto a model that already has them.
+        If vane_base_block < 0 Then vane_base_block = built_block_count
         quiet_load(("load """ + fwdpath + "work/" + "Preb_fueltank_tmp_" _
-                    + (built_block_count).ToString + ".dmp""" _
+                    + (vane_base_block).ToString + ".dmp""" _
                     ), Not gComEchoed)
 
 vanes:
@@ -236,23 +237,15 @@ edges:
             sw.WriteLine("")
             sw.WriteLine("refine_special := {")
             sw.WriteLine("                   foreach edge ee where not fixed do ")
-            sw.WriteLine("                      {if ee.on_boundary 1 == 1 then")
-            sw.WriteLine("                          {if ee.length > length_threshold/2 then")
-            sw.WriteLine("                              {refine ee")
-            sw.WriteLine("                              }")
-            sw.WriteLine("                          };")
-            sw.WriteLine("                       if ee.on_boundary 2 == 1 then ")
-            sw.WriteLine("                          {if ee.length > length_threshold/2 then")
-            sw.WriteLine("                              {refine ee")
-            sw.WriteLine("                              }")
-            sw.WriteLine("                          };")
-            ' Only boundaries 1, 2 and the last vane's boundary are tested here, whatever the vane
-            ' count.
-            sw.WriteLine("                       if ee.on_boundary " + vane_number.ToString + " == 1 then ")
-            sw.WriteLine("                          {if ee.length > length_threshold/2 then")
-            sw.WriteLine("                              {refine ee")
-            sw.WriteLine("                              }")
-            sw.WriteLine("                          };")
+            sw.WriteLine("                      {")
+            ' Every vane's boundary is tested here, whatever the vane count.
+            For i = 1 To vane_number
+                sw.WriteLine("                       if ee.on_boundary " + i.ToString + " == 1 then ")
+                sw.WriteLine("                          {if ee.length > length_threshold/2 then")
+                sw.WriteLine("                              {refine ee")
+                sw.WriteLine("                              }")
+                sw.WriteLine("                          };")
+            Next i
             sw.WriteLine("                      }")
             sw.WriteLine("                  }")
         End Using
@@ -282,9 +275,9 @@ edges:
         SendCommand("quietload off", gSEProcess)
 
 
-        ' Increment before dumping, so the next press loads this dump. For example, a count of 2
-        ' loads _2 and writes _3.
-        built_block_count = built_block_count + 1
+        ' Set one past the loaded dump before dumping, so later steps load this dump. For example,
+        ' a count of 2 loads _2 and writes _3.
+        built_block_count = vane_base_block + 1
         SendCommand("dump """ + fwdpath + "work/" + "Preb_fueltank_tmp_" _
                 + (built_block_count).ToString + ".dmp""" _
                 , gSEProcess)
