@@ -149,10 +149,11 @@ Partial Public Class frmPrebNCTank
         ' Loading tank without the free surface
         quiet_load("load """ & fwdpath & "work/Preb_fueltank_tmp_" & _
                     built_block_count.ToString & ".dmp""", Not gComEchoed)
-        If tbFillRatio.TextLength = 0 Then
+        Dim fillRatio As Double
+        If tbFillRatio.TextLength = 0 OrElse Not Double.TryParse(tbFillRatio.Text, fillRatio) Then
             show_message("Please enter a real number for Fill Ratio!", "Cylindrical/Spherical container")
             Exit Sub
-        ElseIf Convert.ToDouble(tbFillRatio.Text) < 0 Then
+        ElseIf fillRatio < 0 Then
             show_message("Please enter a positive real number for Fill Ratio!", "Cylindrical/Spherical container")
             Exit Sub
         End If
@@ -164,7 +165,7 @@ Partial Public Class frmPrebNCTank
         If rbBubbleInterface.Checked Then
             If rbBubbleInterface.Enabled Then
                 gFreeSrfCfg = 1
-                If tbFSCentX.TextLength = 0 Then
+                If tbFSCentX.TextLength = 0 OrElse tbFSCentY.TextLength = 0 OrElse tbFSCentZ.TextLength = 0 Then
                     show_message("Please enter a real number for the Center of Free Surface!", "Cylindrical/Spherical container")
                     Exit Sub
                 End If
