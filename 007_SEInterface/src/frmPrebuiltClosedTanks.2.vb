@@ -59,6 +59,7 @@ Partial Public Class frmPrebuiltClosedTanks
 
         Dim Operate As String
         Dim message As String
+        Dim dimValue As Double
 
         FILE_NAME = fwdpath & "prebuilt\cyl_section_ellip_cone_dome\preb_ringbaf.ses"
 
@@ -76,16 +77,16 @@ Partial Public Class frmPrebuiltClosedTanks
         ElseIf tbSemiMajorLow.TextLength = 0 Then
             message = "Please enter a real number for the Lower Dome Length!"
             show_message(message, Operate)
-        ElseIf Convert.ToDouble(tbRadius.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbRadius.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Radius of the cylindrical section!"
             show_message(message, Operate)
-        ElseIf Convert.ToDouble(tbLength.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbLength.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Length of the cylindrical section!"
             show_message(message, Operate)
-        ElseIf Convert.ToDouble(tbSemiMajorUp.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbSemiMajorUp.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Upper Dome Length!"
             show_message(message, Operate)
-        ElseIf Convert.ToDouble(tbSemiMajorLow.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbSemiMajorLow.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Lower Dome Length!"
             show_message(message, Operate)
         Else
@@ -174,7 +175,7 @@ Partial Public Class frmPrebuiltClosedTanks
                 SendCommand("long_b := " & tbSemiMajorLow.Text, gSEProcess)
 
                 If rbUpperEllipse.Checked Then
-                    SendCommand("vol_total := vol_total + 2/3*pi*rad^2*long_a", gSEProcess)
+                    SendCommand("vol_total := vol_total + 2/3*pi*rad_junc^2*long_a", gSEProcess)
                     SendCommand("ellipse_up_cap_idx := 1", gSEProcess)
                     SendCommand("cone_up_cap_idx := 0", gSEProcess)
                     ' This is an ellipsoid centred on the upper junction at x = len_cyl, with
@@ -183,7 +184,7 @@ Partial Public Class frmPrebuiltClosedTanks
                     SendCommand("{define constraint upcap formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 + (x-len_cyl)^2 = long_a^2;}", gSEProcess)
                     SendCommand("{define constraint upcap_in nonpositive formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 + (x-len_cyl)^2 - long_a^2;}", gSEProcess)
                 Else
-                    SendCommand("vol_total := vol_total + 1/3*pi*rad^2*long_a", gSEProcess)
+                    SendCommand("vol_total := vol_total + 1/3*pi*rad_junc^2*long_a", gSEProcess)
                     SendCommand("ellipse_up_cap_idx := 0", gSEProcess)
                     SendCommand("cone_up_cap_idx := 1", gSEProcess)
                     ' This is a cone with radius rad_junc at x = len_cyl and its apex at x =
@@ -192,7 +193,7 @@ Partial Public Class frmPrebuiltClosedTanks
                     SendCommand("{define constraint upcap_in nonpositive formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 - (x-len_cyl-long_a)^2 = 0;}", gSEProcess)
                 End If
                 If rbLowerEllipse.Checked Then
-                    SendCommand("vol_total := vol_total + 2/3*pi*rad^2*long_b", gSEProcess)
+                    SendCommand("vol_total := vol_total + 2/3*pi*rad_junc^2*long_b", gSEProcess)
                     SendCommand("ellipse_low_cap_idx := 1", gSEProcess)
                     SendCommand("cone_low_cap_idx := 0", gSEProcess)
                     ' Mirror of the upper dome, placed at x = -len_cyl and pointing towards
@@ -200,7 +201,7 @@ Partial Public Class frmPrebuiltClosedTanks
                     SendCommand("{define constraint lowcap formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 + (x+len_cyl)^2 = long_b^2;}", gSEProcess)
                     SendCommand("{define constraint lowcap_in nonpositive formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 + (x+len_cyl)^2 - long_b^2;}", gSEProcess)
                 Else
-                    SendCommand("vol_total := vol_total + 1/3*pi*rad^2*long_b", gSEProcess)
+                    SendCommand("vol_total := vol_total + 1/3*pi*rad_junc^2*long_b", gSEProcess)
                     SendCommand("ellipse_low_cap_idx := 0", gSEProcess)
                     SendCommand("cone_low_cap_idx := 1", gSEProcess)
                     SendCommand("{define constraint lowcap formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 - (x+len_cyl+long_b)^2 = 0;}", gSEProcess)
@@ -227,7 +228,7 @@ Partial Public Class frmPrebuiltClosedTanks
         ' Row k, counted from 1, is shown only when the count exceeds k-1. A count of 3 shows rows
         ' 1 to 3. A count of zero or less hides all rows, and any count above 12 shows all of
         ' them.
-        number_ring_baf = Convert.ToInt16(tbNumberRingBaf.Text)
+        Call Int16.TryParse(tbNumberRingBaf.Text, number_ring_baf)
 
         Call textbox_stats(labRingBaf_1, tbInnerRad_1, tbMultipZLoc_1, number_ring_baf, 0)
 
