@@ -107,19 +107,26 @@ Partial Public Class frmPrebuiltClosedTanks
 
                     sw.WriteLine(eta_tx_array & ":=" & eta_txt)
 
+                    Dim eta_val As Double
+                    If Not Double.TryParse(eta_txt, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, eta_val) Then
+                        show_message("Please enter a real number for the fill level!", "Prebuilt Closed Container")
+                        SendCommand("quiet off", gSEProcess)
+                        Exit Sub
+                    End If
+
                     ' The tank lies along x: a cylinder of radius rad from -len_cyl to len_cyl,
                     ' with an elliptical dome of semi-axis long_b below -len_cyl and long_a above
                     ' len_cyl. eta is the fraction of vol_total lying below the baffle. This
                     ' branch is taken when that volume fits in the lower half-ellipsoid,
                     ' 2/3*pi*rad^2*long_b. The form fields must hold the same values the model
                     ' uses, since this check picks which formula is written.
-                    If ((Convert.ToDouble(eta_txt)) * vol_total <= (2 / 3 * Math.PI * rad ^ 2 * long_b)) Then
+                    If (eta_val * vol_total <= (2 / 3 * Math.PI * rad ^ 2 * long_b)) Then
                         ' The cap volume of a dome is cubic in depth. The cos(acos(...)/3 +
                         ' 4*pi/3) form is the trigonometric root of that cubic that falls inside
                         ' the dome.
                         sw.WriteLine("if " & eta_tx_array & "* vol_total < 2/3*pi*rad^2*long_b then " & x_ringbaf_arr & ":= -(len_cyl + 2*long_b*Cos(1/3*acos(-1+3/2* " & eta_tx_array & "*vol_total/pi/long_b/rad^2) + 4*pi/3))")
                         sw.WriteLine(rad_outer_id & ":= rad*sqrt(1-(" & x_ringbaf_arr & "+len_cyl)^2/long_b^2)")
-                    ElseIf ((Convert.ToDouble(eta_txt)) * vol_total >= (2 / 3 * Math.PI * rad ^ 2 * long_b + Math.PI * rad ^ 2 * 2 * len_cyl)) Then
+                    ElseIf (eta_val * vol_total >= (2 / 3 * Math.PI * rad ^ 2 * long_b + Math.PI * rad ^ 2 * 2 * len_cyl)) Then
                         sw.WriteLine(x_ringbaf_arr & ":= len_cyl + 2*long_a*cos(1/3*acos(3/(2*rad^2)/long_a*(1-" & eta_tx_array & ")/pi*vol_total-1) + 4*pi/3)")
                         sw.WriteLine(rad_outer_id & ":= rad*sqrt(1-(" & x_ringbaf_arr & "-len_cyl)^2/long_a^2)")
                     Else
@@ -207,7 +214,7 @@ Partial Public Class frmPrebuiltClosedTanks
             ' Per-baffle commands are collected here and closed after the loop. They are then
             ' written as single named commands, so their order follows baffle numbering.
             cons_adj_ringbaf_out &= "cons_adj_ringbaf_" & s.ToString & "a; if cons_adj_ringbaf_idx_" & s.ToString & "==1 then  {cons_adj_ringbaf_" & s.ToString & "};"
-            topo_cl &= "cl_v_check_" & s.ToString & "; topo_cl_" & s.ToString & "; cons_adj_ringbaf_idx_" & s.ToString & ":= 0 "
+            topo_cl &= "cl_v_check_" & s.ToString & "; topo_cl_" & s.ToString & "; cons_adj_ringbaf_idx_" & s.ToString & ":= 0; "
             rtn_post_converg &= "; cl_v_check_" & s.ToString & "; cl_zone_" & s.ToString & ";"
             show_ringbaf &= "set facet color blue where fixed && on_constraint ringbaf_" & s.ToString & "_x;"
             hide_ringbaf &= "set facet color clear where fixed && on_constraint ringbaf_" & s.ToString & "_x;"
