@@ -355,7 +355,7 @@ Partial Public Class frmPrebuiltClosedTanks
             objWriter.WriteLine("				            {if vv.edge[e_id].vertex[1] on_constraint ringbaf_" & counter.ToString & "_ie_nonpos then vv_att_count += 1;")
             objWriter.WriteLine("				             if vv.edge[e_id].vertex[1].x >= " & x_ringbaf & " then")
             objWriter.WriteLine("                              {if vv.z > 0 then   ")
-            objWriter.WriteLine("                                  {if (vv.edge[e_id].vertex[1].z >0 && vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
+            objWriter.WriteLine("                                  {if vv.edge[e_id].vertex[1].z >0 && (vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
             objWriter.WriteLine("						                {vni_idx += 1;")
             objWriter.WriteLine("						                 v_nei_id[vni_idx] := vv.edge[e_id].vertex[1].id")
             objWriter.WriteLine("						                }")
@@ -373,7 +373,7 @@ Partial Public Class frmPrebuiltClosedTanks
             objWriter.WriteLine("                  print vni_idx; ")
             ' No line neighbour means the vertex is isolated; one means it is a line end. Both
             ' cases pull the smallest-x candidate onto the plane to extend the line.
-            objWriter.WriteLine("		            if vv_att_count == 0 then")
+            objWriter.WriteLine("		            if vv_att_count == 0 && vni_idx > 0 then")
             objWriter.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             objWriter.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             ' On equal x the later candidate wins, because the id is taken whenever a candidate
@@ -395,7 +395,7 @@ Partial Public Class frmPrebuiltClosedTanks
             objWriter.WriteLine("			                 set vertex[vni_x_min_id] vconadj 1;")
             objWriter.WriteLine("                          }")
             objWriter.WriteLine("			            };")
-            objWriter.WriteLine("		            if vv_att_count == 1 then")
+            objWriter.WriteLine("		            if vv_att_count == 1 && vni_idx > 0 then")
             objWriter.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             objWriter.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             objWriter.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
