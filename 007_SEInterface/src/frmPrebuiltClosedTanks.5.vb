@@ -31,6 +31,10 @@ Partial Public Class frmPrebuiltClosedTanks
             Call show_message("Please enter a real number for the length of the cylindrical tube!", "Prebuilt Closed Container")
             Exit Sub
         End If
+        If tbCTOffset.TextLength = 0 Then
+            Call show_message("Please enter a real number for the offset of the cylindrical tube!", "Prebuilt Closed Container")
+            Exit Sub
+        End If
 
         ' Reloading the saved tank first means each preview starts from the same geometry. Baffled
         ' tanks come from their own dump.
@@ -62,9 +66,7 @@ Partial Public Class frmPrebuiltClosedTanks
     End Sub
 
     Private Sub btnFreeSurfPrev_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnFreeSurfPrev.Click
-        ' Output is silenced only when command echo is off. The bubble branch turns it back on at
-        ' its end.
-        If gComEchoed = False Then SendCommand("quiet on", gSEProcess)
+        Dim tankLength As Double
         If tbFillRatio.TextLength = 0 Then
             Call show_message("Please enter a real number for Fill Ratio!", "Prebuilt Closed Container")
             Exit Sub
@@ -73,6 +75,13 @@ Partial Public Class frmPrebuiltClosedTanks
             Call show_message("Please enter a real number for the center of free surface!", "Prebuilt Closed Container")
             Exit Sub
         End If
+        If rbCLInterface.Checked AndAlso Not Double.TryParse(tbLength.Text, tankLength) Then
+            Call show_message("Please enter a real number for the Length of the cylindrical section!", "Prebuilt Closed Container")
+            Exit Sub
+        End If
+        ' Output is silenced only when command echo is off. It is turned back on at the end of
+        ' the preview.
+        If gComEchoed = False Then SendCommand("quiet on", gSEProcess)
 
         ' The three interface choices are separate tests. If none is checked, gFreeSrfCfg keeps
         ' whatever value an earlier preview left.
@@ -137,7 +146,7 @@ Partial Public Class frmPrebuiltClosedTanks
             SendCommand("fill_fraction_ini := " & tbFillRatio.Text, gSEProcess)
             SendCommand("ca_tank := " & tbFSCent.Text, gSEProcess)
             SendCommand("ca_cyl := " & tbFSCent.Text, gSEProcess)
-            If Convert.ToDouble(tbLength.Text) = 0 Then
+            If tankLength = 0 Then
                 If tbSemiMajorUp.Text = tbSemiMajorLow.Text Then
                     If tbRadius.Text = tbSemiMajorUp.Text Then
                         If cyl_tube_idx = True Then
@@ -148,7 +157,7 @@ Partial Public Class frmPrebuiltClosedTanks
                     End If
                 End If
             End If
-            If Convert.ToDouble(tbLength.Text) > 0 Then
+            If tankLength > 0 Then
                 If tbSemiMajorUp.Text = tbSemiMajorLow.Text Then
                     If tbRadius.Text = tbSemiMajorUp.Text Then
                         If cyl_tube_idx = True Then
@@ -169,6 +178,7 @@ Partial Public Class frmPrebuiltClosedTanks
 
             SendCommand("quietload off", gSEProcess)
         End If  '  Closed interface configuration
+        If gComEchoed = False Then SendCommand("quiet off", gSEProcess)
 
     End Sub
 
