@@ -37,9 +37,9 @@ Partial Public Class frmPrebuiltClosedTanks
                 tbLength.Text = (file.ReadLine).Substring(tLine.Length)
 
                 tLine = file.ReadLine
-                ' This uses the same ordering test as the tank type, so any line not sorting
-                ' before the literal selects the ellipse.
-                If String.Compare(tLine, "UpShape = 0") <> -1 Then
+                ' Unlike the tank type, this is an exact match, so only the literal line
+                ' selects the ellipse.
+                If String.Compare(tLine, "UpShape = 0") = 0 Then
                     rbUpperEllipse.Checked = True
                     rbUpperCone.Checked = False
                 Else
@@ -50,7 +50,7 @@ Partial Public Class frmPrebuiltClosedTanks
                 tbSemiMajorUp.Text = (file.ReadLine).Substring(tLine.Length)
 
                 tLine = file.ReadLine
-                If String.Compare(tLine, "LowShape = 0") <> -1 Then
+                If String.Compare(tLine, "LowShape = 0") = 0 Then
                     rbLowerEllipse.Checked = True
                     rbLowerCone.Checked = False
                 Else
@@ -68,14 +68,14 @@ Partial Public Class frmPrebuiltClosedTanks
                 tbNumberRingBaf.Text = (file.ReadLine).Substring(tLine.Length)
 
                 tLine = file.ReadLine
-                If String.Compare(tLine, "Size = 0") <> -1 Then
+                If String.Compare(tLine, "Size = 0") = 0 Then
                     rbInnerRad.Checked = True
                 Else
                     rbInnerRad.Checked = False
                 End If
 
                 tLine = file.ReadLine
-                If String.Compare(tLine, "Location = 0") <> -1 Then
+                If String.Compare(tLine, "Location = 0") = 0 Then
                     rbZLoc.Checked = True
                 Else
                     rbZLoc.Checked = False
@@ -159,7 +159,7 @@ Partial Public Class frmPrebuiltClosedTanks
                 tbCRZy.Text = (file.ReadLine).Substring(tLine.Length)
 
                 tLine = file.ReadLine
-                ' Unlike the earlier switches, this is an exact match; any other text or a missing
+                ' Unlike the tank type, this is an exact match; any other text or a missing
                 ' line clears the box.
                 If String.Compare(tLine, "Constraint-Adjustment = 1") = 0 Then
                     chbConAdjRingBaf.Checked = True
@@ -230,13 +230,15 @@ Partial Public Class frmPrebuiltClosedTanks
             ' the end, which truncates toward zero at two decimals. For example, R = 2, r = 0.5
             ' and offset = 0.5 give d0 = 3 and d = -173.205…, so "-173" becomes "-1.73".
             d = -100 * Math.Sqrt(d0)
-            S1 = (d).ToString
+            S1 = (d).ToString(System.Globalization.CultureInfo.InvariantCulture)
             If S1.LastIndexOf(".") > 0 Then
                 S1 = S1.Substring(0, S1.LastIndexOf("."))
+                S1 = "-" & S1.TrimStart("-"c).PadLeft(3, "0"c)
                 tbCTZLoc.Text = S1.Insert(S1.Length - 2, ".")
             Else
                 ' This branch covers a d with no fractional part; for example, -173 becomes
                 ' "-1.73".
+                S1 = "-" & S1.TrimStart("-"c).PadLeft(3, "0"c)
                 tbCTZLoc.Text = S1.Insert(S1.Length - 2, ".")
             End If
         Else
