@@ -36,7 +36,7 @@ Public Class frmPrebuiltRingBaffle
 
             ' Convert.ToInt16 rounds a fractional count (2.5 gives 2). A count of zero skips the
             ' loop, but ringbaf_setup still runs.
-            Do While i <> Convert.ToInt16(tbNumberRingBaf.Text)
+            Do While i <> Convert.ToInt16(Convert.ToDouble(tbNumberRingBaf.Text))
                 ' With z 0.5, spacing 2 and count 3, baffles sit at 0.5, 2.5 and 4.5.
                 TempZ = Convert.ToDouble(tbZLocation.Text) + (i * Convert.ToDouble(tbRBSpacing.Text))
                 SendCommand("z_ringbaf := " + TempZ.ToString, gSEProcess)
