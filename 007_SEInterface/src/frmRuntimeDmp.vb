@@ -23,7 +23,7 @@ Public Class frmRuntimeDmp
         Dim outFilename As String = gSessionID + "_inputFile"
         If (gLastFEDMP.Length > 0) Then
             outFilename = gLastFEDMP
-            If gLastFEDMP.Contains(".") Then
+            If gLastFEDMP.LastIndexOf("."c) > Math.Max(gLastFEDMP.LastIndexOf("\"c), gLastFEDMP.LastIndexOf("/"c)) Then
                 outFilename = outFilename.Substring(0, gLastFEDMP.LastIndexOf("."c)) ' Remove the extension from the string
             End If
             If outFilename.Contains("\") Then
