@@ -35,8 +35,13 @@ Public Class frmScatterPlot
     Sub plot(ByRef filename As String)
 
         ' The title doubles as the path that is read, so the window shows which file is plotted.
-        Me.Text = "C:\levolver\ScatterPlotData.txt"
+        Me.Text = filename
         Dim oneline As String, fields() As String
+
+        If Not File.Exists(Me.Text) Then
+            MessageBox.Show("The file could not be read: " & Me.Text)
+            Exit Sub
+        End If
 
         Using sr As New System.IO.StreamReader(Me.Text)
             oneline = sr.ReadLine
@@ -182,6 +187,7 @@ Public Class frmScatterPlot
                 e.Graphics.DrawLine(Pens.DarkRed, x1F, y1F - gfxsize, x1F, y1F + gfxsize)
             Next
         End If
+        myfont.Dispose()
     End Sub
 
 End Class
