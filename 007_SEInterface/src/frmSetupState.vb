@@ -39,10 +39,10 @@ Public Class frmSetupState
         Me.Hide()
     End Sub
     Private Sub btnUpdate_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnUpdate.Click
-        ' Cleared before validation, so an early return on bad input leaves the options empty, not
-        ' as they were.
-        gOption = ""
-        If Not IsNumeric(txbTEGraphFreq.Text) Then
+        ' Cleared only after validation, so an early return on bad input leaves the options as they
+        ' were.
+        Dim teFreq As Integer
+        If Not Integer.TryParse(txbTEGraphFreq.Text, teFreq) Then
             show_message("Please enter an integer for Total Energy Graph Update!", "Setup State")
             Exit Sub
         End If
@@ -63,6 +63,7 @@ Public Class frmSetupState
             End If
         End If
 
+        gOption = ""
         ' Each option adds a leading space in a fixed order. For example, A and G with 4 processes
         ' give " -a- -p4". The filename and process count follow their flag with no space.
         If cbOptionA.Checked Then
