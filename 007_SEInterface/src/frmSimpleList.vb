@@ -28,7 +28,7 @@ Public Class frmSimpleList
             ListBox1.SelectedIndex = 0
         ElseIf e.KeyCode = Keys.Up Then
             Dim newindex As Integer = ListBox1.SelectedIndex - 1
-            If newindex > 0 Then
+            If newindex >= 0 Then
                 If constraintmode Then
                     ' In constraint mode, walk back to the nearest line starting with
                     ' "constraint", stopping at index 0.
