@@ -26,56 +26,61 @@ Public Class frmSurfaceInCones
         ' Inputs are saved before any model is loaded, so they are kept even if loading fails.
         save_txtBox_values()
         gFileType = 1
+        Dim axesRatio As Double
+        If Not Double.TryParse(tbAxesRatio.Text, axesRatio) Then
+            show_message("Please enter a real number for Axes Ratio!", "Surface in cones")
+            Exit Sub
+        End If
         If (rbPlugInCone.Checked) Then
             ' The text is converted to a number for this comparison, so "1.0" also picks the
-            ' circular model, and non-numeric text throws after the inputs have already been
-            ' saved.
-            If tbAxesRatio.Text = 1 Then
+            ' circular model, and non-numeric text is reported after the inputs have already
+            ' been saved.
+            If axesRatio = 1 Then
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\circular_cone.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(1)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             Else
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\elliptic_cone.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(2)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             End If
         ElseIf (rbAnnuInCone.Checked) Then
-            If tbAxesRatio.Text = 1 Then
+            If axesRatio = 1 Then
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\circular_cone_annulus.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(1)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             Else
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\elliptic_cone_annulus.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(2)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             End If
         ElseIf (rbDropInCone.Checked) Then
-            If tbAxesRatio.Text = 1 Then
+            If axesRatio = 1 Then
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\circular_cone_droplet.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(1)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             Else
                 gOriginalFilename = bwdpath & "prebuilt\surface_in_cone\elliptic_cone_droplet.fe"
                 gCSCreated = False
                 ReadFEDmpFile(gOriginalFilename, True, False)
                 numberFormatCtrl(2)
                 feDmpFileSaveReload(True)
-                SendCommand("set body[1].target " & tbVolume.Text, gSEProcess)
+                SendCommand("set body[1].target " & tbVolume.Text.Replace(",", "."), gSEProcess)
             End If
         End If
     End Sub
