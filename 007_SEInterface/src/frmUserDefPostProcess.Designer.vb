@@ -196,7 +196,7 @@ Partial Class frmUserDefPostProcess
         'btnHelp
         '
         Me.btnHelp.BackColor = System.Drawing.Color.CornflowerBlue
-        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.OK
+        Me.btnHelp.DialogResult = System.Windows.Forms.DialogResult.None
         Me.btnHelp.Font = New System.Drawing.Font("Lucida Sans", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.btnHelp.ForeColor = System.Drawing.SystemColors.ActiveCaptionText
         Me.btnHelp.Location = New System.Drawing.Point(485, 278)
