@@ -15,6 +15,8 @@ Public Class frmUserDefPostProcess
             If chkBox2.Checked = True Then
                 '-Fixed only
                 script = "list " & element & " where fixed"
+            ElseIf txtBox <> "" Then
+                script = ""
             End If
         End If
 
