@@ -63,6 +63,7 @@ Public Class stl2fe
                 linecount += 1
                 If Not s.StartsWith("solid") Then
                     MessageBox.Show("Did not find solid definition at beginning of file.", "Recoverable Error")
+                    Exit Sub
                 Else
                     Using writer As New StreamWriter(path)
                         writer.WriteLine("//" + path)
