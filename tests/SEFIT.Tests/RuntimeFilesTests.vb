@@ -136,9 +136,13 @@ Public Class RuntimeFilesTests
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Dim cones As Form = CType(MainWindowTests.G("gfrmSurfaceInCones"), Form)
                 Dim boxes As String() = {"tbContactAngle", "tbHalfAngle", "tbAxesRatio", "tbVolume"}
+                ' A ratio that is no number is reported, not thrown.
+                CType(UiThread.Member(cones, "tbAxesRatio"), TextBox).Text = "x"
+                Click(cones, "btnCreate_Click")
+                CType(MainWindowTests.G("gfrmMessageBox"), Form).Hide()
                 For Each kind As String() In {New String() {"rbPlugInCone", "5"}, New String() {"rbAnnuInCone", "2"}, New String() {"rbDropInCone", "0.1"}}
                     For Each values As String() In {New String() {"30", "5.008", "1", kind(1)}, New String() {"30", "5.008", "0.7", kind(1)},
-                                                    New String() {"45", "20", "1", "2"}, New String() {"45", "20", "0.7", "2"}}
+                                                    New String() {"45", "20", "1", "2"}, New String() {"45", "20", "0.7", "2"}, New String() {"45", "20", "1", "2,5"}}
                         CType(UiThread.Member(cones, kind(0)), RadioButton).Checked = True
                         For i As Integer = 0 To 3
                             CType(UiThread.Member(cones, boxes(i)), TextBox).Text = values(i)
@@ -150,7 +154,7 @@ Public Class RuntimeFilesTests
                         Dim ratio As String = If(values(2) = "1", "", " " & values(2))
                         Dim asked As String = Mark(f)
                         Typed(f, "g 20")
-                        Typed(f, "printf ""hrt_cone %g %g" & If(ratio = "", "", " %g") & " %.4f\n"", angle, alpha" & If(ratio = "", "", ", ratio") & ", body[1].volume/" & values(3))
+                        Typed(f, "printf ""hrt_cone %g %g" & If(ratio = "", "", " %g") & " %.4f\n"", angle, alpha" & If(ratio = "", "", ", ratio") & ", body[1].volume/" & values(3).Replace(",", "."))
                         WaitSince(f, asked, "hrt_cone " & values(0) & " " & values(1) & ratio & " 1.0000")
                     Next
                 Next

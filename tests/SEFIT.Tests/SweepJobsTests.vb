@@ -270,6 +270,9 @@ Public Class SweepJobsTests
                 Assert.Equal("list edge where fixed", MainWindowTests.G("gListEdge"))
                 Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
                 Assert.Equal("print vertex_count", MainWindowTests.G("gListUserDef"))
+                ' A second Save gives the same commands.
+                MainWindowTests.Invoke(d, "btnSave_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
                 M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
             End Sub)
     End Sub

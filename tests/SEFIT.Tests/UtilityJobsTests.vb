@@ -269,6 +269,11 @@ Public Class UtilityJobsTests
                 Assert.Equal(7, CInt(M.G("teupdatefrequency")))
                 Assert.Contains("te_update_freq = 7", File.ReadAllText(CStr(M.G("bwdpath")) & "communication/history/setup_state.txt"))
                 M.WaitOutput(f, "Enter command: goEnergyLogIdx := 1")
+                ' A decimal frequency is refused with a message and changes nothing.
+                freq.Text = "2.5"
+                M.Invoke(setup, "btnUpdate_Click", Nothing, EventArgs.Empty)
+                Assert.Equal(7, CInt(M.G("teupdatefrequency")))
+                CType(M.G("gfrmMessageBox"), Form).Hide()
                 freq.Text = oldFreq
                 log.Checked = oldLog
                 M.Invoke(setup, "btnUpdate_Click", Nothing, EventArgs.Empty)
