@@ -77,6 +77,11 @@ Public Class EditorTests
                 tb.SelectedText = "q" & vbCrLf
                 Click(Editor, "SaveToolStripMenuItem")
                 Assert.Equal("// sweep" & vbLf & "parameter x = 3" & vbLf & "pause" & vbLf & "q" & vbLf, IO.File.ReadAllText(file))
+
+                ' With every tab closed, a file no longer there gives its message and opens nothing.
+                FITeditorTests.Answering(DialogResult.No, Sub() Click(Editor, "CloseAllFilesToolStripMenuItem"))
+                Assert.Single(FITeditorTests.Answering(DialogResult.OK, Sub() Editor.file_Load(Path.Combine(Work, "gone.ses"))))
+                Assert.Equal(0, CType(UiThread.Member(Editor, "TabControl2"), TabControl).TabCount)
             End Sub)
     End Sub
 

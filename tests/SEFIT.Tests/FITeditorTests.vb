@@ -153,6 +153,21 @@ Public Class FITeditorTests
                     Assert.Single(Answering(DialogResult.No, Sub() Click(ed, "tsbCloseTab")))
                     Assert.Equal(1, tabs.TabCount)
                     Assert.Equal("vertices" & vbLf & "1 0 0 0", IO.File.ReadAllText(file))
+
+                    ' Closing a middle tab moves the later tabs' highlight flags down with them.
+                    ed.file_Load(file)
+                    ed.file_Load(MakeFile("close.txt", "x"))
+                    tabs.SelectedIndex = 1
+                    Assert.Empty(Answering(DialogResult.Cancel, Sub() Click(ed, "tsbCloseTab")))
+                    Assert.False(ed.HighlightFlags(1))
+                    ' With all 16 tabs open a recent file opens nothing, and the edits still ask to be saved.
+                    While tabs.TabCount < 16
+                        ed.file_Load(file)
+                    End While
+                    ed.RichTextEdits(15).SelectedText = "// edited" & vbLf
+                    Click(ed, "mnuShortcut1a")
+                    Assert.Equal(16, tabs.TabCount)
+                    Assert.Single(Answering(DialogResult.Cancel, Sub() Click(ed, "tsbCloseTab")))
                 Finally
                     ed.Dispose()
                 End Try
