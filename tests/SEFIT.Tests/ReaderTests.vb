@@ -166,6 +166,20 @@ Public Class ReaderTests
                 Line("Enter command: dump ""x1.dmp""")
                 Assert.True(File.Exists(te))
                 M.SetG("gSavete", False)
+                ' The graphing variables go beside it, also in a folder whose name holds ".te".
+                Dim gvDir As String = Path.Combine(Work(), "a.tests")
+                Directory.CreateDirectory(gvDir)
+                Dim gvMenu As ToolStripMenuItem = CType(UiThread.Member(f, "mnuShowGraphingVariablesWindow"), ToolStripMenuItem)
+                Dim shown As Boolean = gvMenu.Checked
+                gvMenu.Checked = True
+                Try
+                    CType(MainWindowTests.G("queue_dump"), Queue(Of String)).Enqueue("Enter command: dump ""x2.dmp""")
+                    CType(MainWindowTests.G("queue_fname"), Queue(Of String)).Enqueue(Path.Combine(gvDir, "undo2.te"))
+                    Line("Enter command: dump ""x2.dmp""")
+                Finally
+                    gvMenu.Checked = shown
+                End Try
+                Assert.True(File.Exists(Path.Combine(gvDir, "undo2.gv")))
 
                 ' ERROR lines count as sweep errors only while a sweep runs.
                 M.SetG("gPSFerrorcount", 0)
