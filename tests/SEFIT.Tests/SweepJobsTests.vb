@@ -244,6 +244,30 @@ Public Class SweepJobsTests
                 UiThread.Module1.GetMethod("ConstraintListForPrint").Invoke(Nothing, args)
                 Assert.Equal(New String() {item.Text}, CType(args(1), String()))
                 Assert.Equal("Zmax on " & item.Text & ", ", args(2))
+                ' Ymin on constraint alone gets its column heading; a two-parameter point lists both values.
+                Dim ymin As TextBox = CType(UiThread.Member(sweep, "tbYMinOnConstraint"), TextBox)
+                Dim lines As String() = CType(MainWindowTests.G("ParIncMachineLine"), String())
+                Dim values As Double(,) = CType(MainWindowTests.G("ParIncMachinevalues"), Double(,))
+                Dim swept As Integer = CInt(MainWindowTests.G("gSwpParCnt"))
+                ymin.Text = item.Text & ","
+                lines(0) = "a" : lines(1) = "b" : values(0, 0) = 1 : values(1, 0) = 2
+                M.SetG("Script_automation_Output", Path.Combine(Work(), "head.csv"))
+                M.SetG("ParIncMachinevalues_index_0", 0)
+                M.SetG("ParIncMachinevalues_index_1", 0)
+                M.SetG("gSwpParCnt", 2)
+                M.SetG("gMinYOnConstraintPrint", True)
+                Try
+                    For Each name As String In {"parReportHeadLine", "parStudyReport2"}
+                        UiThread.Module1.GetMethod(name, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+                    Next
+                Finally
+                    M.SetG("gMinYOnConstraintPrint", False)
+                    M.SetG("gSwpParCnt", swept)
+                    ymin.Text = ""
+                End Try
+                Dim summary As ListBox = CType(UiThread.Member(f, "listBoxPSFSummary"), ListBox)
+                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("a, b, ") AndAlso o.ToString.Contains("Ymin on " & item.Text & ", "))
+                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("a, b, 1, 2"))
                 box.Checked = False
                 Assert.Equal("", tb.Text)
             End Sub)
