@@ -96,6 +96,12 @@ Public Class SweepJobsTests
                     Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("90,"))
                     MainWindowTests.Sync(f)
                     Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, Path.GetFileName(dir) & ".csv")))
+                    ' A limit history cut back to two points keeps their control values: 10 at 2 and 15 at 3 give 20 at 4.
+                    M.SetG("gMinMax_control_count", 3)
+                    M.SetG("gMinMax_control_variable", New Double() {0, 1, 2, 3, 4})
+                    Dim limit As Object = UiThread.Module1.GetMethod("LagrangeMinMax").Invoke(Nothing, New Object() {"x_max", New Double() {10, 15, 0}, 1, 15.0})
+                    UiThread.Module1.GetMethod("Lagrange_Array_clear").Invoke(Nothing, Nothing)
+                    Assert.Equal(20.0, CDbl(limit), 6)
                 Finally
                     SearchEnd()
                 End Try
