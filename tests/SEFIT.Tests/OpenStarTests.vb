@@ -22,6 +22,10 @@ Public Class OpenStarTests
                 Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
                 Assert.Equal("vane_ct", CType(UiThread.Member(CType(forms.frmPrebuiltTemplate, Form), "labPar01"), Label).Text)
                 PluginTests.Counts(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"g 5", M.G("gSEProcess")}))
+                ' With the central cylinder the model loads as well.
+                CType(UiThread.Member(star, "cbCentralCylinder"), CheckBox).Checked = True
+                Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
+                CType(UiThread.Member(star, "cbCentralCylinder"), CheckBox).Checked = False
                 star.Hide()
             End Sub)
     End Sub

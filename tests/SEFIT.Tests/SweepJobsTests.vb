@@ -428,6 +428,9 @@ Public Class SweepJobsTests
                 MainWindowTests.Invoke(sweep, "frmParIncRun_Load", Nothing, EventArgs.Empty)
                 Assert.Equal("90;80", value().Text)
                 MainWindowTests.SetG("gNewFileLoaded", False)
+                ' A decimal comma, which the value box lets through, is read as a decimal point.
+                value().Text = "0,5"
+                Assert.Equal(0.5, CType(value().Parent, ParameterSweepCustomControl).Values(0))
             End Sub)
     End Sub
 End Class
