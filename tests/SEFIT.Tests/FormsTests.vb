@@ -113,6 +113,16 @@ Public Class FormsTests
                     UiThread.Pump(300)
                     Assert.False(parent.Visible)
                 Next
+                ' Points that share one x value are still plotted, in the middle of the x axis.
+                Dim constantX As New frm2DGraphingVar With {.xysize = 3}
+                constantX.x(0) = 1 : constantX.x(1) = 1 : constantX.x(2) = 1
+                constantX.y(1) = 1 : constantX.y(2) = 2
+                constantX.Show()
+                Using b As New Drawing.Bitmap(constantX.Width, constantX.Height)
+                    constantX.DrawToBitmap(b, New Drawing.Rectangle(Drawing.Point.Empty, b.Size))
+                    Assert.Contains(Enumerable.Range(0, b.Width * b.Height).Select(Function(k) b.GetPixel(k Mod b.Width, k \ b.Width).ToArgb()), Function(c) c = Drawing.Color.Red.ToArgb())
+                End Using
+                constantX.Dispose()
             End Sub)
     End Sub
 
