@@ -103,6 +103,7 @@ Partial Public Class Plugin
         inner_cylinder_loaded = False
         sponge_2_loaded = False
         built_block_count = 0
+        vane_base_block = -1
 
         If tbRad_a.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for Radius!", "Cylindrical/Spherical container")
@@ -124,13 +125,17 @@ Partial Public Class Plugin
             objHost.PlugInShowMessage("Please enter a real number for Semimajor Axis (lower)!", "Cylindrical/Spherical container")
             Exit Sub
         End If
-        ' Only negative values are rejected, so zero passes. The cap half heights get no sign
-        ' check because a negative value means a concave dome.
-        If (Convert.ToDouble(tbRad_a.Text) < 0) Then
+        If Not IsNumeric(tbRad_a.Text) Or Not IsNumeric(tbRad_b.Text) Or Not IsNumeric(tbLength.Text) Or Not IsNumeric(tbSemiMajorUp.Text) Or Not IsNumeric(tbSemiMajorLow.Text) Then
+            objHost.PlugInShowMessage("Please enter real numbers for Radius, Length and Semimajor Axes!", "Cylindrical/Spherical container")
+            Exit Sub
+        End If
+        ' The radii must be positive. The cap half heights get no sign check because a negative
+        ' value means a concave dome.
+        If (Convert.ToDouble(tbRad_a.Text) <= 0) Then
             objHost.PlugInShowMessage("Please enter a positive real number for Semimajor axis!", "Cylindrical/Spherical container")
             Exit Sub
         End If
-        If (Convert.ToDouble(tbRad_b.Text) < 0) Then
+        If (Convert.ToDouble(tbRad_b.Text) <= 0) Then
             objHost.PlugInShowMessage("Please enter a positive real number for Semiminor axis!", "Cylindrical/Spherical container")
             Exit Sub
         End If
@@ -144,6 +149,10 @@ Partial Public Class Plugin
         len_cyl = Convert.ToDouble(tbLength.Text)
         upper_cap_half_z = Convert.ToDouble(tbSemiMajorUp.Text)
         lower_cap_half_z = Convert.ToDouble(tbSemiMajorLow.Text)
+        If rbCentrSph.Checked AndAlso len_cyl > 2 * rad Then
+            objHost.PlugInShowMessage("The Length is greater than twice the Radius of the spherical section, input a valid value please!", "Cylindrical/Spherical container")
+            Exit Sub
+        End If
 
         ' A negative half height is a concave dome reaching into the tank. Its depth must fit
         ' within the apparent length. Example: len_cyl 2, lower 1, upper -3 gives 3 > 1 + 2, which
@@ -463,9 +472,10 @@ Partial Public Class Plugin
     '---------------------------------------------------------------------------------------------
     '---------------------------------------------------------------------------------------------
     Private Sub tbNumberRingBaf_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tbNumberRingBaf.TextChanged
-        ' Empty or non-integer text, or a value beyond the Short range, makes Convert.ToInt16
-        ' throw. The handler runs on every edit.
-        Dim n_baf As Short = Convert.ToInt16(tbNumberRingBaf.Text)
+        ' Empty or non-integer text, or a value beyond the Short range, leaves the rows as they
+        ' are. The handler runs on every edit.
+        Dim n_baf As Short
+        If Not Short.TryParse(tbNumberRingBaf.Text, n_baf) Then Exit Sub
         ' Twelve rows are each passed the count and their zero-based index, 0 to 11.
         textbox_stats(labRingBaf_1, tbInnerRad_1, tbMultipZLoc_1, n_baf, 0)
         textbox_stats(labRingBaf_2, tbInnerRad_2, tbMultipZLoc_2, n_baf, 1)
