@@ -82,6 +82,7 @@ Partial Public Class Plugin
         End Using
 
         'Iterate through the baffle number, inner radius, and x location. Get values and create attributes, vertex loop
+        Try
         While (rbcount <> Convert.ToInt16(tbNumberRingBaf.Text) + 1)
             ' Only the row whose index equals rbcount writes the ByRef values; counts above 12, for
             ' which no row matches, are rejected above.
@@ -255,6 +256,10 @@ Partial Public Class Plugin
 
             rbcount = rbcount + 1
         End While
+        Catch ex As FormatException
+            objHost.PlugInShowMessage("Please enter a real number for each baffle's size and location!", "Prebuilt Cylindrical Container")
+            Exit Sub
+        End Try
 
         Consadjringbaf = Consadjringbaf & "}"
         baf_cl_v_check = baf_cl_v_check & "}"
