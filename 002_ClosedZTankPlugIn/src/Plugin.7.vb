@@ -9,10 +9,11 @@ Partial Public Class Plugin
         ' nothing, but the later steps still run with n_edge = 0 and n_surf = 0.
         n_vanes = Convert.ToInt16(nudVaneNumber.Text)
 
-        ' The host is reloaded from the dump numbered by the current built_block_count before the
-        ' vane geometry is added with addload.
+        ' The host is reloaded from the dump the first vane preview after another step found, so a
+        ' second press replaces the vanes instead of adding them again.
         Save_Prebuilt_NCTank()
-        objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString & ".dmp""")
+        If vane_base_block < 0 Then vane_base_block = built_block_count
+        objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & vane_base_block.ToString & ".dmp""")
         dmpName += "_sponge"
 
         Dim n_edge As Integer
@@ -213,8 +214,7 @@ Partial Public Class Plugin
             FILE_NAME.WriteLine("element_on_bdry_idx := 1")
             FILE_NAME.WriteLine("element_on_bdry := {")
             For i = 1 To n_vanes
-                ' Every vane boundary is tagged here, whereas refine_special checks only
-                ' boundaries 1, 2 and n_vanes.
+                ' Every vane boundary is tagged here, and refine_special checks every one.
                 FILE_NAME.WriteLine("set vertex __v_on_boundary 1 where on_boundary " & (i).ToString & ";")
                 FILE_NAME.WriteLine("set edge __e_on_boundary 1 where on_boundary " & (i).ToString & ";")
             Next
@@ -223,22 +223,14 @@ Partial Public Class Plugin
 
             FILE_NAME.WriteLine("refine_special := {")
             FILE_NAME.WriteLine("                   foreach edge ee where not fixed do ")
-            FILE_NAME.WriteLine("                      {if ee.on_boundary 1 == 1 then")
-            FILE_NAME.WriteLine("                          {if ee.length > length_threshold/2 then")
-            FILE_NAME.WriteLine("                              {refine ee")
-            FILE_NAME.WriteLine("                              }")
-            FILE_NAME.WriteLine("                          };")
-
-            FILE_NAME.WriteLine("                       if ee.on_boundary 2 == 1 then ")
-            FILE_NAME.WriteLine("                          {if ee.length > length_threshold/2 then")
-            FILE_NAME.WriteLine("                              {refine ee")
-            FILE_NAME.WriteLine("                              }")
-            FILE_NAME.WriteLine("                          };")
-            FILE_NAME.WriteLine("                       if ee.on_boundary " & n_vanes.ToString() & " == 1 then ")
-            FILE_NAME.WriteLine("                          {if ee.length > length_threshold/2 then")
-            FILE_NAME.WriteLine("                              {refine ee")
-            FILE_NAME.WriteLine("                              }")
-            FILE_NAME.WriteLine("                          };")
+            FILE_NAME.WriteLine("                      {")
+            For i = 1 To n_vanes
+                FILE_NAME.WriteLine("                       if ee.on_boundary " & i.ToString() & " == 1 then ")
+                FILE_NAME.WriteLine("                          {if ee.length > length_threshold/2 then")
+                FILE_NAME.WriteLine("                              {refine ee")
+                FILE_NAME.WriteLine("                              }")
+                FILE_NAME.WriteLine("                          };")
+            Next
 
             FILE_NAME.WriteLine("                      }")
             FILE_NAME.WriteLine("                  }")
@@ -262,8 +254,8 @@ Partial Public Class Plugin
         objHost.PlugInSendCommand("if ring_baf_idx == 0 then {cons_adj_ringbaf_overall := {}; ringbaf_post_converg :={}; cons_adj_ringbaf_cl := {}}")
 
         ' The dump goes to the next number, so the file loaded at the start of this method is not
-        ' overwritten. The next preview starts from this new snapshot.
-        built_block_count += 1
+        ' overwritten. Later steps start from this new snapshot.
+        built_block_count = vane_base_block + 1
         objHost.PlugInSendCommand("dump """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString & ".dmp""")
         ' Once the vane model is in the host, the centre and interface choices can no longer be
         ' changed on the form.
