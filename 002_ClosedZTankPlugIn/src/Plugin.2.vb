@@ -36,6 +36,7 @@ Partial Public Class Plugin
     Private rect_vane_loaded As Boolean = False
     Private sponge_2_loaded As Boolean = False
     Private built_block_count As Integer = 0
+    Private vane_base_block As Integer = -1   'dump the vane preview builds on; -1 after any other step
     Private cyl_tube_idx As Boolean = False
     Private load_initial As Boolean = True
 
