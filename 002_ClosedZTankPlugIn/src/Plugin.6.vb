@@ -62,6 +62,7 @@ Partial Public Class Plugin
         ' Starting from snapshot 0 on every click means repeated previews replace each other
         ' rather than stacking.
         built_block_count = 0
+        vane_base_block = -1
         objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString() & ".dmp""")
 
         If (cbRectVane.Checked = True) Then
@@ -206,6 +207,7 @@ Partial Public Class Plugin
             Return
         End If
         built_block_count -= 1
+        vane_base_block = -1
         objHost.PlugInSimpleLoad("load """ & fwdPath & "work/Preb_fueltank_tmp_" & built_block_count.ToString() & ".dmp""")
 
     End Sub
