@@ -760,6 +760,7 @@ Partial Public Class Plugin
         End Using
 
         built_block_count = 0
+        vane_base_block = -1
         output_file_l = fwdPath + "work/Preb_fueltank_tmp_" + built_block_count.ToString() + "a.dmp"
 
         ' There is a single 10 s wait when the dump is not accessible. There is no second check
