@@ -152,6 +152,8 @@ Partial Public Class frmPrebNCTank
     Dim inner_cylinder_load As Boolean = False
     'number of inblock
     Dim built_block_count As Int32 = 0
+    'dump the vane preview builds on; -1 after any other step
+    Dim vane_base_block As Int32 = -1
 
     'flag to check if the cylindrical tube has been defined.
     'When cylinder has been defined, this flag is set to true and the labels made visible
