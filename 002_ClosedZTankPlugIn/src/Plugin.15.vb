@@ -37,7 +37,7 @@ Partial Public Class Plugin
                 gFreeSrfCfg = 1
 
                 '-----------------------------------------
-                If tbFSCentX.TextLength = 0 Then
+                If tbFSCentX.TextLength = 0 OrElse tbFSCentY.TextLength = 0 OrElse tbFSCentZ.TextLength = 0 Then
                     objHost.PlugInShowMessage("Please enter a real number for the Center of Free Surface!", "Cylindrical/Spherical container")
                     Exit Sub
                 Else
