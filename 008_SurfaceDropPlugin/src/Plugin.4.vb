@@ -495,12 +495,12 @@ Partial Public Class Plugin
             LSDropca = Convert.ToDouble(tbLSDropCA.Text)
             If rbSDMass.Checked Then
                 density = Convert.ToDouble(tbSDDensity.Text)
-                ' In mass mode the radius r solves mass/density = (pi/3)*r^3*(1-cos ca)^2*(2+cos
-                ' ca). With ca = 90 and density 1, a mass of 2.0944 gives r = 1, a hemisphere.
-                ' When ca = 0 the denominator is zero, so r becomes infinity.
+                ' In mass mode the sphere radius r solves mass/density = (pi/3)*r^3*(1-cos ca)^2*(2+cos
+                ' ca), and the base radius is r*sin(ca). With ca = 90 and density 1, a mass of 2.0944
+                ' gives 1, a hemisphere. When ca = 0 the denominator is zero.
                 mass = Convert.ToDouble(tbDropSize.Text)
                 'output : radius
-                rad = (3 * mass / density / Math.PI / Math.Pow(1 - Math.Cos(ca * Math.PI / 180), 2) / (2 + Math.Cos(ca * Math.PI / 180))) ^ (1 / 3)
+                rad = (3 * mass / density / Math.PI / Math.Pow(1 - Math.Cos(ca * Math.PI / 180), 2) / (2 + Math.Cos(ca * Math.PI / 180))) ^ (1 / 3) * Math.Sin(ca * Math.PI / 180)
 
             Else
                 ' Otherwise the size box holds a diameter, so 3.0 gives a radius of 1.5. After
@@ -518,8 +518,8 @@ Partial Public Class Plugin
 
     Private Sub tbNumberSolidDrop_TextChanged(sender As Object, e As EventArgs) Handles NumUpDownSD.TextChanged
         Dim num As Int16
-        ' Convert.ToInt16 throws on text that is not a whole number in Int16 range.
-        num = Convert.ToInt16(NumUpDownSD.Text)
+        ' Text that is not a whole number in Int16 range leaves the rows as they are.
+        If Not Int16.TryParse(NumUpDownSD.Text, num) Then Return
         textbox_stats(labSolidDrop_1, tbDropSize_1, tbDropCA_1, tbDropXLoc_1, tbDropYLoc_1, tbLSDropCA_1, num, 0)
         textbox_stats(labSolidDrop_2, tbDropSize_2, tbDropCA_2, tbDropXLoc_2, tbDropYLoc_2, tbLSDropCA_2, num, 1)
         textbox_stats(labSolidDrop_3, tbDropSize_3, tbDropCA_3, tbDropXLoc_3, tbDropYLoc_3, tbLSDropCA_3, num, 2)
