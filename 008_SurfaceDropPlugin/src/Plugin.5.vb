@@ -77,8 +77,8 @@ Partial Public Class Plugin
                 sw_new.WriteLine("define " & LD_f_id & " integer[8]")
                 sw_new.WriteLine("define " & LD_b_id & " integer[1]")
                 sw_new.WriteLine()
-                sw_new.WriteLine(LD_X_locs & ":= " & (LD_X_loc).ToString)
-                sw_new.WriteLine(LD_Y_locs & ":= " & (LD_Y_loc).ToString)
+                sw_new.WriteLine(LD_X_locs & ":= " & (LD_X_loc).ToString(System.Globalization.CultureInfo.InvariantCulture))
+                sw_new.WriteLine(LD_Y_locs & ":= " & (LD_Y_loc).ToString(System.Globalization.CultureInfo.InvariantCulture))
             End Using
 
             preb_liquid_drop(LD_v_id, LD_e_id, LD_f_id, LD_b_id, LD_X_locs, LD_Y_locs, LD_index)
