@@ -71,6 +71,7 @@ Partial Public Class Plugin
 
         Dim Operate As String
         Dim message As String
+        Dim dimValue As Double
 
         FILE_NAME = fwdPath & "prebuilt\cyl_section_ellip_cone_dome\preb_ringbaf.ses"
 
@@ -88,16 +89,16 @@ Partial Public Class Plugin
         ElseIf tbSemiMajorLow.TextLength = 0 Then
             message = "Please enter a real number for the Lower Dome Length!"
             objHost.PlugInShowMessage(message, Operate)
-        ElseIf Convert.ToDouble(tbRadius.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbRadius.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Radius of the cylindrical section!"
             objHost.PlugInShowMessage(message, Operate)
-        ElseIf Convert.ToDouble(tbLength.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbLength.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Length of the cylindrical section!"
             objHost.PlugInShowMessage(message, Operate)
-        ElseIf Convert.ToDouble(tbSemiMajorUp.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbSemiMajorUp.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Upper Dome Length!"
             objHost.PlugInShowMessage(message, Operate)
-        ElseIf Convert.ToDouble(tbSemiMajorLow.Text) < 0 Then
+        ElseIf Not Double.TryParse(tbSemiMajorLow.Text, dimValue) OrElse dimValue < 0 Then
             message = "Please enter a positive real number for the Lower Dome Length!"
             objHost.PlugInShowMessage(message, Operate)
         Else
@@ -179,7 +180,7 @@ Partial Public Class Plugin
                 objHost.PlugInSendCommand("long_b := " & tbSemiMajorLow.Text)
 
                 If rbUpperEllipse.Checked Then
-                    objHost.PlugInSendCommand("vol_total := vol_total + 2/3*pi*rad^2*long_a")
+                    objHost.PlugInSendCommand("vol_total := vol_total + 2/3*pi*rad_junc^2*long_a")
                     objHost.PlugInSendCommand("ellipse_up_cap_idx := 1")
                     objHost.PlugInSendCommand("cone_up_cap_idx := 0")
                     ' This is an ellipsoid centred on the upper junction at x = len_cyl, with
@@ -188,7 +189,7 @@ Partial Public Class Plugin
                     objHost.PlugInSendCommand("{define constraint upcap formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 + (x-len_cyl)^2 = long_a^2;}")
                     objHost.PlugInSendCommand("{define constraint upcap_in nonpositive formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 + (x-len_cyl)^2 - long_a^2;}")
                 Else
-                    objHost.PlugInSendCommand("vol_total := vol_total + 1/3*pi*rad^2*long_a")
+                    objHost.PlugInSendCommand("vol_total := vol_total + 1/3*pi*rad_junc^2*long_a")
                     objHost.PlugInSendCommand("ellipse_up_cap_idx := 0")
                     objHost.PlugInSendCommand("cone_up_cap_idx := 1")
                     ' This is a cone with radius rad_junc at x = len_cyl and its apex at x =
@@ -197,7 +198,7 @@ Partial Public Class Plugin
                     objHost.PlugInSendCommand("{define constraint upcap_in nonpositive formula y^2/rad_junc^2*long_a^2 + z^2/rad_junc^2*long_a^2 - (x-len_cyl-long_a)^2 = 0;}")
                 End If
                 If rbLowerEllipse.Checked Then
-                    objHost.PlugInSendCommand("vol_total := vol_total + 2/3*pi*rad^2*long_b")
+                    objHost.PlugInSendCommand("vol_total := vol_total + 2/3*pi*rad_junc^2*long_b")
                     objHost.PlugInSendCommand("ellipse_low_cap_idx := 1")
                     objHost.PlugInSendCommand("cone_low_cap_idx := 0")
                     ' Mirror of the upper dome, placed at x = -len_cyl and pointing towards
@@ -205,7 +206,7 @@ Partial Public Class Plugin
                     objHost.PlugInSendCommand("{define constraint lowcap formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 + (x+len_cyl)^2 = long_b^2;}")
                     objHost.PlugInSendCommand("{define constraint lowcap_in nonpositive formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 + (x+len_cyl)^2 - long_b^2;}")
                 Else
-                    objHost.PlugInSendCommand("vol_total := vol_total + 1/3*pi*rad^2*long_b")
+                    objHost.PlugInSendCommand("vol_total := vol_total + 1/3*pi*rad_junc^2*long_b")
                     objHost.PlugInSendCommand("ellipse_low_cap_idx := 0")
                     objHost.PlugInSendCommand("cone_low_cap_idx := 1")
                     objHost.PlugInSendCommand("{define constraint lowcap formula y^2/rad_junc^2*long_b^2 + z^2/rad_junc^2*long_b^2 - (x+len_cyl+long_b)^2 = 0;}")
@@ -232,7 +233,7 @@ Partial Public Class Plugin
         ' Row k, counted from 1, is shown only when the count exceeds k-1. A count of 3 shows rows
         ' 1 to 3. A count of zero or less hides all rows, and any count above 12 shows all of
         ' them.
-        number_ring_baf = Convert.ToInt16(tbNumberRingBaf.Text)
+        Call Int16.TryParse(tbNumberRingBaf.Text, number_ring_baf)
 
         Call textbox_stats(labRingBaf_1, tbInnerRad_1, tbMultipZLoc_1, number_ring_baf, 0)
 
@@ -379,19 +380,25 @@ Partial Public Class Plugin
 
                     sw.WriteLine(eta_tx_array & ":=" & eta_txt)
 
+                    Dim eta_val As Double
+                    If Not Double.TryParse(eta_txt, Globalization.NumberStyles.Float, Globalization.CultureInfo.InvariantCulture, eta_val) Then
+                        objHost.PlugInShowMessage("Please enter a real number for the fill level!", "Prebuilt Closed Container")
+                        Exit Sub
+                    End If
+
                     ' The tank lies along x: a cylinder of radius rad from -len_cyl to len_cyl,
                     ' with an elliptical dome of semi-axis long_b below -len_cyl and long_a above
                     ' len_cyl. eta is the fraction of vol_total lying below the baffle. This
                     ' branch is taken when that volume fits in the lower half-ellipsoid,
                     ' 2/3*pi*rad^2*long_b. The form fields must hold the same values the model
                     ' uses, since this check picks which formula is written.
-                    If ((Convert.ToDouble(eta_txt)) * vol_total <= (2 / 3 * Math.PI * rad ^ 2 * long_b)) Then
+                    If (eta_val * vol_total <= (2 / 3 * Math.PI * rad ^ 2 * long_b)) Then
                         ' The cap volume of a dome is cubic in depth. The cos(acos(...)/3 +
                         ' 4*pi/3) form is the trigonometric root of that cubic that falls inside
                         ' the dome.
                         sw.WriteLine("if " & eta_tx_array & "* vol_total < 2/3*pi*rad^2*long_b then " & x_ringbaf_arr & ":= -(len_cyl + 2*long_b*Cos(1/3*acos(-1+3/2* " & eta_tx_array & "*vol_total/pi/long_b/rad^2) + 4*pi/3))")
                         sw.WriteLine(rad_outer_id & ":= rad*sqrt(1-(" & x_ringbaf_arr & "+len_cyl)^2/long_b^2)")
-                    ElseIf ((Convert.ToDouble(eta_txt)) * vol_total >= (2 / 3 * Math.PI * rad ^ 2 * long_b + Math.PI * rad ^ 2 * 2 * len_cyl)) Then
+                    ElseIf (eta_val * vol_total >= (2 / 3 * Math.PI * rad ^ 2 * long_b + Math.PI * rad ^ 2 * 2 * len_cyl)) Then
                         sw.WriteLine(x_ringbaf_arr & ":= len_cyl + 2*long_a*cos(1/3*acos(3/(2*rad^2)/long_a*(1-" & eta_tx_array & ")/pi*vol_total-1) + 4*pi/3)")
                         sw.WriteLine(rad_outer_id & ":= rad*sqrt(1-(" & x_ringbaf_arr & "-len_cyl)^2/long_a^2)")
                     Else
