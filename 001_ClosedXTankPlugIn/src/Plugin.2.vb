@@ -399,7 +399,7 @@ Partial Public Class Plugin
             sw.WriteLine("                          }")
             sw.WriteLine("			            };")
 
-            sw.WriteLine("		            if vv_att_count == 1 then")
+            sw.WriteLine("		            if vv_att_count == 1 && vni_idx > 0 then")
             sw.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             sw.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             sw.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
