@@ -688,7 +688,7 @@ Partial Public Class Plugin
             ' The depth is scaled by -100, the fraction is dropped, and a point is put back before
             ' the last two digits, so the result is cut to two decimals. For example, sqrt(3) =
             ' 1.7320... gives "-173.205...", then "-173", then "-1.73".
-            val = ((-100 * Math.Sqrt(k))).ToString
+            val = ((-100 * Math.Sqrt(k))).ToString(Globalization.CultureInfo.InvariantCulture)
             If val.LastIndexOf(".") > 0 Then
                 val = val.Substring(0, val.LastIndexOf("."))
                 val = "-" & val.Substring(1).PadLeft(3, "0"c)
