@@ -101,6 +101,8 @@ Public Class PluginTests
                 Dim win As Form = OpenPlugin("Prebuilt Closed Container")
                 Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
                 Assert.True(tank(0) > 0)
+                ' Clearing the count box while typing a new count only hides the rows.
+                win.Controls.Find("tbNumberRingBaf", True).Single().Text = ""
                 win.Controls.Find("tbNumberRingBaf", True).Single().Text = "2"
                 win.Controls.Find("tbMultipZLoc_2", True).Single().Text = "0.7"
                 Dim baffle As Integer() = Counts(Sub() Click(win, "btnPrev"))
@@ -189,6 +191,8 @@ Public Class PluginTests
                 Assert.True(posts(0) > tank(0))
                 Dim sponge As Integer() = Counts(Sub() Click(win, "btnVanePreview"))
                 Assert.True(sponge(0) > posts(0))
+                ' A second press builds the vanes again on the same model instead of adding them twice.
+                Assert.Equal(sponge, Counts(Sub() Click(win, "btnVanePreview")))
                 Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
                 Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
                 AssertInternalDump()
@@ -376,6 +380,12 @@ Public Class PluginTests
                 Dim liquid As Integer() = Counts(Sub() Click(win, "btnLDAdd"))
                 Assert.True(liquid(2) > 0)
                 AssertInternalDump()
+                ' By mass the solid drop (mass 0.5, density 0.45, angle 40.5) holds mass/density.
+                CType(win.Controls.Find("rbSDMass", True).Single(), RadioButton).Checked = True
+                Counts(Sub() Click(win, "btnPrev"))
+                Dim vol As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""sd_vol %f\n"", SD_vol_1", M.G("gSEProcess")}))
+                CType(win.Controls.Find("rbSDDia", True).Single(), RadioButton).Checked = True
+                Assert.InRange(Double.Parse(vol.Substring(vol.IndexOf(vbLf & "sd_vol ") + 8).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture), 0.5 / 0.45 - 0.001, 0.5 / 0.45 + 0.001)
                 win.Hide()
             End Sub)
     End Sub
