@@ -347,7 +347,7 @@ Partial Public Class frmPrebNCTank
             file.WriteLine("				            {if vv.edge[e_id].vertex[1] on_constraint ringbaf_" & counter.ToString & "_ie_nonpos then vv_att_count += 1;")
             file.WriteLine("				             if vv.edge[e_id].vertex[1].x >= " & x_ringbaf & " then")
             file.WriteLine("                              {if vv.z > 0 then   ")
-            file.WriteLine("                                  {if (vv.edge[e_id].vertex[1].z >0 && vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
+            file.WriteLine("                                  {if vv.edge[e_id].vertex[1].z >0 && (vv.edge[e_id].vertex[1].y/vv.edge[e_id].vertex[1].z) > (vv.y/vv.z) then ")
             file.WriteLine("						                {vni_idx += 1;")
             file.WriteLine("						                 v_nei_id[vni_idx] := vv.edge[e_id].vertex[1].id")
             file.WriteLine("						                }")
@@ -368,7 +368,7 @@ Partial Public Class frmPrebNCTank
             ' A vertex with no on-plane neighbour is isolated; one with a single neighbour is a
             ' loose end. The candidate with the smallest x is snapped to the plane, if it lies
             ' beyond 0.95 times rad_inners squared, so the line grows towards the gap.
-            file.WriteLine("		            if vv_att_count == 0 then")
+            file.WriteLine("		            if vv_att_count == 0 && vni_idx > 0 then")
             file.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             file.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             file.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
@@ -390,7 +390,7 @@ Partial Public Class frmPrebNCTank
             file.WriteLine("                          }")
             file.WriteLine("			            };")
             ' Same steps as for vv_att_count == 0.
-            file.WriteLine("		            if vv_att_count == 1 then")
+            file.WriteLine("		            if vv_att_count == 1 && vni_idx > 0 then")
             file.WriteLine("			            {vni_x_min := vertex[v_nei_id[1]].x; ")
             file.WriteLine("			             vni_x_min_id := vertex[v_nei_id[1]].id;")
             file.WriteLine("			             for (e_id := 2; e_id < vni_idx+1; e_id+=1)")
