@@ -37,11 +37,14 @@ Partial Public Class frmPrebuiltClosedTanks
             Exit Sub
         End If
 
-        ' Convert.ToInt16 throws on non-numeric or out-of-range text. Only a negative count is
-        ' caught here. A count of zero skips the loop and writes just the header and the closing
-        ' commands.
+        ' Convert.ToInt16 throws on non-numeric or out-of-range text. A negative count or one
+        ' above 12 is caught here. A count of zero skips the loop and writes just the header and
+        ' the closing commands.
         If ((Convert.ToInt16(tbNumberRingBaf.Text)) < 0) Then
             show_message("Please enter a positive integer for number of baffles!", "Prebuilt Closed Container")
+            Exit Sub
+        ElseIf ((Convert.ToInt16(tbNumberRingBaf.Text)) > 12) Then
+            show_message("Please enter at most 12 baffles!", "Prebuilt Closed Container")
             Exit Sub
         End If
 
@@ -63,8 +66,7 @@ Partial Public Class frmPrebuiltClosedTanks
             sw.WriteLine("define x_ringbaf_array real[" & tbNumberRingBaf.Text & "]")
         End Using
 
-        ' The loop runs s = 1..N. Only twelve text-box pairs exist, so for s above 12 no pair
-        ' matches and the previous pass's values are reused.
+        ' The loop runs s = 1..N, and N is at most 12, one text-box pair per baffle.
         Do While s <> (Convert.ToInt16(tbNumberRingBaf.Text) + 1)
 
             txtbox_getxt(tbInnerRad_1, tbMultipZLoc_1, 1, s, rad_inner_txt, width_tx, ZLoc_text, eta_txt, Sidx1, Lidx1)
