@@ -22,8 +22,8 @@ Partial Public Class Plugin
         Dim beta As Double, vane_thickness_o_2 As Double, displacement As Double
         Dim short_radius As Double
 
-        ' The count is parsed as Int16. Non-numeric text or a value above 32767 throws here,
-        ' before anything is saved.
+        ' The count is parsed as Int16; sponge2_sanity_check has already rejected text that does
+        ' not parse.
         vane_ct = Convert.ToInt16(tbVaneCount.Text)
         Save_Prebuilt_NCTank()
         sponge_2_loaded = True
