@@ -178,6 +178,56 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>A tube whose outer edge nearly meets the wall: a click in its z location box gives the
+    ''' depth, -sqrt(1 - 0.999^2) = -0.0447 cut to two decimals.</summary>
+    <Fact>
+    Public Sub ClosedXTankTubeNearTheWallGetsItsZLocation()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Prebuilt Closed Container")
+                Dim names As String() = {"tbRadius", "tbCTRad", "tbCTOffset", "tbCTZLoc"}
+                Dim kept As String() = names.Select(Function(n) win.Controls.Find(n, True).Single().Text).ToArray()
+                Try
+                    win.Controls.Find("tbRadius", True).Single().Text = "1"
+                    win.Controls.Find("tbCTRad", True).Single().Text = "0.5"
+                    win.Controls.Find("tbCTOffset", True).Single().Text = "0.499"
+                    Dim zLoc As Control = win.Controls.Find("tbCTZLoc", True).Single()
+                    GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(zLoc, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+                    Assert.Equal("-0.04", zLoc.Text)
+                Finally
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = kept(i)
+                    Next
+                    win.Hide()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>Letters in the fill ratio are reported as the empty box is.</summary>
+    <Fact>
+    Public Sub ClosedZTankLettersInTheFillRatioAreReported()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_NCTank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Dim fill As Control = win.Controls.Find("tbFillRatio", True).Single()
+                Dim kept As String = fill.Text
+                Try
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    fill.Text = "abc"
+                    Click(win, "btnFreeSurfPrev")
+                    Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
+                    Assert.Equal("Please enter a real number for Fill Ratio!", CStr(UiThread.Member(box, "content")))
+                    box.Hide()
+                Finally
+                    fill.Text = kept
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
         UiThread.Run(
