@@ -228,6 +228,18 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>Remove with no vane or cylinder added keeps the tank and loads no missing snapshot.</summary>
+    <Fact>
+    Public Sub ClosedZTankRemoveWithNothingAddedKeepsTheTank()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
+                Assert.Equal(tank, Counts(Sub() Click(win, "btnPivVaneRem")))
+                win.Hide()
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
         UiThread.Run(
