@@ -433,6 +433,40 @@ Public Class SweepJobsTests
                 Assert.Equal(0.5, CType(value().Parent, ParameterSweepCustomControl).Values(0))
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub Job6_CriticalValueSearchSetUpTakesTheRowsPickedInItsListsWhenARowIsHidden()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                ' w's value starts with a letter, so its row is hidden and left out of both lists.
+                Load(f, "hiddenrow.fe", "PARAMETER w = pi" & vbLf & ColumnFe)
+                Dim sweep As Form = MainWindowTests.Form("gfrmParIncRun")
+                MainWindowTests.SetG("gNewFileLoaded", True)
+                MainWindowTests.Invoke(sweep, "frmParIncRun_Load", Nothing, EventArgs.Empty)
+                ' Shown, its Run hides it as it closes (a form never shown is disposed instead).
+                sweep.Show()
+                Dim rows As Object() = CType(CObj(sweep).customcontrols, Array).Cast(Of Object)().Where(Function(c) c IsNot Nothing).ToArray()
+                Dim value As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(rows.First(Function(c) CType(UiThread.Member(c, "Name_"), TextBox).Text = n), "Value"), TextBox)
+                value("height").Text = "1"
+                value("angle").Text = "90 10 100"
+                Dim tabs As TabControl = CType(UiThread.Member(sweep, "tcPSFtype"), TabControl)
+                tabs.SelectedIndex = 1
+                CType(UiThread.Member(sweep, "lbControl"), ListBox).SelectedItem = "height"
+                CType(UiThread.Member(sweep, "lbVariable"), ListBox).SelectedItem = "angle"
+                MainWindowTests.SetG("guess_variable_name", "")
+                MainWindowTests.SetG("iterated_variable_name", "")
+                Try
+                    MainWindowTests.Invoke(sweep, "btnSweepOK_Click", Nothing, EventArgs.Empty)
+                    Assert.Equal("height", MainWindowTests.G("guess_variable_name"))
+                    Assert.Equal("angle", MainWindowTests.G("iterated_variable_name"))
+                Finally
+                    tabs.SelectedIndex = 0
+                    sweep.Hide()
+                    SearchEnd()
+                End Try
+            End Sub)
+    End Sub
 End Class
 
 ' A run that floods the engine's output (Job3_StopEndsAFastPrintingRunAtOnce) and the searches run
