@@ -44,6 +44,11 @@ Public Class ReaderTests
                 plist.SelectedIndex = plist.Items.IndexOf(plist.Items.Cast(Of Object).First(Function(o) o.ToString.Contains(" bond ")))
                 Assert.Equal("bond", CType(UiThread.Member(p, "txtName"), TextBox).Text)
                 Assert.Equal("0.5", CType(UiThread.Member(p, "txtValue"), TextBox).Text)
+                ' A value in exponent notation keeps its exponent, and a cleared selection leaves the boxes as they are.
+                plist.SelectedIndex = plist.Items.Add("9. tiny  2.50e-10")
+                Assert.Equal("2.50e-10", CType(UiThread.Member(p, "txtValue"), TextBox).Text)
+                plist.ClearSelected()
+                plist.Items.RemoveAt(plist.Items.Count - 1)
                 Assert.Equal("histogram(edge where not fixed, length)", hist.Items(0).ToString)
                 Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString.Trim.EndsWith(" 24"))
                 Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString = "histogram(facet where not fixed, area)")
