@@ -141,7 +141,14 @@ Public Class DisplayJobsTests
                 WaitEngine(f, "vb_walls_again")
                 ClearedOutput(f)
                 CType(UiThread.Member(pre, "tbContactAngle"), TextBox).Text = "0"
-                M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty)
+                ' Under a culture whose decimal separator is a comma the script is the same.
+                Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                Try
+                    M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty)
+                Finally
+                    Threading.Thread.CurrentThread.CurrentCulture = culture
+                End Try
                 Assert.Equal("0.4 0.4 0.1", EngineValues(f, "vb_cl", "body[1].target, body[1].volume, h_freesurf"))
                 Assert.DoesNotContain("ERROR", M.Output(f))
                 ' Start Initialization, then a Convergence Run from its window with its Get values: at angle 0 the liquid climbs the corners to the
