@@ -432,6 +432,35 @@ Public Class PluginTests
     End Sub
 
     <Fact>
+    Public Sub Job17_NPrismClosingSideThatIsVerticalKeepsTheInside()
+        UiThread.Run(
+            Sub()
+                OpenStarBefore()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim sides As NumericUpDown = CType(win.Controls.Find("nudSideNumber", True).Single(), NumericUpDown)
+                sides.Value = 4
+                ' The window's 24 x 3 mm base listed from its lower left corner, so the closing side runs down x = -0.012.
+                Dim boxes As TextBox() = {"tbIRx01", "tbIRy01", "tbIRx02", "tbIRy02", "tbIRx03", "tbIRy03", "tbIRx04", "tbIRy04"}.Select(Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)).ToArray()
+                Dim before As String() = boxes.Select(Function(t) t.Text).ToArray()
+                Dim values As String() = {"-0.012", "-0.0015", "0.012", "-0.0015", "0.012", "0.0015", "-0.012", "0.0015"}
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = values(i)
+                Next
+                Counts(Sub() Click(win, "btnIRPrevew"))
+                ' The closing side's one-sided wall constraint holds at the centre of the base.
+                Dim lines As String() = File.ReadAllLines(CStr(win.GetType().GetField("FILE_NAME", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(win)))
+                Dim formula As String = lines(Array.IndexOf(lines, "constraint 16 nonpositive") + 1).Substring(9)
+                Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_wall %g\n"", " & System.Text.RegularExpressions.Regex.Replace(formula, "\b[xy]\b", "0"), M.G("gSEProcess")}))
+                Assert.True(Double.Parse(text.Substring(text.IndexOf(vbLf & "vc_wall ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture) < 0, formula)
+                sides.Value = 3
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = before(i)
+                Next
+                win.Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job17_SurfaceDropsSolidThenLiquidDrops()
         UiThread.Run(
             Sub()
