@@ -22,8 +22,8 @@ Partial Public Class Plugin
         Dim beta As Double, vane_thickness_o_2 As Double, displacement As Double
         Dim short_radius As Double
 
-        ' The count is parsed as Int16. Non-numeric text or a value above 32767 throws here,
-        ' before anything is saved.
+        ' The count is parsed as Int16; sponge2_sanity_check has already rejected text that does
+        ' not parse.
         vane_ct = Convert.ToInt16(tbVaneCount.Text)
         Save_Prebuilt_NCTank()
         sponge_2_loaded = True
@@ -760,6 +760,7 @@ Partial Public Class Plugin
         End Using
 
         built_block_count = 0
+        vane_base_block = -1
         output_file_l = fwdPath + "work/Preb_fueltank_tmp_" + built_block_count.ToString() + "a.dmp"
 
         ' There is a single 10 s wait when the dump is not accessible. There is no second check

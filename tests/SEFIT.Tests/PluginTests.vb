@@ -101,6 +101,8 @@ Public Class PluginTests
                 Dim win As Form = OpenPlugin("Prebuilt Closed Container")
                 Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
                 Assert.True(tank(0) > 0)
+                ' Clearing the count box while typing a new count only hides the rows.
+                win.Controls.Find("tbNumberRingBaf", True).Single().Text = ""
                 win.Controls.Find("tbNumberRingBaf", True).Single().Text = "2"
                 win.Controls.Find("tbMultipZLoc_2", True).Single().Text = "0.7"
                 Dim baffle As Integer() = Counts(Sub() Click(win, "btnPrev"))
@@ -176,6 +178,68 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>A tube whose outer edge nearly meets the wall: a click in its z location box gives the
+    ''' depth, -sqrt(1 - 0.999^2) = -0.0447 cut to two decimals.</summary>
+    <Fact>
+    Public Sub ClosedXTankTubeNearTheWallGetsItsZLocation()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Prebuilt Closed Container")
+                Dim names As String() = {"tbRadius", "tbCTRad", "tbCTOffset", "tbCTZLoc"}
+                Dim kept As String() = names.Select(Function(n) win.Controls.Find(n, True).Single().Text).ToArray()
+                Try
+                    win.Controls.Find("tbRadius", True).Single().Text = "1"
+                    win.Controls.Find("tbCTRad", True).Single().Text = "0.5"
+                    win.Controls.Find("tbCTOffset", True).Single().Text = "0.499"
+                    Dim zLoc As Control = win.Controls.Find("tbCTZLoc", True).Single()
+                    GetType(Control).GetMethod("OnMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(zLoc, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 2, 2, 0)})
+                    Assert.Equal("-0.04", zLoc.Text)
+                Finally
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = kept(i)
+                    Next
+                    win.Hide()
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>Letters in the fill ratio are reported as the empty box is.</summary>
+    <Fact>
+    Public Sub ClosedZTankLettersInTheFillRatioAreReported()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_NCTank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Dim fill As Control = win.Controls.Find("tbFillRatio", True).Single()
+                Dim kept As String = fill.Text
+                Try
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    fill.Text = "abc"
+                    Click(win, "btnFreeSurfPrev")
+                    Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
+                    Assert.Equal("Please enter a real number for Fill Ratio!", CStr(UiThread.Member(box, "content")))
+                    box.Hide()
+                Finally
+                    fill.Text = kept
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
+    ''' <summary>Remove with no vane or cylinder added keeps the tank and loads no missing snapshot.</summary>
+    <Fact>
+    Public Sub ClosedZTankRemoveWithNothingAddedKeepsTheTank()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
+                Assert.Equal(tank, Counts(Sub() Click(win, "btnPivVaneRem")))
+                win.Hide()
+            End Sub)
+    End Sub
+
     <Fact>
     Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
         UiThread.Run(
@@ -189,6 +253,8 @@ Public Class PluginTests
                 Assert.True(posts(0) > tank(0))
                 Dim sponge As Integer() = Counts(Sub() Click(win, "btnVanePreview"))
                 Assert.True(sponge(0) > posts(0))
+                ' A second press builds the vanes again on the same model instead of adding them twice.
+                Assert.Equal(sponge, Counts(Sub() Click(win, "btnVanePreview")))
                 Assert.Equal(1, Counts(Sub() Click(win, "btnFreeSurfPrev"))(2))
                 Assert.Equal(1, Counts(Sub() Click(win, "btnInitialize"))(2))
                 AssertInternalDump()
@@ -366,6 +432,35 @@ Public Class PluginTests
     End Sub
 
     <Fact>
+    Public Sub Job17_NPrismClosingSideThatIsVerticalKeepsTheInside()
+        UiThread.Run(
+            Sub()
+                OpenStarBefore()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim sides As NumericUpDown = CType(win.Controls.Find("nudSideNumber", True).Single(), NumericUpDown)
+                sides.Value = 4
+                ' The window's 24 x 3 mm base listed from its lower left corner, so the closing side runs down x = -0.012.
+                Dim boxes As TextBox() = {"tbIRx01", "tbIRy01", "tbIRx02", "tbIRy02", "tbIRx03", "tbIRy03", "tbIRx04", "tbIRy04"}.Select(Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)).ToArray()
+                Dim before As String() = boxes.Select(Function(t) t.Text).ToArray()
+                Dim values As String() = {"-0.012", "-0.0015", "0.012", "-0.0015", "0.012", "0.0015", "-0.012", "0.0015"}
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = values(i)
+                Next
+                Counts(Sub() Click(win, "btnIRPrevew"))
+                ' The closing side's one-sided wall constraint holds at the centre of the base.
+                Dim lines As String() = File.ReadAllLines(CStr(win.GetType().GetField("FILE_NAME", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(win)))
+                Dim formula As String = lines(Array.IndexOf(lines, "constraint 16 nonpositive") + 1).Substring(9)
+                Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_wall %g\n"", " & System.Text.RegularExpressions.Regex.Replace(formula, "\b[xy]\b", "0"), M.G("gSEProcess")}))
+                Assert.True(Double.Parse(text.Substring(text.IndexOf(vbLf & "vc_wall ") + 9).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture) < 0, formula)
+                sides.Value = 3
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = before(i)
+                Next
+                win.Hide()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Job17_SurfaceDropsSolidThenLiquidDrops()
         UiThread.Run(
             Sub()
@@ -376,6 +471,12 @@ Public Class PluginTests
                 Dim liquid As Integer() = Counts(Sub() Click(win, "btnLDAdd"))
                 Assert.True(liquid(2) > 0)
                 AssertInternalDump()
+                ' By mass the solid drop (mass 0.5, density 0.45, angle 40.5) holds mass/density.
+                CType(win.Controls.Find("rbSDMass", True).Single(), RadioButton).Checked = True
+                Counts(Sub() Click(win, "btnPrev"))
+                Dim vol As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""sd_vol %f\n"", SD_vol_1", M.G("gSEProcess")}))
+                CType(win.Controls.Find("rbSDDia", True).Single(), RadioButton).Checked = True
+                Assert.InRange(Double.Parse(vol.Substring(vol.IndexOf(vbLf & "sd_vol ") + 8).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture), 0.5 / 0.45 - 0.001, 0.5 / 0.45 + 0.001)
                 win.Hide()
             End Sub)
     End Sub

@@ -44,6 +44,11 @@ Public Class ReaderTests
                 plist.SelectedIndex = plist.Items.IndexOf(plist.Items.Cast(Of Object).First(Function(o) o.ToString.Contains(" bond ")))
                 Assert.Equal("bond", CType(UiThread.Member(p, "txtName"), TextBox).Text)
                 Assert.Equal("0.5", CType(UiThread.Member(p, "txtValue"), TextBox).Text)
+                ' A value in exponent notation keeps its exponent, and a cleared selection leaves the boxes as they are.
+                plist.SelectedIndex = plist.Items.Add("9. tiny  2.50e-10")
+                Assert.Equal("2.50e-10", CType(UiThread.Member(p, "txtValue"), TextBox).Text)
+                plist.ClearSelected()
+                plist.Items.RemoveAt(plist.Items.Count - 1)
                 Assert.Equal("histogram(edge where not fixed, length)", hist.Items(0).ToString)
                 Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString.Trim.EndsWith(" 24"))
                 Assert.Contains(hist.Items.Cast(Of Object), Function(o) o.ToString = "histogram(facet where not fixed, area)")
@@ -166,6 +171,20 @@ Public Class ReaderTests
                 Line("Enter command: dump ""x1.dmp""")
                 Assert.True(File.Exists(te))
                 M.SetG("gSavete", False)
+                ' The graphing variables go beside it, also in a folder whose name holds ".te".
+                Dim gvDir As String = Path.Combine(Work(), "a.tests")
+                Directory.CreateDirectory(gvDir)
+                Dim gvMenu As ToolStripMenuItem = CType(UiThread.Member(f, "mnuShowGraphingVariablesWindow"), ToolStripMenuItem)
+                Dim shown As Boolean = gvMenu.Checked
+                gvMenu.Checked = True
+                Try
+                    CType(MainWindowTests.G("queue_dump"), Queue(Of String)).Enqueue("Enter command: dump ""x2.dmp""")
+                    CType(MainWindowTests.G("queue_fname"), Queue(Of String)).Enqueue(Path.Combine(gvDir, "undo2.te"))
+                    Line("Enter command: dump ""x2.dmp""")
+                Finally
+                    gvMenu.Checked = shown
+                End Try
+                Assert.True(File.Exists(Path.Combine(gvDir, "undo2.gv")))
 
                 ' ERROR lines count as sweep errors only while a sweep runs.
                 M.SetG("gPSFerrorcount", 0)

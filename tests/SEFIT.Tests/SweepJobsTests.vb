@@ -96,6 +96,12 @@ Public Class SweepJobsTests
                     Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("90,"))
                     MainWindowTests.Sync(f)
                     Assert.Contains("90,", File.ReadAllText(Path.Combine(dir, Path.GetFileName(dir) & ".csv")))
+                    ' A limit history cut back to two points keeps their control values: 10 at 2 and 15 at 3 give 20 at 4.
+                    M.SetG("gMinMax_control_count", 3)
+                    M.SetG("gMinMax_control_variable", New Double() {0, 1, 2, 3, 4})
+                    Dim limit As Object = UiThread.Module1.GetMethod("LagrangeMinMax").Invoke(Nothing, New Object() {"x_max", New Double() {10, 15, 0}, 1, 15.0})
+                    UiThread.Module1.GetMethod("Lagrange_Array_clear").Invoke(Nothing, Nothing)
+                    Assert.Equal(20.0, CDbl(limit), 6)
                 Finally
                     SearchEnd()
                 End Try
@@ -244,6 +250,30 @@ Public Class SweepJobsTests
                 UiThread.Module1.GetMethod("ConstraintListForPrint").Invoke(Nothing, args)
                 Assert.Equal(New String() {item.Text}, CType(args(1), String()))
                 Assert.Equal("Zmax on " & item.Text & ", ", args(2))
+                ' Ymin on constraint alone gets its column heading; a two-parameter point lists both values.
+                Dim ymin As TextBox = CType(UiThread.Member(sweep, "tbYMinOnConstraint"), TextBox)
+                Dim lines As String() = CType(MainWindowTests.G("ParIncMachineLine"), String())
+                Dim values As Double(,) = CType(MainWindowTests.G("ParIncMachinevalues"), Double(,))
+                Dim swept As Integer = CInt(MainWindowTests.G("gSwpParCnt"))
+                ymin.Text = item.Text & ","
+                lines(0) = "a" : lines(1) = "b" : values(0, 0) = 1 : values(1, 0) = 2
+                M.SetG("Script_automation_Output", Path.Combine(Work(), "head.csv"))
+                M.SetG("ParIncMachinevalues_index_0", 0)
+                M.SetG("ParIncMachinevalues_index_1", 0)
+                M.SetG("gSwpParCnt", 2)
+                M.SetG("gMinYOnConstraintPrint", True)
+                Try
+                    For Each name As String In {"parReportHeadLine", "parStudyReport2"}
+                        UiThread.Module1.GetMethod(name, Reflection.BindingFlags.Static Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.NonPublic).Invoke(Nothing, Nothing)
+                    Next
+                Finally
+                    M.SetG("gMinYOnConstraintPrint", False)
+                    M.SetG("gSwpParCnt", swept)
+                    ymin.Text = ""
+                End Try
+                Dim summary As ListBox = CType(UiThread.Member(f, "listBoxPSFSummary"), ListBox)
+                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("a, b, ") AndAlso o.ToString.Contains("Ymin on " & item.Text & ", "))
+                Assert.Contains(summary.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("a, b, 1, 2"))
                 box.Checked = False
                 Assert.Equal("", tb.Text)
             End Sub)
@@ -270,6 +300,9 @@ Public Class SweepJobsTests
                 Assert.Equal("list edge where fixed", MainWindowTests.G("gListEdge"))
                 Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
                 Assert.Equal("print vertex_count", MainWindowTests.G("gListUserDef"))
+                ' A second Save gives the same commands.
+                MainWindowTests.Invoke(d, "btnSave_Click", Nothing, EventArgs.Empty)
+                Assert.Equal("list facet where area > 0.1", MainWindowTests.G("gListFacet"))
                 M.SetG("gListVertex", "") : M.SetG("gListEdge", "") : M.SetG("gListFacet", "") : M.SetG("gListUserDef", "")
             End Sub)
     End Sub
@@ -395,6 +428,43 @@ Public Class SweepJobsTests
                 MainWindowTests.Invoke(sweep, "frmParIncRun_Load", Nothing, EventArgs.Empty)
                 Assert.Equal("90;80", value().Text)
                 MainWindowTests.SetG("gNewFileLoaded", False)
+                ' A decimal comma, which the value box lets through, is read as a decimal point.
+                value().Text = "0,5"
+                Assert.Equal(0.5, CType(value().Parent, ParameterSweepCustomControl).Values(0))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub Job6_CriticalValueSearchSetUpTakesTheRowsPickedInItsListsWhenARowIsHidden()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = MainWindowTests.MainWindow()
+                ' w's value starts with a letter, so its row is hidden and left out of both lists.
+                Load(f, "hiddenrow.fe", "PARAMETER w = pi" & vbLf & ColumnFe)
+                Dim sweep As Form = MainWindowTests.Form("gfrmParIncRun")
+                MainWindowTests.SetG("gNewFileLoaded", True)
+                MainWindowTests.Invoke(sweep, "frmParIncRun_Load", Nothing, EventArgs.Empty)
+                ' Shown, its Run hides it as it closes (a form never shown is disposed instead).
+                sweep.Show()
+                Dim rows As Object() = CType(CObj(sweep).customcontrols, Array).Cast(Of Object)().Where(Function(c) c IsNot Nothing).ToArray()
+                Dim value As Func(Of String, TextBox) = Function(n) CType(UiThread.Member(rows.First(Function(c) CType(UiThread.Member(c, "Name_"), TextBox).Text = n), "Value"), TextBox)
+                value("height").Text = "1"
+                value("angle").Text = "90 10 100"
+                Dim tabs As TabControl = CType(UiThread.Member(sweep, "tcPSFtype"), TabControl)
+                tabs.SelectedIndex = 1
+                CType(UiThread.Member(sweep, "lbControl"), ListBox).SelectedItem = "height"
+                CType(UiThread.Member(sweep, "lbVariable"), ListBox).SelectedItem = "angle"
+                MainWindowTests.SetG("guess_variable_name", "")
+                MainWindowTests.SetG("iterated_variable_name", "")
+                Try
+                    MainWindowTests.Invoke(sweep, "btnSweepOK_Click", Nothing, EventArgs.Empty)
+                    Assert.Equal("height", MainWindowTests.G("guess_variable_name"))
+                    Assert.Equal("angle", MainWindowTests.G("iterated_variable_name"))
+                Finally
+                    tabs.SelectedIndex = 0
+                    sweep.Hide()
+                    SearchEnd()
+                End Try
             End Sub)
     End Sub
 End Class
