@@ -285,10 +285,10 @@ Partial Module Module1
 
                         'store the par name with the value
                         gParVal(lpi) = Line.Substring(eqsign + 1)
-                        ' tsComboBoxPathMax is 10, the length of "PARAMETER ". For example,
+                        ' 10 is the length of "PARAMETER ". For example,
                         ' "PARAMETER len = 2.5 // note" gives the value " 2.5 // note" and the
                         ' name "len".
-                        gParName(lpi) = Line.Remove(eqsign, gParVal(lpi).Length + 1).Remove(0, tsComboBoxPathMax).Trim
+                        gParName(lpi) = Line.Remove(eqsign, gParVal(lpi).Length + 1).Remove(0, 10).Trim
 
                         'bond_factor and fill_fraction used below for enabling copy function
                         If gParName(lpi).ToUpper = "BOND" Then
@@ -760,7 +760,7 @@ Partial Module Module1
 
                             'store the par name with the value
                             gParVal(gParNameSiz) = Line.Substring(eqsign + 1)
-                            gParName(gParNameSiz) = Line.Remove(eqsign, gParVal(gParNameSiz).Length + 1).Remove(0, tsComboBoxPathMax).Trim
+                            gParName(gParNameSiz) = Line.Remove(eqsign, gParVal(gParNameSiz).Length + 1).Remove(0, 10).Trim
 
                             If gParVal(gParNameSiz).LastIndexOf("/") = gParVal(gParNameSiz).Length - 1 Then
 

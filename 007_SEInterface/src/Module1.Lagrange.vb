@@ -263,8 +263,7 @@ Partial Module Module1
                     Case "US_par_min_1"
                         array_idx = 9
                     Case "US_par_min_2"
-                        ' tsComboBoxPathMax is 10, so changing that constant also moves this row.
-                        array_idx = tsComboBoxPathMax
+                        array_idx = 10
                     Case "US_par_min_3"
                         array_idx = 11
                 End Select

@@ -330,7 +330,7 @@ Partial Module Module1
 
         ' sm_state is set before it is printed and before SaveCVSinfo runs, so the restart file
         ' records this starting state.
-        sm_state = tsComboBoxPathMax
+        sm_state = 10
         SendCommand("print ""sm_state: " & sm_state.ToString & """", gSEProcess)
         sm_guess_variable_print(do_guess_variable_print)
 

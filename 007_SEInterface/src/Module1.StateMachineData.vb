@@ -344,7 +344,7 @@ Partial Module Module1
 
         SendCommand("printf """ & iterated_variable_name & ": " & iterated_variable_value.ToString.Replace(",", ".") & "\n"" >> """ & Script_automation_quant_Output.Replace("\", "/") & """", gSEProcess)
 
-        sm_state = tsComboBoxPathMax
+        sm_state = 10
 
         sm_guess_variable_print(do_guess_variable_print)
 
