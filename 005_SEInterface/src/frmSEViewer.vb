@@ -308,7 +308,7 @@ Public Class frmSEViewer
 
                 ' Scans undo dumps 0 to 500 for the newest one written since 1/1/2000. Ties go to
                 ' the higher index, and the File.Exists check skips slots that are missing.
-                Do While (i <= 500)
+                Do While (i <= maxdump)
                     undoFile = bwdpath & "communication\history\" & gTempUndoFile & i.ToString & ".dmp"
                     timeDmpFile = (File.GetLastWriteTime(undoFile))
 
@@ -323,14 +323,14 @@ Public Class frmSEViewer
                 ' The history is a ring of 501 slots. If slot 17 is newest, the next undo slot is
                 ' 18 and the current one 17; if slot 500 is newest, the next slot wraps to 0 and
                 ' the current one stays 500.
-                If gDmpFileIndUD > 500 Then
+                If gDmpFileIndUD > maxdump Then
                     gDmpFileIndUD = 0
                 End If
 
                 gDmpFileIndStart = gDmpFileIndUD
                 gDmpFileInd = gDmpFileIndUD - 1
                 If gDmpFileInd < 0 Then
-                    gDmpFileInd = 500
+                    gDmpFileInd = maxdump
                 End If
                 gFileMode = True
                 gCommandMode = False
