@@ -265,42 +265,42 @@ Public Class frmSEViewer
 
         ' Picks a timestamp for which no input file exists yet, stepping forward one second at a
         ' time for at most 31 tries.
-        Dim P34 As Date = Now
-        Dim P33 As Integer = 0
+        Dim stamp As Date = Now
+        Dim tries As Integer = 0
         Do
 
-            If Not File.Exists(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
-                P33 = 30
+            If Not File.Exists(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
+                tries = 30
             Else
-                P34 = P34.AddSeconds(1)
+                stamp = stamp.AddSeconds(1)
 
             End If
-            P33 = P33 + 1
+            tries = tries + 1
 
-        Loop Until P33 > 30
+        Loop Until tries > 30
 
 
 
         ' LayerID is passed to the solver with -G, and ResizeSEGraphWin finds the graphics window
         ' by an exact title match on it.
-        LayerID = "Fluid Interface Tool Graphics ID " & P34.ToString("yyyy-MM-dd_HH-mm-ss")
-        LayerFile = P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt"
+        LayerID = "Fluid Interface Tool Graphics ID " & stamp.ToString("yyyy-MM-dd_HH-mm-ss")
+        LayerFile = stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt"
         ' If all 31 tries were taken, the layer files are not created and the solver is not
         ' started.
-        If File.Exists(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
+        If File.Exists(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
             MessageBox.Show("File Layer Mode Error: Cannot create file in " & bwdpath & "communication\in\")
         Else
             ' AppendText creates the output file and it is closed at once, so the FileMode.Open
             ' stream below finds it. FileShare.ReadWrite lets the solver keep writing it while it
             ' is read here.
-            FITINsw = File.AppendText(bwdpath & "communication\out\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITINsw = File.AppendText(bwdpath & "communication\out\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
             FITINsw.Close()
-            FITINsw = File.AppendText(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
-            FITBRsw = File.AppendText(bwdpath & "communication\br\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITINsw = File.AppendText(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITBRsw = File.AppendText(bwdpath & "communication\br\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
             'Create Output File Read Stream
             Try
 
-                FITOUTfs = New IO.FileStream(bwdpath & "communication\out\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                FITOUTfs = New IO.FileStream(bwdpath & "communication\out\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 FITOUTsr = New IO.StreamReader(FITOUTfs)
                 If Not Directory.Exists(bwdpath & "communication\history\") Then
                     MkDir(bwdpath & "communication\history\")
