@@ -724,13 +724,13 @@ Partial Module Module1
         Dim plotFont As Font = New Font("Times New Roman", 11, FontStyle.Regular)
         Dim leftspace As Single = 45
         Dim rightspace As Single = 5
-        Dim minDollars As Integer = 60
+        Dim bottomspace As Integer = 60
         ' Plot width is the tab width less 77 pixels of margins.
         Dim xarraysize As Double = tabCVSplot.Size.Width - 12 - 60 - 5
         Dim xminpos As Single = leftspace
         Dim yminpos As Single = rightspace
         Dim xmaxpos As Single = leftspace + 1 + xarraysize
-        Dim ymaxpos As Single = tabCVSplot.Size.Height - minDollars - 1
+        Dim ymaxpos As Single = tabCVSplot.Size.Height - bottomspace - 1
         Dim linePen As Pen = New Pen(Color.Black)
         Dim beforeDecimal As Integer = 4
         Dim afterDecimal As Integer = 4
@@ -746,20 +746,20 @@ Partial Module Module1
           0.0F, 0.0F)
         Else
             e.Graphics.DrawString(CVSymax.ToString("f3"), plotFont, Brushes.Black, 0.0F, 15.0F)
-            e.Graphics.DrawString(CVSymin.ToString("f3"), plotFont, Brushes.Black, 0.0F, CType(tabCVSplot.Size.Height - minDollars - 23, Single))
+            e.Graphics.DrawString(CVSymin.ToString("f3"), plotFont, Brushes.Black, 0.0F, CType(tabCVSplot.Size.Height - bottomspace - 23, Single))
 
-            e.Graphics.DrawString(CVSxmin.ToString("f2"), plotFont, Brushes.Black, CType(42, Single), CType(tabCVSplot.Size.Height - minDollars, Single))
-            e.Graphics.DrawString(CVSxmax.ToString("f2"), plotFont, Brushes.Black, CType(xmaxpos - 45, Single), CType(tabCVSplot.Size.Height - minDollars, Single))
+            e.Graphics.DrawString(CVSxmin.ToString("f2"), plotFont, Brushes.Black, CType(42, Single), CType(tabCVSplot.Size.Height - bottomspace, Single))
+            e.Graphics.DrawString(CVSxmax.ToString("f2"), plotFont, Brushes.Black, CType(xmaxpos - 45, Single), CType(tabCVSplot.Size.Height - bottomspace, Single))
             'draw axoes 
             e.Graphics.DrawLine(linePen, 0 + 45, 0 + 5, 0 + 42, 0 + 12)
             e.Graphics.DrawLine(linePen, 0 + 45, 0 + 5, 0 + 48, 0 + 12)
 
-            e.Graphics.DrawLine(linePen, 0 + 45, 0 + 5, 0 + 45, tabCVSplot.Size.Height - minDollars - 2)
-            e.Graphics.DrawLine(linePen, 45, tabCVSplot.Size.Height - minDollars - 1, xmaxpos, ymaxpos)
+            e.Graphics.DrawLine(linePen, 0 + 45, 0 + 5, 0 + 45, tabCVSplot.Size.Height - bottomspace - 2)
+            e.Graphics.DrawLine(linePen, 45, tabCVSplot.Size.Height - bottomspace - 1, xmaxpos, ymaxpos)
 
 
-            e.Graphics.DrawLine(linePen, xmaxpos - 7, tabCVSplot.Size.Height - minDollars - 4, xmaxpos - 0, tabCVSplot.Size.Height - minDollars - 1)
-            e.Graphics.DrawLine(linePen, xmaxpos - 7, tabCVSplot.Size.Height - minDollars + 2, xmaxpos - 0, tabCVSplot.Size.Height - minDollars - 1)
+            e.Graphics.DrawLine(linePen, xmaxpos - 7, tabCVSplot.Size.Height - bottomspace - 4, xmaxpos - 0, tabCVSplot.Size.Height - bottomspace - 1)
+            e.Graphics.DrawLine(linePen, xmaxpos - 7, tabCVSplot.Size.Height - bottomspace + 2, xmaxpos - 0, tabCVSplot.Size.Height - bottomspace - 1)
 
             For i = 0 To CVSx.Count - 1
 
