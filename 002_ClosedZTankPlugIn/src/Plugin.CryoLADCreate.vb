@@ -9,11 +9,11 @@ Partial Public Class Plugin
     ''' merged dump into the host, reads the vane file and dumps the result.
     ''' </summary>
     Private Sub btnCryoLADCreate_Click(sender As System.Object, e As System.EventArgs) Handles btnCryoLADCreate.Click
-        Dim rawc_ret As Boolean = False
+        Dim excFound As Boolean = False
         ' A True result stops the handler before the prebuilt tank is saved or any file is
         ' written.
-        sponge2_sanity_check(rawc_ret)
-        If rawc_ret Then
+        sponge2_sanity_check(excFound)
+        If excFound Then
             Exit Sub
         End If
 
