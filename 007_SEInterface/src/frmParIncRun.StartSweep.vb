@@ -34,9 +34,8 @@ Partial Public Class frmParIncRun
         End If
         frmSEInterface.listBoxPSFSummary.Refresh()
 
-        Const edp As Integer = 1
         ' Only visible rows 1 to 15 are listed in the summary.
-        For index = edp To 15
+        For index = 1 To 15
             If Me.customcontrols(index).Visible Then
                 frmSEInterface.listBoxPSFSummary.Items.Add(Me.customcontrols(index).Name_.Text & ": " & Me.customcontrols(index).Value.Text)
             End If
