@@ -16,9 +16,8 @@ Partial Public Class frmEditor
             ' mySelectedText has 17 entries, indices 0 to 16, and each starts as an empty string
             ' rather than Nothing.
             ReDim mySelectedText(16)
-            Dim sss As String = ""
             For ii = 0 To 16
-                mySelectedText(ii) = New String(CType(sss, Char()))
+                mySelectedText(ii) = ""
             Next
             EditorWinSize()
             SameWordsStyle = New MarkerStyle(New SolidBrush(Color.FromArgb(70, Color.Gray)))

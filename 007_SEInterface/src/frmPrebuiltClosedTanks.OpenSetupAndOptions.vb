@@ -172,7 +172,7 @@ Partial Public Class frmPrebuiltClosedTanks
                 tbNumberRingBaf_TextChanged(sender, e)
             Finally
                 If Not file Is Nothing Then
-                    DirectCast(file, IDisposable).Dispose()
+                    file.Dispose()
                 End If
             End Try
         End If

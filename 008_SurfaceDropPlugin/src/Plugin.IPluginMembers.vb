@@ -49,7 +49,7 @@ Partial Public Class Plugin
         img = PictureBox1.Image
         ' PlugInimg is ByRef, so the host receives this new bitmap. Because it is a copy, the
         ' host's image does not share the bitmap held in img.
-        PlugInimg = New System.Drawing.Bitmap(CType(img, System.Drawing.Image))
+        PlugInimg = New System.Drawing.Bitmap(img)
     End Sub
 
     Public Sub loadFEDMP(ByRef F As String, ByVal FRead As Boolean)
