@@ -7,8 +7,8 @@ Imports System.Text.RegularExpressions
 
 ''' <summary>
 ''' The parsing side of the engine output reader (frmSEInterface's timer hands it each line, on the
-''' UI thread) and the engine queries whose answers it picks up. The wording the lib scripts print
-''' is agreed in the runtime contract: "sefit_value <n> ", "sefit_value_end <n>", "sefit_stability: ".
+''' UI thread) and the engine queries whose answers it picks up. The lib scripts print
+''' "sefit_value <n> ", "sefit_value_end <n>", "sefit_stability: ".
 ''' </summary>
 Partial Module Module1
 
