@@ -4,7 +4,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' STL import and pre-processing (job 10), display (job 11) and body energy setup (job 12), from
+' STL import and pre-processing, display and body energy setup, from
 ' the program's start with the engine stand-in running Debian's evolver; the file dialogs are
 ' answered as a user answers them.
 Public Class DisplayJobsTests
@@ -97,7 +97,7 @@ Public Class DisplayJobsTests
     End Function
 
     <Fact>
-    Public Sub Job10_ImportStlAndPreProcessItsWalls()
+    Public Sub ImportStlAndPreProcessItsWalls()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -171,7 +171,7 @@ Public Class DisplayJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job11_GraphicsColoursContainerAndExports()
+    Public Sub GraphicsColoursContainerAndExports()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
@@ -239,7 +239,7 @@ Public Class DisplayJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job12_GravityAndRotationReachTheEngine()
+    Public Sub GravityAndRotationReachTheEngine()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = LoadedCube()

@@ -7,7 +7,7 @@ Imports Xunit
 ' Every test's window work runs on the one UI thread (UiThread below), so the tests run one at a time.
 <Assembly: CollectionBehavior(DisableTestParallelization:=True)>
 
-' The main program's text editor (job 9): gfrmEditor, opened as the program opens it
+' The main program's text editor: gfrmEditor, opened as the program opens it
 ' (utility_win_display_mode(2)), on the FastColoredTextBox stand-in; its menus and buttons are
 ' clicked as a user clicks them.
 Public Class EditorTests
@@ -47,11 +47,11 @@ Public Class EditorTests
     End Function
 
     <Fact>
-    Public Sub Job9_OpenHighlightFindCommentUndoSave()
+    Public Sub OpenHighlightFindCommentUndoSave()
         UiThread.Run(
             Sub()
-                Dim tb = OpenInEditor("job9.ses", "// sweep" & vbCrLf & "parameter x = 3" & vbCrLf & "pause" & vbCrLf)
-                Dim file As String = Path.Combine(Work, "job9.ses")
+                Dim tb = OpenInEditor("edited.ses", "// sweep" & vbCrLf & "parameter x = 3" & vbCrLf & "pause" & vbCrLf)
+                Dim file As String = Path.Combine(Work, "edited.ses")
                 Assert.Equal("// sweep" & vbLf & "parameter x = 3" & vbLf & "pause" & vbLf, tb.Text)
                 ' .ses files are highlighted: comments green, engine keywords in their colours.
                 Assert.Equal(Color.Green.ToArgb(), ColourAt(tb, 3))

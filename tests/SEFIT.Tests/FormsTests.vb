@@ -3,7 +3,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' The windows Module1 creates and their callers open (jobs 8, 13, 16), from the program's start.
+' The windows Module1 creates and their callers open, from the program's start.
 Public Class FormsTests
 
     ''' <summary>Presses a button of the prebuilt geometry picker as the user does.</summary>
@@ -28,7 +28,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub Job16_PickerOpensEachWindowWhichLoadsItsOwnFeature()
+    Public Sub PickerOpensEachWindowWhichLoadsItsOwnFeature()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -55,7 +55,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub Job13_SelectFramesKeepsOnlyTheTickedPngs()
+    Public Sub SelectFramesKeepsOnlyTheTickedPngs()
         UiThread.Run(
             Sub()
                 ModuleTests.Started()
@@ -92,7 +92,7 @@ Public Class FormsTests
     End Sub
 
     <Fact>
-    Public Sub Job8_GraphingWindowsOpenWithTheirSixPlots()
+    Public Sub GraphingWindowsOpenWithTheirSixPlots()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()

@@ -3,7 +3,7 @@ Imports System.Reflection
 Imports SE_Interface
 Imports Xunit
 
-' The main program's start and main window (jobs 1 and 2): the default instance frmSEInterface, as
+' The main program's start and main window: the default instance frmSEInterface, as
 ' the program's MyApplication shows it, from the install folder (the test output folder), with the
 ' engine stand-in running Debian's evolver.
 Public Class MainWindowTests
@@ -100,7 +100,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job1_StartTypedCommandAndHistory()
+    Public Sub StartTypedCommandAndHistory()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindow()
@@ -130,7 +130,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job2_OpenLoadsFileWithItsControlPanel()
+    Public Sub OpenLoadsFileWithItsControlPanel()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindow()
@@ -154,7 +154,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub Job3_ResetRestartsTheEngineAndCommandsGoOn()
+    Public Sub ResetRestartsTheEngineAndCommandsGoOn()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindow()

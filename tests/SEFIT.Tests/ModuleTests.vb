@@ -4,7 +4,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' Module1's routines as the program's windows call them (jobs 4, 5, 11, 15), from the program's
+' Module1's routines as the program's windows call them, from the program's
 ' start with the engine stand-in running Debian's evolver.
 Public Class ModuleTests
 
@@ -40,7 +40,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub Job5_ConvergenceRunFromItsSetupLowersTheEnergy()
+    Public Sub ConvergenceRunFromItsSetupLowersTheEnergy()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
@@ -64,7 +64,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub Job4_FillFractionFromTheParametersWindowReachesTheEngine()
+    Public Sub FillFractionFromTheParametersWindowReachesTheEngine()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
@@ -86,7 +86,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub Job11_ClipViewSetupTurnsTheClipPlaneOn()
+    Public Sub ClipViewSetupTurnsTheClipPlaneOn()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = LoadedCube()
@@ -110,7 +110,7 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
-    Public Sub Job15_HelpButtonsOpenTheirTopic()
+    Public Sub HelpButtonsOpenTheirTopic()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = Started()

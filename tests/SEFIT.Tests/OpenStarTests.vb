@@ -3,12 +3,12 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' The open star of the Pre-defined Geometry window's General tab (job 16), the one geometry there
+' The open star of the Pre-defined Geometry window's General tab, the one geometry there
 ' that its window writes itself (prebuilt\open_star\open_star_full.fe and its scripts, which read
 ' lib/surface_merging.ses), from the picker's button as the user presses it.
 Public Class OpenStarTests
     <Fact>
-    Public Sub Job16_OpenStarWritesItsModelWithItsParametersAndIterates()
+    Public Sub OpenStarWritesItsModelWithItsParametersAndIterates()
         UiThread.Run(
             Sub()
                 ModuleTests.Started()

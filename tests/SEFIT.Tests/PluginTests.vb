@@ -5,7 +5,7 @@ Imports SEFITPlugInAPI
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' The plug-ins of the Plug-ins tab (job 17) as the program runs them: the welcome screen's
+' The plug-ins of the Plug-ins tab as the program runs them: the welcome screen's
 ' "Pre-defined Geometry" calls FindPlugins (Plugins\*Plugin.DLL, type <AssemblyName>.Plugin,
 ' Initialize with the program's clsHost), the plug-in's button on that tab calls PluginClick, which
 ' opens the plug-in's window; its buttons drive the running engine through the host.
@@ -94,7 +94,7 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub Job17_ClosedXTankTankBafflesTubeFreeSurfaceInitialize()
+    Public Sub ClosedXTankTankBafflesTubeFreeSurfaceInitialize()
         UiThread.Run(
             Sub()
                 OpenStarBefore()
@@ -124,7 +124,7 @@ Public Class PluginTests
     ''' wall's share.
     ''' </summary>
     <Fact>
-    Public Sub Job17_ClosedXTankContactLineSurfaceMeetsTheWallAtItsVolume()
+    Public Sub ClosedXTankContactLineSurfaceMeetsTheWallAtItsVolume()
         UiThread.Run(
             Sub()
                 Dim win As Form = OpenPlugin("Prebuilt Closed Container")
@@ -241,7 +241,7 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub Job17_ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
+    Public Sub ClosedZTankTankPostsSpongeFreeSurfaceInitialize()
         UiThread.Run(
             Sub()
                 Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
@@ -268,7 +268,7 @@ Public Class PluginTests
     ''' and torus interfaces with contact line hold the gas on the wall likewise, the closed one at angle 0 also
     ''' through Initialize and a Convergence Run.</summary>
     <Fact>
-    Public Sub Job17_ClosedZTankContactLineSurfaceHoldsTheFillOnTheWall()
+    Public Sub ClosedZTankContactLineSurfaceHoldsTheFillOnTheWall()
         UiThread.Run(
             Sub()
                 Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
@@ -380,7 +380,7 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub Job17_NPrismShapesAndTheirFreeSurfaces()
+    Public Sub NPrismShapesAndTheirFreeSurfaces()
         UiThread.Run(
             Sub()
                 OpenStarBefore()
@@ -432,7 +432,7 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub Job17_NPrismClosingSideThatIsVerticalKeepsTheInside()
+    Public Sub NPrismClosingSideThatIsVerticalKeepsTheInside()
         UiThread.Run(
             Sub()
                 OpenStarBefore()
@@ -461,7 +461,7 @@ Public Class PluginTests
     End Sub
 
     <Fact>
-    Public Sub Job17_SurfaceDropsSolidThenLiquidDrops()
+    Public Sub SurfaceDropsSolidThenLiquidDrops()
         UiThread.Run(
             Sub()
                 OpenStarBefore()

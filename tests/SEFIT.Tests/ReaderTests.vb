@@ -3,7 +3,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' The engine output reader and the engine queries (jobs 4-6), through the program's own code: the
+' The engine output reader and the engine queries, through the program's own code: the
 ' main window's timer reads the engine's out-file and Module1.ReadOutputLine parses each line.
 Public Class ReaderTests
     Private Shared Function Work() As String
@@ -26,7 +26,7 @@ Public Class ReaderTests
     End Function
 
     <Fact>
-    Public Sub Job4_ParametersWindowListsParametersTargetsAndHistogram()
+    Public Sub ParametersWindowListsParametersTargetsAndHistogram()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -56,7 +56,7 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
-    Public Sub Job5_ConvergenceRunSetupShowsTheVertexCount()
+    Public Sub ConvergenceRunSetupShowsTheVertexCount()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -81,7 +81,7 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
-    Public Sub Job6_ShortSweepAdvancesByItself()
+    Public Sub ShortSweepAdvancesByItself()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -119,7 +119,7 @@ Public Class ReaderTests
     End Sub
 
     <Fact>
-    Public Sub Job15_OutputSettingOffKeepsTheCommandWindowQuiet()
+    Public Sub OutputSettingOffKeepsTheCommandWindowQuiet()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -149,7 +149,7 @@ Public Class ReaderTests
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
-                ' Stability result of the convergence scripts (runtime contract, item 1).
+                ' Stability result of the convergence scripts.
                 M.SetG("gParIncMachineRunning", False)
                 Line("sefit_stability: unstable -0.25")
                 Assert.False(CBool(MainWindowTests.G("stable")))

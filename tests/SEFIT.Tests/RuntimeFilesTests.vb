@@ -4,8 +4,8 @@ Imports SE_Interface
 Imports Xunit
 
 ' The run-time files of the install folder as the main program's own jobs read them: the operation
-' script set on every load with a convergence run (jobs 2, 5) and the prebuilt geometries of the
-' General and K Drametor tabs (job 16), through the main window started as the program starts it.
+' script set on every load with a convergence run and the prebuilt geometries of the
+' General and K Drametor tabs, through the main window started as the program starts it.
 Public Class RuntimeFilesTests
 
     Private Shared marks As Integer
@@ -88,7 +88,7 @@ Public Class RuntimeFilesTests
     End Sub
 
     <Fact>
-    Public Sub Job16_EveryFileButtonOfTheTwoTabsLoadsItsGeometry()
+    Public Sub EveryFileButtonOfTheTwoTabsLoadsItsGeometry()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -108,7 +108,7 @@ Public Class RuntimeFilesTests
     End Sub
 
     <Fact>
-    Public Sub Job16_GeometryWindowsLoadTheirFiles()
+    Public Sub GeometryWindowsLoadTheirFiles()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -130,7 +130,7 @@ Public Class RuntimeFilesTests
     ''' of the six models, with the window's defaults and with a second set, iterates to that volume.
     ''' </summary>
     <Fact>
-    Public Sub Job16_SurfaceInConesSetsItsParametersByPosition()
+    Public Sub SurfaceInConesSetsItsParametersByPosition()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()

@@ -3,7 +3,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' Job 6 (critical value search of the parameter sweep) and job 3 (stop, undo / redo) through the
+' The critical value search of the parameter sweep, and stop, undo / redo, through the
 ' program's own code, from the main window as MainWindowTests starts it.
 <Collection("Engine alone")>
 Public Class SweepJobsTests
@@ -83,7 +83,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_CriticalValueSearchFindsTheLimitAndPlotsIt()
+    Public Sub CriticalValueSearchFindsTheLimitAndPlotsIt()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -109,7 +109,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_CriticalValueSearchWithHessianSeekGoesOnToTheNextValue()
+    Public Sub CriticalValueSearchWithHessianSeekGoesOnToTheNextValue()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -129,7 +129,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_CriticalValueSearchWithoutHessianSeekRunsToItsResult()
+    Public Sub CriticalValueSearchWithoutHessianSeekRunsToItsResult()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -151,7 +151,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_StopAbortsTheRunningCommand()
+    Public Sub StopAbortsTheRunningCommand()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -163,7 +163,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_StopEndsAFastPrintingRunAtOnce()
+    Public Sub StopEndsAFastPrintingRunAtOnce()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -197,7 +197,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job3_UndoRedoThroughTheDumpHistory()
+    Public Sub UndoRedoThroughTheDumpHistory()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -226,7 +226,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_ConstraintListFillsTheSweepsOnConstraintBox()
+    Public Sub ConstraintListFillsTheSweepsOnConstraintBox()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -280,7 +280,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_UserDefinedPostProcessingBuildsTheListCommands()
+    Public Sub UserDefinedPostProcessingBuildsTheListCommands()
         UiThread.Run(
             Sub()
                 Dim d As Form = CType(MainWindowTests.G("gfrmUserDefPostProcess"), Form)
@@ -323,7 +323,7 @@ Public Class SweepJobsTests
     End Function
 
     <Fact>
-    Public Sub Job5_ConvergenceRunWindowButtonsAndItsMeshAndToleranceReachTheEngine()
+    Public Sub ConvergenceRunWindowButtonsAndItsMeshAndToleranceReachTheEngine()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -374,7 +374,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_SweepSetUpWithItsSettingsDialogsRunsByItsRunButtonAndKeepsItsValues()
+    Public Sub SweepSetUpWithItsSettingsDialogsRunsByItsRunButtonAndKeepsItsValues()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -435,7 +435,7 @@ Public Class SweepJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job6_CriticalValueSearchSetUpTakesTheRowsPickedInItsListsWhenARowIsHidden()
+    Public Sub CriticalValueSearchSetUpTakesTheRowsPickedInItsListsWhenARowIsHidden()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
@@ -469,7 +469,7 @@ Public Class SweepJobsTests
     End Sub
 End Class
 
-' A run that floods the engine's output (Job3_StopEndsAFastPrintingRunAtOnce) and the searches run
+' A run that floods the engine's output (StopEndsAFastPrintingRunAtOnce) and the searches run
 ' after the other test classes, not with them: those share the UI thread and would run inside this
 ' class's pumping (and wait behind its engine run).
 <CollectionDefinition("Engine alone", DisableParallelization:=True)>

@@ -4,7 +4,7 @@ Imports SE_Interface
 Imports Xunit
 Imports M = SEFIT.Tests.MainWindowTests
 
-' The utility windows of the main program (jobs 7, 8, 13, 14, 15), opened as the main window opens
+' The utility windows of the main program, opened as the main window opens
 ' them, from the program's start with the engine stand-in running Debian's evolver.
 Public Class UtilityJobsTests
 
@@ -32,7 +32,7 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job7_BatchRunsTheRecordedConvergenceOnEachFileAndDumps()
+    Public Sub BatchRunsTheRecordedConvergenceOnEachFileAndDumps()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -117,7 +117,7 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job8_EnergyTabPlotsTheIterationsAndResets()
+    Public Sub EnergyTabPlotsTheIterationsAndResets()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -158,7 +158,7 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job13_ImagePatchingShiftsEachDumpAndCreateWithoutEncoderSaysSo()
+    Public Sub ImagePatchingShiftsEachDumpAndCreateWithoutEncoderSaysSo()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -202,7 +202,7 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job14_CsvBecomesAnHtmlPageWithLinks()
+    Public Sub CsvBecomesAnHtmlPageWithLinks()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
@@ -250,7 +250,7 @@ Public Class UtilityJobsTests
     End Sub
 
     <Fact>
-    Public Sub Job15_SettingsAboutAndMessages()
+    Public Sub SettingsAboutAndMessages()
         UiThread.Run(
             Sub()
                 Dim f As frmSEInterface = ModuleTests.Started()
