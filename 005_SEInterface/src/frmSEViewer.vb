@@ -265,42 +265,42 @@ Public Class frmSEViewer
 
         ' Picks a timestamp for which no input file exists yet, stepping forward one second at a
         ' time for at most 31 tries.
-        Dim P34 As Date = Now
-        Dim P33 As Integer = 0
+        Dim stamp As Date = Now
+        Dim tries As Integer = 0
         Do
 
-            If Not File.Exists(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
-                P33 = 30
+            If Not File.Exists(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
+                tries = 30
             Else
-                P34 = P34.AddSeconds(1)
+                stamp = stamp.AddSeconds(1)
 
             End If
-            P33 = P33 + 1
+            tries = tries + 1
 
-        Loop Until P33 > 30
+        Loop Until tries > 30
 
 
 
         ' LayerID is passed to the solver with -G, and ResizeSEGraphWin finds the graphics window
         ' by an exact title match on it.
-        LayerID = "Fluid Interface Tool Graphics ID " & P34.ToString("yyyy-MM-dd_HH-mm-ss")
-        LayerFile = P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt"
+        LayerID = "Fluid Interface Tool Graphics ID " & stamp.ToString("yyyy-MM-dd_HH-mm-ss")
+        LayerFile = stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt"
         ' If all 31 tries were taken, the layer files are not created and the solver is not
         ' started.
-        If File.Exists(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
+        If File.Exists(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt") Then
             MessageBox.Show("File Layer Mode Error: Cannot create file in " & bwdpath & "communication\in\")
         Else
             ' AppendText creates the output file and it is closed at once, so the FileMode.Open
             ' stream below finds it. FileShare.ReadWrite lets the solver keep writing it while it
             ' is read here.
-            FITINsw = File.AppendText(bwdpath & "communication\out\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITINsw = File.AppendText(bwdpath & "communication\out\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
             FITINsw.Close()
-            FITINsw = File.AppendText(bwdpath & "communication\in\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
-            FITBRsw = File.AppendText(bwdpath & "communication\br\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITINsw = File.AppendText(bwdpath & "communication\in\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
+            FITBRsw = File.AppendText(bwdpath & "communication\br\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt")
             'Create Output File Read Stream
             Try
 
-                FITOUTfs = New IO.FileStream(bwdpath & "communication\out\" & P34.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+                FITOUTfs = New IO.FileStream(bwdpath & "communication\out\" & stamp.ToString("yyyy-MM-dd_HH-mm-ss") & ".txt", FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
                 FITOUTsr = New IO.StreamReader(FITOUTfs)
                 If Not Directory.Exists(bwdpath & "communication\history\") Then
                     MkDir(bwdpath & "communication\history\")
@@ -308,7 +308,7 @@ Public Class frmSEViewer
 
                 ' Scans undo dumps 0 to 500 for the newest one written since 1/1/2000. Ties go to
                 ' the higher index, and the File.Exists check skips slots that are missing.
-                Do While (i <= 500)
+                Do While (i <= maxdump)
                     undoFile = bwdpath & "communication\history\" & gTempUndoFile & i.ToString & ".dmp"
                     timeDmpFile = (File.GetLastWriteTime(undoFile))
 
@@ -323,14 +323,14 @@ Public Class frmSEViewer
                 ' The history is a ring of 501 slots. If slot 17 is newest, the next undo slot is
                 ' 18 and the current one 17; if slot 500 is newest, the next slot wraps to 0 and
                 ' the current one stays 500.
-                If gDmpFileIndUD > 500 Then
+                If gDmpFileIndUD > maxdump Then
                     gDmpFileIndUD = 0
                 End If
 
                 gDmpFileIndStart = gDmpFileIndUD
                 gDmpFileInd = gDmpFileIndUD - 1
                 If gDmpFileInd < 0 Then
-                    gDmpFileInd = 500
+                    gDmpFileInd = maxdump
                 End If
                 gFileMode = True
                 gCommandMode = False
