@@ -98,7 +98,6 @@ Partial Module Module1
                 total_energy = v
                 number_iteration += 1
                 update_total_energy_graph(total_energy)
-                frmSEInterface.total_energy_bar.Value = number_iteration Mod (frmSEInterface.total_energy_bar.Maximum + 1)
             End If
         End If
 

@@ -235,6 +235,9 @@ Public Class frmSEInterface
                 For i As Integer = 0 To lines.Length - 2
                     If ReadOutputLine(lines(i).TrimEnd(ControlChars.Cr)) Then shown.Append(lines(i).TrimEnd(ControlChars.Cr) & vbCrLf)
                 Next
+                ' The energy bar moves once a tick: under Mono each set of its Value costs far more than
+                ' reading the line, and a run that prints fast would hold the window for seconds.
+                total_energy_bar.Value = number_iteration Mod (total_energy_bar.Maximum + 1)
             End If
         End If
         If shown.Length > 0 AndAlso gTxtOutputFlag Then OutputShow = Strings.Right(OutputShow & shown.ToString, 200000)
