@@ -343,7 +343,7 @@ Partial Public Class frmParIncRun
         Using regeln_text As System.IO.StreamWriter = File.CreateText(txbBatchInputFileName)
             For idx As Integer = 1 To 15
 
-                If tcPSFtype.SelectedIndex = 1 AndAlso customcontrols(idx).Visible AndAlso Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) _
+                If tcPSFtype.SelectedIndex = 1 AndAlso customcontrols(idx).Visible AndAlso idx <> RowOf(lbVariable) _
                 AndAlso (customcontrols(idx).ValueType = ValueTypes.Iteration OrElse customcontrols(idx).ValueType = ValueTypes.List) Then
                     If customcontrols(idx).Name_.Text.ToUpper = "BODY[1].TARGET" Then
                         regeln_text.WriteLine(customcontrols(idx).Name_.Text)
@@ -369,7 +369,7 @@ Partial Public Class frmParIncRun
 
                 If tcPSFtype.SelectedIndex = 1 Then
                     'par inc run
-                    If customcontrols(idx).Visible AndAlso Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) _
+                    If customcontrols(idx).Visible AndAlso idx <> RowOf(lbVariable) _
                     AndAlso (customcontrols(idx).ValueType = ValueTypes.Iteration OrElse customcontrols(idx).ValueType = ValueTypes.List) Then
                         If customcontrols(idx).Name_.Text.ToUpper <> "BODY[1].TARGET" Then
                             regeln_text.WriteLine(customcontrols(idx).Name_.Text)
@@ -382,7 +382,7 @@ Partial Public Class frmParIncRun
                         End If
                     Else
                         'par
-                        If Not customcontrols(idx).Name_.Text.Equals(lbVariable.SelectedItem) Then
+                        If idx <> RowOf(lbVariable) Then
                             parameterValueChange(customcontrols(idx).Name_.Text, customcontrols(idx).Value.Text)
                             gFixedParCnt += 1
                         End If
