@@ -242,9 +242,9 @@ Public Class frmSEInterface
         End If
         If shown.Length > 0 AndAlso gTxtOutputFlag Then OutputShow = Strings.Right(OutputShow & shown.ToString, 200000)
         If OutputShow <> "" Then
-            ' A text box takes about 10 us a character under Mono (and its TextLength may read 0): a
-            ' tick shows at most 20,000 of the output waiting; past 200,000 the latest 100,000 are kept.
-            Dim s As String = Strings.Left(OutputShow, 20000)
+            ' A text box takes 10-20 us a character under Mono (and its TextLength may read 0): a
+            ' tick shows at most 5,000 of the output waiting; past 200,000 the latest 100,000 are kept.
+            Dim s As String = Strings.Left(OutputShow, 5000)
             OutputShow = OutputShow.Substring(s.Length)
             gOutputContent &= s
             If gOutputContent.Length > 200000 Then gOutputContent = Strings.Right(gOutputContent, 100000)
