@@ -789,13 +789,14 @@ Public Class frmSEViewer
     End Sub
 
     Private Sub txtBoxPath_Enter(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoxPath.KeyDown
-        If e.KeyCode = Keys.Enter And Not Me.txtBoxPath.Text = "n/a" Then
+        If e.KeyCode = Keys.Enter And Not Me.txtBoxPath.Text = "n/a" And Directory.Exists(Me.txtBoxPath.Text) Then
             Dim searchTypes As String()
             Dim files As ReadOnlyCollection(Of String)
             Dim file As String
             Dim finfo As String
-            ' Unlike the check-box handler, this adds matches to the list without clearing it
-            ' first.
+            ' Like the check-box handler, this replaces the list with the matches; a folder that
+            ' does not exist leaves the list as it was.
+            Me.fList.Items.Clear()
             If Me.feCheck.Checked Then
                 searchTypes = New String() {"*.fe"}
 

@@ -135,4 +135,45 @@ Public Class ViewerTests
                 End Try
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NoSelectionABadFolderAndAnEndedEngine()
+        Dim folder As String = Path.Combine(Work, "none")
+        Directory.CreateDirectory(folder)
+        For Each name As String In {"a.fe", "b.fe", "c.fe"}
+            IO.File.WriteAllText(Path.Combine(folder, name), "// " & name & vbLf & "vertices" & vbLf & "1 0 0 0" & vbLf)
+        Next
+        UiThread.Run(
+            Sub()
+                Dim viewer As Assembly = Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SEViewer.exe"))
+                Dim module1 As Type = viewer.GetType("SE_Interface.Module1")
+                Dim form As Form = CType(Activator.CreateInstance(viewer.GetType("SE_Interface.frmSEViewer")), Form)
+                Dim engine As Process = Nothing
+                Try
+                    form.Show()
+                    engine = CType(module1.GetField("gSEProcess").GetValue(Nothing), Process)
+                    Dim outFile As String = Path.Combine(Environment.CurrentDirectory, "communication", "out", CStr(module1.GetField("LayerFile").GetValue(Nothing)))
+                    Dim out As String = WaitForOut(outFile, 0, "histogram(facet where not fixed, area)")
+                    Dim list As ListBox = CType(UiThread.Member(form, "fList"), ListBox)
+                    Dim pathBox As TextBox = CType(UiThread.Member(form, "txtBoxPath"), TextBox)
+
+                    ' Enter on a folder that does not exist leaves the list as it was; Enter twice on a
+                    ' folder lists its files once.
+                    pathBox.Text = Path.Combine(folder, "missing")
+                    CType(UiThread.Member(form, "feCheck"), CheckBox).Checked = True
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(0, list.Items.Count)
+                    pathBox.Text = folder
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(3, list.Items.Count)
+
+                    form.Close()
+                    Assert.True(engine.WaitForExit(5000))
+                Finally
+                    form.Dispose()
+                    If engine IsNot Nothing AndAlso Not engine.HasExited Then engine.Kill()
+                End Try
+            End Sub)
+    End Sub
 End Class
