@@ -774,6 +774,7 @@ Public Class frmSEViewer
     ''' </summary>
     Private Sub fList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fList.DoubleClick
 
+        If Me.fList.SelectedItem Is Nothing Then Exit Sub
         Dim file As String = Me.fList.SelectedItem.ToString.TrimEnd
         file = file.Replace("\", "/")
         file = "load " & Chr(34) & file & Chr(34)

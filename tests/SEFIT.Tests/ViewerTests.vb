@@ -157,6 +157,10 @@ Public Class ViewerTests
                     Dim list As ListBox = CType(UiThread.Member(form, "fList"), ListBox)
                     Dim pathBox As TextBox = CType(UiThread.Member(form, "txtBoxPath"), TextBox)
 
+                    ' A double-click on the empty list loads nothing.
+                    list.Items.Clear()
+                    MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
+
                     ' Enter on a folder that does not exist leaves the list as it was; Enter twice on a
                     ' folder lists its files once.
                     pathBox.Text = Path.Combine(folder, "missing")
@@ -167,6 +171,11 @@ Public Class ViewerTests
                     MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
                     MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
                     Assert.Equal(3, list.Items.Count)
+                    Dim files As String() = list.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+
+                    ' With files listed but none selected, a double-click loads nothing.
+                    list.SelectedIndex = -1
+                    MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
 
                     form.Close()
                     Assert.True(engine.WaitForExit(5000))
