@@ -851,6 +851,7 @@ Public Class frmSEViewer
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete1.Click
         Dim ix As Integer = Me.fList.SelectedIndex
         Dim fileName As String = ""
+        If ix < 0 Then Exit Sub
         Dim result As DialogResult = MessageBox.Show("This file will be permanantly deleted !!!", "SE-FIT", MessageBoxButtons.OKCancel)
         If result = DialogResult.OK Then
             File.Delete(Me.fList.SelectedItem.ToString.TrimEnd)

@@ -173,7 +173,12 @@ Public Class ViewerTests
                     Assert.Equal(3, list.Items.Count)
                     Dim files As String() = list.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
 
-                    ' With files listed but none selected, a double-click loads nothing.
+                    ' With files listed but none selected: Delete removes nothing, a double-click loads
+                    ' nothing.
+                    list.SelectedIndex = -1
+                    FITeditorTests.Answering(DialogResult.OK, Sub() Click(form, "btnDelete1"))
+                    Assert.All(files, Sub(f) Assert.True(IO.File.Exists(f)))
+                    Assert.Equal(3, list.Items.Count)
                     list.SelectedIndex = -1
                     MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
 
