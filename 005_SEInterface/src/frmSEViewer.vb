@@ -756,8 +756,9 @@ Public Class frmSEViewer
         End If
 
         Dim m As Integer = Me.fList.Items.Count() - 1
-        ' Backward wraps from the first item to the last.
-        If Me.fList.SelectedIndex = 0 Then
+        ' Backward wraps from the first item to the last; with nothing selected (index -1) it
+        ' starts at the last item.
+        If Me.fList.SelectedIndex <= 0 Then
             Me.fList.SelectedIndex = m
         Else
             Me.fList.SelectedIndex = Me.fList.SelectedIndex - 1

@@ -174,13 +174,17 @@ Public Class ViewerTests
                     Dim files As String() = list.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
 
                     ' With files listed but none selected: Delete removes nothing, a double-click loads
-                    ' nothing.
+                    ' nothing, and Up starts at the last file as Down starts at the first.
                     list.SelectedIndex = -1
                     FITeditorTests.Answering(DialogResult.OK, Sub() Click(form, "btnDelete1"))
                     Assert.All(files, Sub(f) Assert.True(IO.File.Exists(f)))
                     Assert.Equal(3, list.Items.Count)
                     list.SelectedIndex = -1
                     MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
+                    list.SelectedIndex = -1
+                    Click(form, "btnBwd1")
+                    Assert.Equal(files(2), CStr(list.SelectedItem))
+                    WaitForOut(outFile, out.Length, "load """ & files(2) & """")
 
                     form.Close()
                     Assert.True(engine.WaitForExit(5000))
