@@ -462,8 +462,8 @@ Public Class frmSEViewer
     End Sub
 
     ''' <summary>
-    ''' The solver is killed only when CheckExit allows it and the executable was found. If the
-    ''' solver has already exited, the close is cancelled.
+    ''' The solver is killed only when CheckExit allows it and the executable was found; a solver
+    ''' that has already exited is left as it is. The close is cancelled only when CheckExit refuses.
     ''' </summary>
     Private Sub frmSEInterface_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
@@ -471,10 +471,10 @@ Public Class frmSEViewer
             If merr = True Then
                 If gSEProcess.HasExited = False Then
                     gSEProcess.Kill()
-                Else
-                    e.Cancel = True
                 End If
             End If
+        Else
+            e.Cancel = True
         End If
 
     End Sub

@@ -186,8 +186,11 @@ Public Class ViewerTests
                     Assert.Equal(files(2), CStr(list.SelectedItem))
                     WaitForOut(outFile, out.Length, "load """ & files(2) & """")
 
-                    form.Close()
+                    ' Once the engine has ended, the window still closes.
+                    engine.Kill()
                     Assert.True(engine.WaitForExit(5000))
+                    form.Close()
+                    Assert.True(form.IsDisposed, "the window stayed open")
                 Finally
                     form.Dispose()
                     If engine IsNot Nothing AndAlso Not engine.HasExited Then engine.Kill()
