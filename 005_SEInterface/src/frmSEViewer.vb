@@ -462,8 +462,8 @@ Public Class frmSEViewer
     End Sub
 
     ''' <summary>
-    ''' The solver is killed only when CheckExit allows it and the executable was found. If the
-    ''' solver has already exited, the close is cancelled.
+    ''' The solver is killed only when CheckExit allows it and the executable was found; a solver
+    ''' that has already exited is left as it is. The close is cancelled only when CheckExit refuses.
     ''' </summary>
     Private Sub frmSEInterface_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
 
@@ -471,10 +471,10 @@ Public Class frmSEViewer
             If merr = True Then
                 If gSEProcess.HasExited = False Then
                     gSEProcess.Kill()
-                Else
-                    e.Cancel = True
                 End If
             End If
+        Else
+            e.Cancel = True
         End If
 
     End Sub
@@ -756,8 +756,9 @@ Public Class frmSEViewer
         End If
 
         Dim m As Integer = Me.fList.Items.Count() - 1
-        ' Backward wraps from the first item to the last.
-        If Me.fList.SelectedIndex = 0 Then
+        ' Backward wraps from the first item to the last; with nothing selected (index -1) it
+        ' starts at the last item.
+        If Me.fList.SelectedIndex <= 0 Then
             Me.fList.SelectedIndex = m
         Else
             Me.fList.SelectedIndex = Me.fList.SelectedIndex - 1
@@ -774,6 +775,7 @@ Public Class frmSEViewer
     ''' </summary>
     Private Sub fList_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles fList.DoubleClick
 
+        If Me.fList.SelectedItem Is Nothing Then Exit Sub
         Dim file As String = Me.fList.SelectedItem.ToString.TrimEnd
         file = file.Replace("\", "/")
         file = "load " & Chr(34) & file & Chr(34)
@@ -789,13 +791,14 @@ Public Class frmSEViewer
     End Sub
 
     Private Sub txtBoxPath_Enter(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtBoxPath.KeyDown
-        If e.KeyCode = Keys.Enter And Not Me.txtBoxPath.Text = "n/a" Then
+        If e.KeyCode = Keys.Enter And Not Me.txtBoxPath.Text = "n/a" And Directory.Exists(Me.txtBoxPath.Text) Then
             Dim searchTypes As String()
             Dim files As ReadOnlyCollection(Of String)
             Dim file As String
             Dim finfo As String
-            ' Unlike the check-box handler, this adds matches to the list without clearing it
-            ' first.
+            ' Like the check-box handler, this replaces the list with the matches; a folder that
+            ' does not exist leaves the list as it was.
+            Me.fList.Items.Clear()
             If Me.feCheck.Checked Then
                 searchTypes = New String() {"*.fe"}
 
@@ -849,6 +852,7 @@ Public Class frmSEViewer
     Private Sub btnDelete_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDelete1.Click
         Dim ix As Integer = Me.fList.SelectedIndex
         Dim fileName As String = ""
+        If ix < 0 Then Exit Sub
         Dim result As DialogResult = MessageBox.Show("This file will be permanantly deleted !!!", "SE-FIT", MessageBoxButtons.OKCancel)
         If result = DialogResult.OK Then
             File.Delete(Me.fList.SelectedItem.ToString.TrimEnd)

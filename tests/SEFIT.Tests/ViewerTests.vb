@@ -135,4 +135,66 @@ Public Class ViewerTests
                 End Try
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NoSelectionABadFolderAndAnEndedEngine()
+        Dim folder As String = Path.Combine(Work, "none")
+        Directory.CreateDirectory(folder)
+        For Each name As String In {"a.fe", "b.fe", "c.fe"}
+            IO.File.WriteAllText(Path.Combine(folder, name), "// " & name & vbLf & "vertices" & vbLf & "1 0 0 0" & vbLf)
+        Next
+        UiThread.Run(
+            Sub()
+                Dim viewer As Assembly = Assembly.LoadFrom(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "SEViewer.exe"))
+                Dim module1 As Type = viewer.GetType("SE_Interface.Module1")
+                Dim form As Form = CType(Activator.CreateInstance(viewer.GetType("SE_Interface.frmSEViewer")), Form)
+                Dim engine As Process = Nothing
+                Try
+                    form.Show()
+                    engine = CType(module1.GetField("gSEProcess").GetValue(Nothing), Process)
+                    Dim outFile As String = Path.Combine(Environment.CurrentDirectory, "communication", "out", CStr(module1.GetField("LayerFile").GetValue(Nothing)))
+                    Dim out As String = WaitForOut(outFile, 0, "histogram(facet where not fixed, area)")
+                    Dim list As ListBox = CType(UiThread.Member(form, "fList"), ListBox)
+                    Dim pathBox As TextBox = CType(UiThread.Member(form, "txtBoxPath"), TextBox)
+
+                    ' A double-click on the empty list loads nothing.
+                    list.Items.Clear()
+                    MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
+
+                    ' Enter on a folder that does not exist leaves the list as it was; Enter twice on a
+                    ' folder lists its files once.
+                    pathBox.Text = Path.Combine(folder, "missing")
+                    CType(UiThread.Member(form, "feCheck"), CheckBox).Checked = True
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(0, list.Items.Count)
+                    pathBox.Text = folder
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    MainWindowTests.Invoke(form, "txtBoxPath_Enter", pathBox, New KeyEventArgs(Keys.Enter))
+                    Assert.Equal(3, list.Items.Count)
+                    Dim files As String() = list.Items.Cast(Of Object).Select(Function(i) i.ToString()).ToArray()
+
+                    ' With files listed but none selected: Delete removes nothing, a double-click loads
+                    ' nothing, and Up starts at the last file as Down starts at the first.
+                    list.SelectedIndex = -1
+                    FITeditorTests.Answering(DialogResult.OK, Sub() Click(form, "btnDelete1"))
+                    Assert.All(files, Sub(f) Assert.True(IO.File.Exists(f)))
+                    Assert.Equal(3, list.Items.Count)
+                    list.SelectedIndex = -1
+                    MainWindowTests.Invoke(form, "fList_SelectedIndexChanged", list, EventArgs.Empty)
+                    list.SelectedIndex = -1
+                    Click(form, "btnBwd1")
+                    Assert.Equal(files(2), CStr(list.SelectedItem))
+                    WaitForOut(outFile, out.Length, "load """ & files(2) & """")
+
+                    ' Once the engine has ended, the window still closes.
+                    engine.Kill()
+                    Assert.True(engine.WaitForExit(5000))
+                    form.Close()
+                    Assert.True(form.IsDisposed, "the window stayed open")
+                Finally
+                    form.Dispose()
+                    If engine IsNot Nothing AndAlso Not engine.HasExited Then engine.Kill()
+                End Try
+            End Sub)
+    End Sub
 End Class
