@@ -78,6 +78,11 @@ Partial Public Class frmAnimation
         Else
             txbFolderName.Text = gCurrentPath
         End If
+        ' The close box and Select Frames save only the folder, to Animation_Path.ses; when that
+        ' file is the newer one, its folder is the one last used.
+        If File.Exists(bwdpath & "communication\history\Animation_Path.ses") AndAlso File.GetLastWriteTime(bwdpath & "communication\history\Animation_Path.ses") > File.GetLastWriteTime(bwdpath & "communication\history\Animation_info.ses") Then
+            txbFolderName.Text = File.ReadAllLines(bwdpath & "communication\history\Animation_Path.ses")(0)
+        End If
         ' Called outside the Try. A display size above 4800 makes the NumericUpDown throw during
         ' Load.
         btnGetHeightandWidth_Click(sender, e)

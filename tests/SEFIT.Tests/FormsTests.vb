@@ -92,6 +92,41 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub AnimationWindowOpensOnTheFolderLastSaved()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                Dim history As String = CStr(M.G("bwdpath")) & "communication\history\"
+                Dim first As String = Path.Combine(Path.GetTempPath(), "sefit-anim-first")
+                Dim second As String = Path.Combine(Path.GetTempPath(), "sefit-anim-second")
+                File.Delete(history & "Animation_info.ses")
+                File.Delete(history & "Animation_Path.ses")
+                ' Each new window reads the history as the program's next start does.
+                Dim reopened As Func(Of String, Form) = Function(folder As String)
+                                                            Dim w As New frmAnimation()
+                                                            w.Show()
+                                                            Assert.Equal(folder, CType(UiThread.Member(w, "txbFolderName"), TextBox).Text)
+                                                            Return w
+                                                        End Function
+                Dim animation As Form = reopened(CStr(M.G("gCurrentPath")))
+                ' Closed by its close box, which saves only the folder.
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = first
+                animation.Close()
+                animation.Dispose()
+                animation = reopened(first)
+                ' The Close button saves every setting; the folder it saved is now the newer one.
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = second
+                M.Invoke(animation, "btnClose_Click", Nothing, EventArgs.Empty)
+                animation.Dispose()
+                animation = reopened(second)
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = first
+                animation.Close()
+                animation.Dispose()
+                reopened(first).Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GraphingWindowsOpenWithTheirSixPlots()
         UiThread.Run(
             Sub()
