@@ -56,9 +56,9 @@ Public Class frmScatterPlot
             y = New List(Of Double)
             DataPoints = 0
             Do
-                ' Each line needs x and y as its first two fields, separated by one space or tab;
+                ' Each line needs x and y as its first two fields, separated by spaces or tabs;
                 ' any later fields are ignored.
-                fields = oneline.Split(" "c, ControlChars.Tab)
+                fields = oneline.Split(New Char() {" "c, ControlChars.Tab}, StringSplitOptions.RemoveEmptyEntries)
                 ' Invariant culture makes a dot the decimal mark on every locale.
                 x.Add(Double.Parse(fields(0), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture))
                 y.Add(Double.Parse(fields(1), System.Globalization.NumberStyles.Any, System.Globalization.CultureInfo.InvariantCulture))
@@ -85,7 +85,10 @@ Public Class frmScatterPlot
 
                 End If
                 DataPoints += 1
-                oneline = sr.ReadLine()
+                ' Blank lines between or after the points are skipped.
+                Do
+                    oneline = sr.ReadLine()
+                Loop While oneline IsNot Nothing AndAlso oneline.Trim() = ""
             Loop Until oneline Is Nothing
             sr.Close()
         End Using

@@ -162,6 +162,20 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub ScatterPlotReadsPointsSplitBySpacesAndBlankLines()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                Dim data As String = Path.Combine(Path.GetTempPath(), "sefit-scatter-" & Process.GetCurrentProcess().Id.ToString() & ".txt")
+                File.WriteAllText(data, "1 2" & vbCrLf & "3  4" & vbCrLf & vbCrLf & "5" & vbTab & "6" & vbCrLf & vbCrLf)
+                Dim plot As frmScatterPlot = CType(M.G("gfrmScatterPlot"), frmScatterPlot)
+                plot.plot(data)
+                Assert.Equal({1.0, 3.0, 5.0}, plot.x.ToArray())
+                Assert.Equal({2.0, 4.0, 6.0}, plot.y.ToArray())
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RunWindowsHoldTheirControls()
         UiThread.Run(
             Sub()
