@@ -326,9 +326,9 @@ Public Class frmBodyEnergySetup
     End Sub
 
     ''' <summary>
-    ''' Bound to MouseLeave, so it runs when the pointer leaves the box, not when focus does.
+    ''' Runs when focus leaves the box, as for the other boxes, and also when the pointer does.
     ''' </summary>
-    Private Sub tbGravity_Leave(sender As Object, e As EventArgs) Handles tbGravity.MouseLeave
+    Private Sub tbGravity_Leave(sender As Object, e As EventArgs) Handles tbGravity.Leave, tbGravity.MouseLeave
 
         reCalcBoWe()
 

@@ -260,6 +260,16 @@ Public Class DisplayJobsTests
                 Dim bond As String() = EngineValues(f, "vb_bond", "bond, bond_com_x, abs(bond_com_z) < 1e-9").Split(" "c)
                 Assert.Equal({"49.0333", "49.0333", "1"}, bond)
                 Assert.Equal("0.2 0 0", EngineValues(f, "vb_weber", "weber_x, weber_y, weber_xy"))
+
+                ' A gravity typed in and left by the Tab key sets the Bond number that Apply sends.
+                M.Invoke(CType(M.G("gfrmPreProcessing"), Form), "btnGravEnergy_Click", Nothing, EventArgs.Empty)
+                Dim gravity As TextBox = CType(UiThread.Member(setup, "tbGravity"), TextBox)
+                setup.ActiveControl = gravity
+                gravity.Text = "2"
+                setup.SelectNextControl(gravity, True, True, True, True)
+                M.Invoke(setup, "btnAdd_Click", Nothing, EventArgs.Empty)
+                Assert.False(setup.Visible)
+                Assert.Equal("98.0665 98.0665 1", EngineValues(f, "vb_bond2", "bond, bond_com_x, abs(bond_com_z) < 1e-9"))
             End Sub)
     End Sub
 End Class
