@@ -21,9 +21,12 @@ Public Class frmGraphingVar
     End Sub
 
     ''' <summary>
-    ''' VarOpened is set True on Load and cleared here, while the form itself is only hidden.
+    ''' VarOpened is set True on Load and cleared here when the user closes the plot, which is only
+    ''' hidden. A close for any other reason (the graphing window closing, exit, shutdown) is not
+    ''' held up here.
     ''' </summary>
     Private Sub frmGraphingVar_FormClosingx(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         VarOpened = False
         e.Cancel = True
         Me.Hide()
@@ -132,6 +135,7 @@ Public Class frmGraphingVar
     End Sub
 
     Private Sub frmGraphingVar_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         e.Cancel = True
         Me.Hide()
     End Sub

@@ -148,6 +148,31 @@ Public Class FormsTests
                     UiThread.Pump(300)
                     Assert.False(parent.Visible)
                 Next
+                ' Closed by its close box and shown again from the menu, the window still holds its six plots; a plot's
+                ' own close box only hides it, and an exit or shutdown is not held up by a plot.
+                Dim graphing As Form = M.Form("gfrmGraphingVarParentWin")
+                Dim menu As ToolStripMenuItem = CType(UiThread.Member(f, "mnuShowGraphingVariablesWindow"), ToolStripMenuItem)
+                menu.PerformClick()
+                UiThread.Pump(300)
+                graphing.Close()
+                UiThread.Pump(300)
+                Assert.False(graphing.Visible)
+                menu.PerformClick()
+                menu.PerformClick()
+                UiThread.Pump(300)
+                Assert.True(graphing.Visible)
+                For i As Integer = 1 To 6
+                    Assert.True(CType(CType(M.G("gfrmGraphingVar"), Array).GetValue(i), Form).Visible, "plot " & i.ToString())
+                Next
+                Dim first As Form = CType(CType(M.G("gfrmGraphingVar"), Array).GetValue(1), Form)
+                Dim leaving As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+                M.Invoke(first, "OnFormClosing", leaving)
+                Assert.False(leaving.Cancel)
+                first.Close()
+                Assert.False(first.Visible)
+                Assert.False(first.IsDisposed)
+                first.Show()
+                menu.PerformClick()
                 ' Points that share one x value are still plotted, in the middle of the x axis.
                 Dim constantX As New frm2DGraphingVar With {.xysize = 3}
                 constantX.x(0) = 1 : constantX.x(1) = 1 : constantX.x(2) = 1
