@@ -221,14 +221,15 @@ Public Class frmBodyEnergySetup
         ' Dimensional mode gives unit numbers per metre: Bond in 1/m^2 and Weber in 1/m^3.
         ' Non-dimensional mode multiplies Bond by length^2 and Weber by length^3. With rho = 1000,
         ' sigma = 0.02 and OmegaX = 2, WeberX = 1000*4/0.02 = 200000 1/m^3. With length 0.01 it
-        ' becomes 200000*1e-6 = 0.2.
+        ' becomes 200000*1e-6 = 0.2. The results go to the solver as their boxes read, so they are
+        ' written with a decimal point whatever the user's locale.
         If rbGVector1.Checked Then
             If gGeomDimensional Then
                 ' gLevel is entered in units of gConstant and scaled by it here. With rho = 1000,
                 ' sigma = 0.02 and gLevel = 1, Bond is 50000 times gConstant per m^2. A sigma of
                 ' zero gives infinity or NaN, not an exception, because every term is a Double.
                 Bond = rho * gLevel * gConstant / sigma
-                Me.tbGeneralBond.Text = Bond.ToString("E")
+                Me.tbGeneralBond.Text = Bond.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 WeberX = rho * OmegaX * OmegaX / sigma
                 WeberY = rho * OmegaY * OmegaY / sigma
                 WeberZ = rho * OmegaZ * OmegaZ / sigma
@@ -239,21 +240,21 @@ Public Class frmBodyEnergySetup
                 WeberZX = rho * OmegaZ * OmegaX / sigma
                 ' The Weber boxes are refilled even while rotation is deactivated and the boxes
                 ' are disabled.
-                tbWeberX.Text = WeberX.ToString("E") : tbWeberY.Text = WeberY.ToString("E") : tbWeberZ.Text = WeberZ.ToString("E")
-                tbWeberXY.Text = WeberXY.ToString("E") : tbWeberYZ.Text = WeberYZ.ToString("E") : tbWeberZX.Text = WeberZX.ToString("E")
+                tbWeberX.Text = WeberX.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberY.Text = WeberY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZ.Text = WeberZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
+                tbWeberXY.Text = WeberXY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberYZ.Text = WeberYZ.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZX.Text = WeberZX.ToString("E", Globalization.CultureInfo.InvariantCulture)
             Else
                 ' With the same inputs as above and length 0.01, Bond becomes 50000*0.0001 = 5
                 ' times gConstant.
                 Bond = rho * gLevel * gConstant * length * length / sigma
-                Me.tbGeneralBond.Text = Bond.ToString("E")
+                Me.tbGeneralBond.Text = Bond.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 WeberX = rho * OmegaX * OmegaX * length * length * length / sigma
                 WeberY = rho * OmegaY * OmegaY * length * length * length / sigma
                 WeberZ = rho * OmegaZ * OmegaZ * length * length * length / sigma
                 WeberXY = rho * OmegaX * OmegaY * length * length * length / sigma
                 WeberYZ = rho * OmegaY * OmegaZ * length * length * length / sigma
                 WeberZX = rho * OmegaZ * OmegaX * length * length * length / sigma
-                tbWeberX.Text = WeberX.ToString("E") : tbWeberY.Text = WeberY.ToString("E") : tbWeberZ.Text = WeberZ.ToString("E")
-                tbWeberXY.Text = WeberXY.ToString("E") : tbWeberYZ.Text = WeberYZ.ToString("E") : tbWeberZX.Text = WeberZX.ToString("E")
+                tbWeberX.Text = WeberX.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberY.Text = WeberY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZ.Text = WeberZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
+                tbWeberXY.Text = WeberXY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberYZ.Text = WeberYZ.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZX.Text = WeberZX.ToString("E", Globalization.CultureInfo.InvariantCulture)
 
             End If
         Else
@@ -261,34 +262,34 @@ Public Class frmBodyEnergySetup
             ' Weber numbers are the same as in the single-vector branch.
             If gGeomDimensional Then
                 BondX = rho * gLevelX * gConstant / sigma
-                tbBondX.Text = BondX.ToString("E")
+                tbBondX.Text = BondX.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 BondY = rho * gLevelY * gConstant / sigma
-                tbBondY.Text = BondY.ToString("E")
+                tbBondY.Text = BondY.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 BondZ = rho * gLevelZ * gConstant / sigma
-                tbBondZ.Text = BondZ.ToString("E")
+                tbBondZ.Text = BondZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 WeberX = rho * OmegaX * OmegaX / sigma
                 WeberY = rho * OmegaY * OmegaY / sigma
                 WeberZ = rho * OmegaZ * OmegaZ / sigma
                 WeberXY = rho * OmegaX * OmegaY / sigma
                 WeberYZ = rho * OmegaY * OmegaZ / sigma
                 WeberZX = rho * OmegaZ * OmegaX / sigma
-                tbWeberX.Text = WeberX.ToString("E") : tbWeberY.Text = WeberY.ToString("E") : tbWeberZ.Text = WeberZ.ToString("E")
-                tbWeberXY.Text = WeberXY.ToString("E") : tbWeberYZ.Text = WeberYZ.ToString("E") : tbWeberZX.Text = WeberZX.ToString("E")
+                tbWeberX.Text = WeberX.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberY.Text = WeberY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZ.Text = WeberZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
+                tbWeberXY.Text = WeberXY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberYZ.Text = WeberYZ.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZX.Text = WeberZX.ToString("E", Globalization.CultureInfo.InvariantCulture)
             Else
                 BondX = rho * gLevelX * gConstant * length * length / sigma
-                tbBondX.Text = BondX.ToString("E")
+                tbBondX.Text = BondX.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 BondY = rho * gLevelY * gConstant * length * length / sigma
-                tbBondY.Text = BondY.ToString("E")
+                tbBondY.Text = BondY.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 BondZ = rho * gLevelZ * gConstant * length * length / sigma
-                tbBondZ.Text = BondZ.ToString("E")
+                tbBondZ.Text = BondZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
                 WeberX = rho * OmegaX * OmegaX * length * length * length / sigma
                 WeberY = rho * OmegaY * OmegaY * length * length * length / sigma
                 WeberZ = rho * OmegaZ * OmegaZ * length * length * length / sigma
                 WeberXY = rho * OmegaX * OmegaY * length * length * length / sigma
                 WeberYZ = rho * OmegaY * OmegaZ * length * length * length / sigma
                 WeberZX = rho * OmegaZ * OmegaX * length * length * length / sigma
-                tbWeberX.Text = WeberX.ToString("E") : tbWeberY.Text = WeberY.ToString("E") : tbWeberZ.Text = WeberZ.ToString("E")
-                tbWeberXY.Text = WeberXY.ToString("E") : tbWeberYZ.Text = WeberYZ.ToString("E") : tbWeberZX.Text = WeberZX.ToString("E")
+                tbWeberX.Text = WeberX.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberY.Text = WeberY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZ.Text = WeberZ.ToString("E", Globalization.CultureInfo.InvariantCulture)
+                tbWeberXY.Text = WeberXY.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberYZ.Text = WeberYZ.ToString("E", Globalization.CultureInfo.InvariantCulture) : tbWeberZX.Text = WeberZX.ToString("E", Globalization.CultureInfo.InvariantCulture)
 
             End If
         End If
