@@ -23,6 +23,7 @@ Public Class frm2DGraphingVar
     End Sub
 
     Private Sub frm2DGraphingVar_FormClosingx(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         VarOpened = False
         ' Cancelling keeps the form and its arrays alive, so callers can Show it again with the
         ' same data.
@@ -174,6 +175,7 @@ Public Class frm2DGraphingVar
 
 
     Private Sub frm2DGraphingVar_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles MyBase.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         e.Cancel = True
         Me.Hide()
     End Sub

@@ -13,7 +13,8 @@ Public Class frm2DGraphingVarParentWin
         LayoutMdi(MdiLayout.TileHorizontal)
     End Sub
 
-    Private Sub frm2DGraphingVarParentWin_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles Me.Closing
+    Private Sub frm2DGraphingVarParentWin_Closing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+        If e.CloseReason <> CloseReason.UserClosing Then Return
         e.Cancel = True
         Me.Hide()
     End Sub

@@ -168,6 +168,12 @@ Public Class FormsTests
                 Dim leaving As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
                 M.Invoke(first, "OnFormClosing", leaving)
                 Assert.False(leaving.Cancel)
+                For Each other As Form In {graphing, M.Form("gfrm2DGraphingVarParentWin"), CType(CType(M.G("gfrm2DGraphingVar"), Array).GetValue(1), Form)}
+                    leaving = New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+                    M.Invoke(other, "OnClosing", leaving)
+                    M.Invoke(other, "OnFormClosing", leaving)
+                    Assert.False(leaving.Cancel, other.Name)
+                Next
                 first.Close()
                 Assert.False(first.Visible)
                 Assert.False(first.IsDisposed)
