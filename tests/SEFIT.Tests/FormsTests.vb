@@ -92,6 +92,41 @@ Public Class FormsTests
     End Sub
 
     <Fact>
+    Public Sub AnimationWindowOpensOnTheFolderLastSaved()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                Dim history As String = CStr(M.G("bwdpath")) & "communication\history\"
+                Dim first As String = Path.Combine(Path.GetTempPath(), "sefit-anim-first")
+                Dim second As String = Path.Combine(Path.GetTempPath(), "sefit-anim-second")
+                File.Delete(history & "Animation_info.ses")
+                File.Delete(history & "Animation_Path.ses")
+                ' Each new window reads the history as the program's next start does.
+                Dim reopened As Func(Of String, Form) = Function(folder As String)
+                                                            Dim w As New frmAnimation()
+                                                            w.Show()
+                                                            Assert.Equal(folder, CType(UiThread.Member(w, "txbFolderName"), TextBox).Text)
+                                                            Return w
+                                                        End Function
+                Dim animation As Form = reopened(CStr(M.G("gCurrentPath")))
+                ' Closed by its close box, which saves only the folder.
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = first
+                animation.Close()
+                animation.Dispose()
+                animation = reopened(first)
+                ' The Close button saves every setting; the folder it saved is now the newer one.
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = second
+                M.Invoke(animation, "btnClose_Click", Nothing, EventArgs.Empty)
+                animation.Dispose()
+                animation = reopened(second)
+                CType(UiThread.Member(animation, "txbFolderName"), TextBox).Text = first
+                animation.Close()
+                animation.Dispose()
+                reopened(first).Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub GraphingWindowsOpenWithTheirSixPlots()
         UiThread.Run(
             Sub()
@@ -113,6 +148,37 @@ Public Class FormsTests
                     UiThread.Pump(300)
                     Assert.False(parent.Visible)
                 Next
+                ' Closed by its close box and shown again from the menu, the window still holds its six plots; a plot's
+                ' own close box only hides it, and an exit or shutdown is not held up by a plot.
+                Dim graphing As Form = M.Form("gfrmGraphingVarParentWin")
+                Dim menu As ToolStripMenuItem = CType(UiThread.Member(f, "mnuShowGraphingVariablesWindow"), ToolStripMenuItem)
+                menu.PerformClick()
+                UiThread.Pump(300)
+                graphing.Close()
+                UiThread.Pump(300)
+                Assert.False(graphing.Visible)
+                menu.PerformClick()
+                menu.PerformClick()
+                UiThread.Pump(300)
+                Assert.True(graphing.Visible)
+                For i As Integer = 1 To 6
+                    Assert.True(CType(CType(M.G("gfrmGraphingVar"), Array).GetValue(i), Form).Visible, "plot " & i.ToString())
+                Next
+                Dim first As Form = CType(CType(M.G("gfrmGraphingVar"), Array).GetValue(1), Form)
+                Dim leaving As New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+                M.Invoke(first, "OnFormClosing", leaving)
+                Assert.False(leaving.Cancel)
+                For Each other As Form In {graphing, M.Form("gfrm2DGraphingVarParentWin"), CType(CType(M.G("gfrm2DGraphingVar"), Array).GetValue(1), Form)}
+                    leaving = New FormClosingEventArgs(CloseReason.ApplicationExitCall, False)
+                    M.Invoke(other, "OnClosing", leaving)
+                    M.Invoke(other, "OnFormClosing", leaving)
+                    Assert.False(leaving.Cancel, other.Name)
+                Next
+                first.Close()
+                Assert.False(first.Visible)
+                Assert.False(first.IsDisposed)
+                first.Show()
+                menu.PerformClick()
                 ' Points that share one x value are still plotted, in the middle of the x axis.
                 Dim constantX As New frm2DGraphingVar With {.xysize = 3}
                 constantX.x(0) = 1 : constantX.x(1) = 1 : constantX.x(2) = 1
@@ -123,6 +189,20 @@ Public Class FormsTests
                     Assert.Contains(Enumerable.Range(0, b.Width * b.Height).Select(Function(k) b.GetPixel(k Mod b.Width, k \ b.Width).ToArgb()), Function(c) c = Drawing.Color.Red.ToArgb())
                 End Using
                 constantX.Dispose()
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ScatterPlotReadsPointsSplitBySpacesAndBlankLines()
+        UiThread.Run(
+            Sub()
+                ModuleTests.Started()
+                Dim data As String = Path.Combine(Path.GetTempPath(), "sefit-scatter-" & Process.GetCurrentProcess().Id.ToString() & ".txt")
+                File.WriteAllText(data, "1 2" & vbCrLf & "3  4" & vbCrLf & vbCrLf & "5" & vbTab & "6" & vbCrLf & vbCrLf)
+                Dim plot As frmScatterPlot = CType(M.G("gfrmScatterPlot"), frmScatterPlot)
+                plot.plot(data)
+                Assert.Equal({1.0, 3.0, 5.0}, plot.x.ToArray())
+                Assert.Equal({2.0, 4.0, 6.0}, plot.y.ToArray())
             End Sub)
     End Sub
 
