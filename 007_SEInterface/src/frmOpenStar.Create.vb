@@ -519,10 +519,23 @@ Partial Public Class frmOpenStar
                         str.WriteLine("")
                     End If
 
-                ' Alternative layout: a plane at each vane's inner end, plus the axis lines x = 0
-                ' and y = 0 for the two centre points.
+                ' Alternative layout: each vane's plane through the axis, wall_i, and its _cl copy
+                ' whose e3 gives the wetted vane area from the inner edge as a line integral; a
+                ' plane at each vane's inner end; and the axis lines x = 0 and y = 0 for the two
+                ' centre points.
                 Case eCurvature.CONVEX
                     For i As Integer = 1 To vane_ct
+                        str.WriteLine("constraint wall_" & i.ToString)
+                        str.WriteLine("formula: " & (i - 1).ToString & "*2/vane_ct == 1/2 ? (x) : (" & (i - 1).ToString & "*2/vane_ct == 3/2 ? (x) : (y - x*tan(" & (i - 1).ToString & "*beta)))")
+                        str.WriteLine("")
+                        str.WriteLine("constraint wall_" & i.ToString & "_cl")
+                        str.WriteLine("formula: " & (i - 1).ToString & "*2/vane_ct == 1/2 ? (x) : (" & (i - 1).ToString & "*2/vane_ct == 3/2 ? (x) : (y - x*tan(" & (i - 1).ToString & "*beta)))")
+                        str.WriteLine("energy:")
+                        str.WriteLine("e1: 0")
+                        str.WriteLine("e2: 0")
+                        str.WriteLine("e3: " & (i - 1).ToString & "*2/vane_ct == 1/2 ? (wall_t*(y-disp)) : (" & (i - 1).ToString & "*2/vane_ct == 3/2 ? (wall_t*(-y-disp)) : (wall_t*(x/cos(" & (i - 1).ToString & "*beta)-disp)))")
+                        str.WriteLine("")
+
                         str.WriteLine("constraint wall_inner_edge_" & i.ToString)
                         str.WriteLine("formula: " & (i - 1).ToString & "*beta == 0 ? (x-disp) : (" & (i - 1).ToString & "*2/vane_ct == 1 ?  (x+disp) : (y - disp*sin(" & (i - 1).ToString & "*beta)))")
                         str.WriteLine("")
@@ -812,32 +825,33 @@ Partial Public Class frmOpenStar
                     End If
 
                 Case eCurvature.CONVEX
+                    ' Twelve edges a vane, ids 12N+1 to 24N, after the vane block edges 1 to 12N.
                     For i As Integer = 1 To vane_ct - 1
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * i + 1).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * i + 4).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * i + 2).ToString & "  ")
-                        str.WriteLine((4 * vane_ct + 12 * (i - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * i + 3).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * i + 1).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & " " & (8 * vane_ct + 6 * i + 4).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & i.ToString & "_cl")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 5).ToString & " " & (8 * vane_ct + 6 * i + 2).ToString & "  ")
+                        str.WriteLine((12 * vane_ct + 12 * (i - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (i - 1) + 6).ToString & " " & (8 * vane_ct + 6 * i + 3).ToString & "  ")
                     Next
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 1).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 4).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 2).ToString & "  ")
-                    str.WriteLine((4 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 3).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & " " & (14 * vane_ct + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 1).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & " " & (14 * vane_ct + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & " " & (8 * vane_ct + 4).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 2).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 7).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 3).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 1).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 4).ToString & "  constraint lid_outer_edge_in z_zone wall_" & vane_ct.ToString & "_cl")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 5).ToString & " " & (8 * vane_ct + 2).ToString & "  ")
+                    str.WriteLine((12 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & " " & (8 * vane_ct + 6 * (vane_ct - 1) + 6).ToString & " " & (8 * vane_ct + 3).ToString & "  ")
 
             End Select
             str.WriteLine("")
@@ -899,17 +913,17 @@ Partial Public Class frmOpenStar
 
                 Case eCurvature.CONVEX
                     For i As Integer = 1 To vane_ct - 1
-                        str.WriteLine((5 * (i - 1) + 1).ToString & " " & (4 * vane_ct + 12 * i + 1).ToString & " -" & (4 * vane_ct + 12 * (i - 1) + 2).ToString & "     -" & (4 * vane_ct + 12 * (i - 1) + 1).ToString & "   frontcolor lightblue gEnergy")
-                        str.WriteLine((5 * (i - 1) + 2).ToString & " " & (4 * vane_ct + 12 * (i - 1) + 2).ToString & "   " & (4 * vane_ct + 12 * i + 5).ToString & "   -" & (4 * vane_ct + 12 * (i - 1) + 11).ToString & "  -" & (4 * vane_ct + 12 * (i - 1) + 8).ToString & "  frontcolor lightblue gEnergy")
-                        str.WriteLine((5 * (i - 1) + 3).ToString & " " & (4 * vane_ct + 12 * (i - 1) + 11).ToString & "   " & (4 * vane_ct + 12 * i + 6).ToString & "   -" & (4 * vane_ct + 12 * (i - 1) + 12).ToString & "  -" & (4 * vane_ct + 12 * (i - 1) + 9).ToString & "  frontcolor lightblue gEnergy")
-                        str.WriteLine((5 * (i - 1) + 4).ToString & " -" & (4 * vane_ct + 12 * (i - 1) + 4).ToString & "  -" & (4 * vane_ct + 12 * (i - 1) + 10).ToString & "   " & (4 * vane_ct + 12 * (i - 1) + 12).ToString & "  " & (4 * vane_ct + 12 * i + 7).ToString & "  frontcolor lightblue gEnergy")
-                        str.WriteLine((5 * (i - 1) + 5).ToString & " -" & (4 * vane_ct + 12 * i + 3).ToString & "    " & (4 * vane_ct + 12 * (i - 1) + 3).ToString & "        " & (4 * vane_ct + 12 * (i - 1) + 4).ToString & "   frontcolor lightblue gEnergy")
+                        str.WriteLine((5 * (i - 1) + 1).ToString & " " & (12 * vane_ct + 12 * i + 1).ToString & " -" & (12 * vane_ct + 12 * (i - 1) + 2).ToString & "     -" & (12 * vane_ct + 12 * (i - 1) + 1).ToString & "   frontcolor lightblue gEnergy")
+                        str.WriteLine((5 * (i - 1) + 2).ToString & " " & (12 * vane_ct + 12 * (i - 1) + 2).ToString & "   " & (12 * vane_ct + 12 * i + 5).ToString & "   -" & (12 * vane_ct + 12 * (i - 1) + 11).ToString & "  -" & (12 * vane_ct + 12 * (i - 1) + 8).ToString & "  frontcolor lightblue gEnergy")
+                        str.WriteLine((5 * (i - 1) + 3).ToString & " " & (12 * vane_ct + 12 * (i - 1) + 11).ToString & "   " & (12 * vane_ct + 12 * i + 6).ToString & "   -" & (12 * vane_ct + 12 * (i - 1) + 12).ToString & "  -" & (12 * vane_ct + 12 * (i - 1) + 9).ToString & "  frontcolor lightblue gEnergy")
+                        str.WriteLine((5 * (i - 1) + 4).ToString & " -" & (12 * vane_ct + 12 * (i - 1) + 4).ToString & "  -" & (12 * vane_ct + 12 * (i - 1) + 10).ToString & "   " & (12 * vane_ct + 12 * (i - 1) + 12).ToString & "  " & (12 * vane_ct + 12 * i + 7).ToString & "  frontcolor lightblue gEnergy")
+                        str.WriteLine((5 * (i - 1) + 5).ToString & " -" & (12 * vane_ct + 12 * i + 3).ToString & "    " & (12 * vane_ct + 12 * (i - 1) + 3).ToString & "        " & (12 * vane_ct + 12 * (i - 1) + 4).ToString & "   frontcolor lightblue gEnergy")
                     Next
-                    str.WriteLine((5 * (vane_ct - 1) + 1).ToString & " " & (4 * vane_ct + 1).ToString & " -" & (4 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & "     -" & (4 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & "   frontcolor lightblue gEnergy")
-                    str.WriteLine((5 * (vane_ct - 1) + 2).ToString & " " & (4 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & "   " & (4 * vane_ct + 5).ToString & "   -" & (4 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & "  -" & (4 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & "  frontcolor lightblue gEnergy")
-                    str.WriteLine((5 * (vane_ct - 1) + 3).ToString & " " & (4 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & "   " & (4 * vane_ct + 6).ToString & "   -" & (4 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & "  -" & (4 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & "  frontcolor lightblue gEnergy")
-                    str.WriteLine((5 * (vane_ct - 1) + 4).ToString & " -" & (4 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & "  -" & (4 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & "   " & (4 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & "  " & (4 * vane_ct + 7).ToString & "  frontcolor lightblue gEnergy")
-                    str.WriteLine((5 * (vane_ct - 1) + 5).ToString & " -" & (4 * vane_ct + 3).ToString & "    " & (4 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & "        " & (4 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & "   frontcolor lightblue gEnergy")
+                    str.WriteLine((5 * (vane_ct - 1) + 1).ToString & " " & (12 * vane_ct + 1).ToString & " -" & (12 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & "     -" & (12 * vane_ct + 12 * (vane_ct - 1) + 1).ToString & "   frontcolor lightblue gEnergy")
+                    str.WriteLine((5 * (vane_ct - 1) + 2).ToString & " " & (12 * vane_ct + 12 * (vane_ct - 1) + 2).ToString & "   " & (12 * vane_ct + 5).ToString & "   -" & (12 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & "  -" & (12 * vane_ct + 12 * (vane_ct - 1) + 8).ToString & "  frontcolor lightblue gEnergy")
+                    str.WriteLine((5 * (vane_ct - 1) + 3).ToString & " " & (12 * vane_ct + 12 * (vane_ct - 1) + 11).ToString & "   " & (12 * vane_ct + 6).ToString & "   -" & (12 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & "  -" & (12 * vane_ct + 12 * (vane_ct - 1) + 9).ToString & "  frontcolor lightblue gEnergy")
+                    str.WriteLine((5 * (vane_ct - 1) + 4).ToString & " -" & (12 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & "  -" & (12 * vane_ct + 12 * (vane_ct - 1) + 10).ToString & "   " & (12 * vane_ct + 12 * (vane_ct - 1) + 12).ToString & "  " & (12 * vane_ct + 7).ToString & "  frontcolor lightblue gEnergy")
+                    str.WriteLine((5 * (vane_ct - 1) + 5).ToString & " -" & (12 * vane_ct + 3).ToString & "    " & (12 * vane_ct + 12 * (vane_ct - 1) + 3).ToString & "        " & (12 * vane_ct + 12 * (vane_ct - 1) + 4).ToString & "   frontcolor lightblue gEnergy")
 
             End Select
             str.WriteLine("")

@@ -26,6 +26,11 @@ Public Class OpenStarTests
                 CType(UiThread.Member(star, "cbCentralCylinder"), CheckBox).Checked = True
                 Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
                 CType(UiThread.Member(star, "cbCentralCylinder"), CheckBox).Checked = False
+                ' Without lids the model loads and iterates too.
+                CType(UiThread.Member(star, "ComboBox"), ComboBox).SelectedIndex = 1
+                Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
+                PluginTests.Counts(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"g 5", M.G("gSEProcess")}))
+                CType(UiThread.Member(star, "ComboBox"), ComboBox).SelectedIndex = 0
                 star.Hide()
             End Sub)
     End Sub
