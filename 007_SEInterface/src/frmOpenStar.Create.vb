@@ -63,10 +63,10 @@ Partial Public Class frmOpenStar
                 If (2 * i / vane_ct) - 0.5 = 0 Then
 
                     ' Vane i+1 lies on +y, so its lower face is the plane x = vane_t/2. y is the
-                    ' upper face of vane i, y = tan(a)*(x + (vane_t/2)/sin(a)) with a =
-                    ' (i-1)*beta, taken at that x.
+                    ' upper face of vane i, y = tan(a)*x + (vane_t/2)/cos(a) with a = (i-1)*beta,
+                    ' taken at that x; with vane_ct = 4, a = 0 and y = vane_t/2.
                     str.WriteLine("#define x_int_" & i.ToString & "_" & (i + 1).ToString & "  (vane_t/2)")
-                    str.WriteLine("#define y_int_" & i.ToString & "_" & (i + 1).ToString & "  (tan((" & i.ToString & "-1)*beta)*(vane_t/2 + vane_t/2/sin((" & i.ToString & "-1)*beta)))")
+                    str.WriteLine("#define y_int_" & i.ToString & "_" & (i + 1).ToString & "  (tan((" & i.ToString & "-1)*beta)*vane_t/2 + vane_t/2/cos((" & i.ToString & "-1)*beta))")
 
                 ElseIf (2 * (i - 1) / vane_ct) - 0.5 = 0 Then
 

@@ -31,6 +31,10 @@ Public Class OpenStarTests
                 Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
                 PluginTests.Counts(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"g 5", M.G("gSEProcess")}))
                 CType(UiThread.Member(star, "ComboBox"), ComboBox).SelectedIndex = 0
+                ' Four vanes, the first at 0 degrees and the second on +y, load as well.
+                CType(UiThread.Member(star, "tbVaneCount"), TextBox).Text = "4"
+                Assert.True(PluginTests.Counts(Sub() M.Invoke(star, "btnCreate_Click", Nothing, EventArgs.Empty))(1) > 0)
+                CType(UiThread.Member(star, "tbVaneCount"), TextBox).Text = "8"
                 star.Hide()
             End Sub)
     End Sub
