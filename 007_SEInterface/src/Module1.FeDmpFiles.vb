@@ -83,8 +83,8 @@ Partial Module Module1
         End Try
 
         ' Only the block of "//" lines at the very top counts as notes. Counting stops at the
-        ' first line without the prefix.
-        Do While Reading.ReadLine.StartsWith("//")
+        ' first line without the prefix or at the end of the file.
+        Do While Reading.Peek <> -1 AndAlso Reading.ReadLine.StartsWith("//")
             gNotesSiz += 1
         Loop
         Reading.Close()

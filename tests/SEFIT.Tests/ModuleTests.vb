@@ -110,6 +110,26 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub OpenLoadsAnEmptyOrNotesOnlyFile()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = Started()
+                Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-module-" & Process.GetCurrentProcess().Id.ToString())
+                Directory.CreateDirectory(dir)
+                Dim fe As String = Path.Combine(dir, "notes.fe")
+                For Each text As String In {"", "// a note" & vbLf & "// another" & vbLf}
+                    File.WriteAllText(fe, text)
+                    CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
+                    M.OpenFromFileList(f, fe)
+                    M.WaitOutput(f, "loadFEDMPComplete")
+                    ' The reader let the file go: it can be written again.
+                    File.WriteAllText(fe, text)
+                Next
+                Assert.Equal(" another", CType(M.G("gNotes"), String())(1))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HelpButtonsOpenTheirTopic()
         UiThread.Run(
             Sub()
