@@ -215,7 +215,7 @@ Partial Module Module1
             Do While Reading.Peek <> -1
 
                 'read the next line in the file
-                Line = Reading.ReadLine
+                Line = Reading.ReadLine.Trim
 
                 If gReadSession Then
                     If Line.ToUpper.StartsWith("READ") Then

@@ -130,6 +130,24 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub OpenReadsTheScriptsOfAnIndentedReadLine()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = Started()
+                Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-module-" & Process.GetCurrentProcess().Id.ToString())
+                Directory.CreateDirectory(dir)
+                Dim ses As String = Path.Combine(dir, "h5_extra.ses")
+                File.WriteAllText(ses, "h5_script := { print 1 }" & vbLf)
+                Dim fe As String = Path.Combine(dir, "cube_read.fe")
+                File.WriteAllText(fe, M.CubeFe & "read" & vbLf & "    read """ & ses & """" & vbLf)
+                CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
+                M.OpenFromFileList(f, fe)
+                M.WaitOutput(f, "loadFEDMPComplete")
+                Assert.Contains("h5_script", CType(M.G("gUserScriptName"), String()))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HelpButtonsOpenTheirTopic()
         UiThread.Run(
             Sub()
