@@ -110,6 +110,44 @@ Public Class ModuleTests
     End Sub
 
     <Fact>
+    Public Sub OpenLoadsAnEmptyOrNotesOnlyFile()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = Started()
+                Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-module-" & Process.GetCurrentProcess().Id.ToString())
+                Directory.CreateDirectory(dir)
+                Dim fe As String = Path.Combine(dir, "notes.fe")
+                For Each text As String In {"", "// a note" & vbLf & "// another" & vbLf}
+                    File.WriteAllText(fe, text)
+                    CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
+                    M.OpenFromFileList(f, fe)
+                    M.WaitOutput(f, "loadFEDMPComplete")
+                    ' The reader let the file go: it can be written again.
+                    File.WriteAllText(fe, text)
+                Next
+                Assert.Equal(" another", CType(M.G("gNotes"), String())(1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub OpenReadsTheScriptsOfAnIndentedReadLine()
+        UiThread.Run(
+            Sub()
+                Dim f As frmSEInterface = Started()
+                Dim dir As String = Path.Combine(Path.GetTempPath(), "sefit-module-" & Process.GetCurrentProcess().Id.ToString())
+                Directory.CreateDirectory(dir)
+                Dim ses As String = Path.Combine(dir, "h5_extra.ses")
+                File.WriteAllText(ses, "h5_script := { print 1 }" & vbLf)
+                Dim fe As String = Path.Combine(dir, "cube_read.fe")
+                File.WriteAllText(fe, M.CubeFe & "read" & vbLf & "    read """ & ses & """" & vbLf)
+                CType(UiThread.Member(f, "txtOutput"), TextBox).Clear()
+                M.OpenFromFileList(f, fe)
+                M.WaitOutput(f, "loadFEDMPComplete")
+                Assert.Contains("h5_script", CType(M.G("gUserScriptName"), String()))
+            End Sub)
+    End Sub
+
+    <Fact>
     Public Sub HelpButtonsOpenTheirTopic()
         UiThread.Run(
             Sub()
