@@ -13,7 +13,7 @@ Partial Public Class Plugin
         model_id = 1
         prism_mode = 1  'n-sided prism
 
-        If tbRadius.TextLength = 0 Then
+        If Not Double.TryParse(tbRadius.Text, Nothing) Then
             objHost.PlugInShowMessage("Please enter an integer number for the radius of the circumcircle!", "Prebuilt NPrism")
         ElseIf tbHeight.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for the height of the prism!", "Prebuilt NPrism")

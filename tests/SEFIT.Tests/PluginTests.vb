@@ -509,4 +509,25 @@ Public Class PluginTests
                 win.Hide()
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NPrismTextThatIsNoNumberIsReportedAndNothingIsLoaded()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                ' Box, button, message.
+                For Each c As String() In {New String() {"tbRadius", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"}}
+                    Dim tb As TextBox = CType(win.Controls.Find(c(0), True).Single(), TextBox)
+                    Dim before As String = tb.Text
+                    tb.Text = "one"
+                    Dim text As String = Engine(Sub() Click(win, c(1)))
+                    Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
+                    Assert.Equal(c(2), CStr(UiThread.Member(box, "content")))
+                    Assert.DoesNotContain("load ", text)
+                    box.Hide()
+                    tb.Text = before
+                Next
+                win.Hide()
+            End Sub)
+    End Sub
 End Class
