@@ -81,9 +81,9 @@ Partial Public Class Plugin
 
 
                 sw.WriteLine("PARAMETER n_side = " + SideNumber.ToString())
-                sw.WriteLine("PARAMETER h_prism = " + tbHeight.Text)
+                sw.WriteLine("PARAMETER h_prism = " + tbHeight.Text.Replace(",", "."))
                 sw.WriteLine("")
-                sw.WriteLine("PARAMETER rad_circ = " + tbRadius.Text)
+                sw.WriteLine("PARAMETER rad_circ = " + r_base.ToString().Replace(",", "."))
                 sw.WriteLine("PARAMETER fill_fraction = 0.0")
                 sw.WriteLine("PARAMETER area_base = n_side/2*rad_circ^2*sin(2*pi/n_side)")
                 sw.WriteLine("PARAMETER vol_total = area_base*h_prism")

@@ -530,4 +530,38 @@ Public Class PluginTests
                 win.Hide()
             End Sub)
     End Sub
+    ''' <summary>Runs the steps under a culture whose decimal separator is a comma.</summary>
+    Private Shared Sub InGerman(steps As Action)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            steps()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    ''' <summary>The engine's values of the expressions, as it prints them.</summary>
+    Private Shared Function Values(expressions As String) As String
+        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_values %g %g\n"", " & expressions, M.G("gSEProcess")}))
+        Return text.Substring(text.IndexOf(vbLf & "vc_values ") + 11).Split(ControlChars.Cr, ControlChars.Lf)(0)
+    End Function
+
+    <Fact>
+    Public Sub NPrismDecimalCommaReachesTheEngineAsAPoint()
+        UiThread.Run(
+            Sub()
+                OpenStarBefore()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim tb As Func(Of String, TextBox) = Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)
+                ' The regular prism of radius 1,5 and height 0,5.
+                tb("tbRadius").Text = "1,5"
+                tb("tbHeight").Text = "0,5"
+                Counts(Sub() InGerman(Sub() Click(win, "btnPrevew")))
+                Assert.Equal("1.5 0.5", Values("rad_circ, h_prism"))
+                tb("tbRadius").Text = "1"
+                tb("tbHeight").Text = "1"
+                win.Hide()
+            End Sub)
+    End Sub
 End Class
