@@ -18,7 +18,7 @@ Partial Public Class Plugin
         objHost.PlugInPassFreeSrfCfg(2)
 
 
-        If tbFillRatio.TextLength = 0 Then
+        If Not Double.TryParse(tbFillRatio.Text, Nothing) Then
             objHost.PlugInShowMessage("Please enter a real number for Fill Ratio!", "Prebuilt NPrism")
             Exit Sub
         ElseIf (Convert.ToDouble(tbFillRatio.Text) < 0) Then

@@ -516,7 +516,8 @@ Public Class PluginTests
             Sub()
                 Dim win As Form = OpenPlugin("N-sided prism setup")
                 ' Box, button, message.
-                For Each c As String() In {New String() {"tbRadius", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"}}
+                For Each c As String() In {New String() {"tbRadius", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"},
+                                           New String() {"tbFillRatio", "btnFreeSurfPrev", "Please enter a real number for Fill Ratio!"}}
                     Dim tb As TextBox = CType(win.Controls.Find(c(0), True).Single(), TextBox)
                     Dim before As String = tb.Text
                     tb.Text = "one"
