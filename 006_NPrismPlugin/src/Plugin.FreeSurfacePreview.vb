@@ -46,8 +46,9 @@ Partial Public Class Plugin
                 ' flushes the writer before quiet_load reads the file.
                 Using objWriter As System.IO.StreamWriter = System.IO.File.CreateText(FILE_FREESURF)
                     objWriter.WriteLine("")
-                    ' The text is written as typed, not as the parsed value.
-                    objWriter.WriteLine("fill_fraction := " & tbFillRatio.Text)
+                    ' The text is written as typed, not as the parsed value, with a decimal comma
+                    ' as a point.
+                    objWriter.WriteLine("fill_fraction := " & tbFillRatio.Text.Replace(",", "."))
                     objWriter.WriteLine("fill_fraction_old := fill_fraction")
 
                     If model_id = 1 Then

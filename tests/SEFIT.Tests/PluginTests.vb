@@ -560,6 +560,12 @@ Public Class PluginTests
                 tb("tbHeight").Text = "0,5"
                 Counts(Sub() InGerman(Sub() Click(win, "btnPrevew")))
                 Assert.Equal("1.5 0.5", Values("rad_circ, h_prism"))
+                ' Its free surface at fill ratio 0,25 stands at a quarter of the height.
+                Dim fill As String = tb("tbFillRatio").Text
+                tb("tbFillRatio").Text = "0,25"
+                Counts(Sub() InGerman(Sub() Click(win, "btnFreeSurfPrev")))
+                Assert.Equal("0.25 0.125", Values("fill_fraction, h_freesurf"))
+                tb("tbFillRatio").Text = fill
                 tb("tbRadius").Text = "1"
                 tb("tbHeight").Text = "1"
                 win.Hide()
