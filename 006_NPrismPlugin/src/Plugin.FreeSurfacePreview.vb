@@ -24,6 +24,9 @@ Partial Public Class Plugin
         ElseIf (Convert.ToDouble(tbFillRatio.Text) < 0) Then
             objHost.PlugInShowMessage("Please enter a positive real number for Fill Ratio!", "Prebuilt NPrism")
             Exit Sub
+        ElseIf rbCLMode.Checked AndAlso model_id = 1 AndAlso prism_mode = 2 AndAlso Not Double.TryParse(tbGAnglePhi.Text, Nothing) Then
+            objHost.PlugInShowMessage("Please enter a real number for Phi!", "Prebuilt NPrism")
+            Exit Sub
         Else
             If rbBubbleMode.Checked = True Then
                 ' Only an empty center field is rejected here.

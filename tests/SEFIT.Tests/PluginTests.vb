@@ -515,22 +515,28 @@ Public Class PluginTests
         UiThread.Run(
             Sub()
                 Dim win As Form = OpenPlugin("N-sided prism setup")
-                ' Box, button, message.
-                For Each c As String() In {New String() {"tbRadius", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"},
-                                           New String() {"tbFillRatio", "btnFreeSurfPrev", "Please enter a real number for Fill Ratio!"}}
+                Dim script As String = CStr(win.GetType().GetField("FILE_FREESURF", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(win))
+                ' Box, the preview made before (or none), button, message; the free-surface script stays as it was.
+                For Each c As String() In {New String() {"tbRadius", "", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"},
+                                           New String() {"tbFillRatio", "", "btnFreeSurfPrev", "Please enter a real number for Fill Ratio!"},
+                                           New String() {"tbGAnglePhi", "btnIRPrevew", "btnFreeSurfPrev", "Please enter a real number for Phi!"}}
+                    If c(1) <> "" Then Counts(Sub() Click(win, c(1)))
                     Dim tb As TextBox = CType(win.Controls.Find(c(0), True).Single(), TextBox)
                     Dim before As String = tb.Text
+                    Dim scriptBefore As String = If(File.Exists(script), File.ReadAllText(script), "")
                     tb.Text = "one"
-                    Dim text As String = Engine(Sub() Click(win, c(1)))
+                    Dim text As String = Engine(Sub() Click(win, c(2)))
                     Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
-                    Assert.Equal(c(2), CStr(UiThread.Member(box, "content")))
+                    Assert.Equal(c(3), CStr(UiThread.Member(box, "content")))
                     Assert.DoesNotContain("load ", text)
+                    Assert.Equal(scriptBefore, If(File.Exists(script), File.ReadAllText(script), ""))
                     box.Hide()
                     tb.Text = before
                 Next
                 win.Hide()
             End Sub)
     End Sub
+
     ''' <summary>Runs the steps under a culture whose decimal separator is a comma.</summary>
     Private Shared Sub InGerman(steps As Action)
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
