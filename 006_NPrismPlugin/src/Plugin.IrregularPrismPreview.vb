@@ -57,11 +57,12 @@ Partial Public Class Plugin
             sw2.WriteLine("SPRING_CONSTANT 1")
             sw2.WriteLine("")
             sw2.WriteLine("PARAMETER n_side = " & Me.nudIRSideNumber.Text)
-            ' The height text goes in as typed. Only an empty box is rejected above.
-            sw2.WriteLine("PARAMETER h_prism = " & Me.tbIRHeight.Text)
+            ' The height text goes in as typed, with a decimal comma as a point. Only an empty box is
+            ' rejected above.
+            sw2.WriteLine("PARAMETER h_prism = " & Me.tbIRHeight.Text.Replace(",", "."))
             sw2.WriteLine("")
             sw2.WriteLine("PARAMETER fill_fraction = 0.0")
-            sw2.WriteLine("PARAMETER area_base = " & Me.tbIRBaseArea.Text)
+            sw2.WriteLine("PARAMETER area_base = " & Me.tbIRBaseArea.Text.Replace(",", "."))
             ' The solver evaluates this product itself. A base area of 2 and a height of 3 give 6.
             sw2.WriteLine("PARAMETER vol_total = area_base*h_prism")
             sw2.WriteLine("")
@@ -69,8 +70,8 @@ Partial Public Class Plugin
             ' Only the first SideNumber corners become parameters, so later formulas must never
             ' name an index past n_side.
             For j = 1 To SideNumber
-                sw2.WriteLine("PARAMETER x_" & j.ToString & " = " & X_VALUES_Ir(j).ToString)
-                sw2.WriteLine("PARAMETER y_" & j.ToString & " = " & Y_VALUES_Ir(j).ToString)
+                sw2.WriteLine("PARAMETER x_" & j.ToString & " = " & X_VALUES_Ir(j).ToString.Replace(",", "."))
+                sw2.WriteLine("PARAMETER y_" & j.ToString & " = " & Y_VALUES_Ir(j).ToString.Replace(",", "."))
             Next
 
 

@@ -572,6 +572,19 @@ Public Class PluginTests
                 Counts(Sub() InGerman(Sub() Click(win, "btnFreeSurfPrev")))
                 Assert.Equal("0.25 0.125", Values("fill_fraction, h_freesurf"))
                 tb("tbFillRatio").Text = fill
+                ' The irregular prism, 24 x 3 x 4 mm.
+                Dim boxes As TextBox() = {"tbIRx01", "tbIRy01", "tbIRx02", "tbIRy02", "tbIRx03", "tbIRy03", "tbIRx04", "tbIRy04", "tbIRHeight"}.Select(tb).ToArray()
+                Dim before As String() = boxes.Select(Function(t) t.Text).ToArray()
+                Dim typed As String() = {"-0,012", "0,0015", "-0,012", "-0,0015", "0,012", "-0,0015", "0,012", "0,0015", "0,004"}
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = typed(i)
+                Next
+                Counts(Sub() InGerman(Sub() Click(win, "btnIRPrevew")))
+                Assert.Equal("7.2e-05 0.004", Values("area_base, h_prism"))
+                Assert.Equal("-0.012 0.0015", Values("x_1, y_4"))
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = before(i)
+                Next
                 tb("tbRadius").Text = "1"
                 tb("tbHeight").Text = "1"
                 win.Hide()
