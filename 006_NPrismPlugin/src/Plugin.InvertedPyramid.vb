@@ -30,7 +30,7 @@ Partial Public Class Plugin
             ' The entered angle is in degrees, so 45 becomes pi/4. The angle must lie strictly
             ' between 0 and 90. At 90, cos(alpha_base) is zero, and x_4-x_1 and cosdx both divide
             ' by it; at 0, tana is zero and the vstuff macros divide by it.
-            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text + "*pi/180")          ' half of apex_corner angle
+            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text.Replace(",", ".") + "*pi/180") ' half of apex_corner angle
             sw.WriteLine("PARAMETER tana = tan(alpha_base)")                                  ' = tan(alpha_base)
             sw.WriteLine("PARAMETER h_pyramid = " + tbPYHeight.Text)                          ' height of the pyramid
             sw.WriteLine("")

@@ -11,8 +11,8 @@ Partial Public Class Plugin
         objHost.PlugInSendCommand("chdir """ & currentPath & """")
 
         ' Only empty fields are rejected here, except that the half angle, which both builders
-        ' parse, must be a number. The texts are copied verbatim into PARAMETER lines,
-        ' so anything typed ends up in the file as written.
+        ' parse, must be a number. The texts are copied verbatim into PARAMETER lines (the half
+        ' angle with a decimal comma as a point), so anything typed ends up in the file as written.
         If tbPYSideLength.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for the base side length of the pyramid!", "Prebuilt NPrism")
             Exit Sub
@@ -60,7 +60,7 @@ Partial Public Class Plugin
             sw.WriteLine("")
             sw.WriteLine("PARAMETER n_side = " + SideNumber.ToString)
             sw.WriteLine("PARAMETER l_base = " + tbPYSideLength.Text)
-            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text + "*pi/180")
+            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text.Replace(",", ".") + "*pi/180")
             sw.WriteLine("PARAMETER h_pyramid = " + tbPYHeight.Text)
             sw.WriteLine("")
             ' hb is the distance from the origin to each base side. With l_base = 1 and alpha_base

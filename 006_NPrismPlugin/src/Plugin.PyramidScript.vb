@@ -35,9 +35,9 @@ Partial Public Class Plugin
             sw.WriteLine("")
             sw.WriteLine("PARAMETER n_side = " + SideNumber.ToString)
             sw.WriteLine("PARAMETER l_base = " + tbPYSideLength.Text)
-            ' Field text goes into the script unchanged; the half-angle is entered in degrees and
-            ' the script converts it to radians.
-            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text + "*pi/180")
+            ' Field text goes into the script unchanged (the half-angle with a decimal comma as a
+            ' point); the half-angle is entered in degrees and the script converts it to radians.
+            sw.WriteLine("PARAMETER alpha_base = " + tbPYHalfAngle.Text.Replace(",", ".") + "*pi/180")
             sw.WriteLine("PARAMETER h_pyramid = " + tbPYHeight.Text)
             sw.WriteLine("")
             ' hb is the distance from the base centre to each base side, and pd is the distance

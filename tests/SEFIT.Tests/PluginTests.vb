@@ -587,6 +587,15 @@ Public Class PluginTests
                 Next
                 tb("tbRadius").Text = "1"
                 tb("tbHeight").Text = "1"
+                ' Both pyramids (their Preview is disabled in the window's layout, so its handler is called) with a half angle of 19,5.
+                Dim half As String = tb("tbPYHalfAngle").Text
+                tb("tbPYHalfAngle").Text = "19,5"
+                For Each inverted As Boolean In {True, False}
+                    CType(win.Controls.Find("cbInvertedPyramid", True).Single(), CheckBox).Checked = inverted
+                    Counts(Sub() InGerman(Sub() M.Invoke(win, "btnPyramidPreview_Click", Nothing, EventArgs.Empty)))
+                    Assert.Equal("19.5 0", Values("alpha_base*180/pi, 0"))
+                Next
+                tb("tbPYHalfAngle").Text = half
                 win.Hide()
             End Sub)
     End Sub
