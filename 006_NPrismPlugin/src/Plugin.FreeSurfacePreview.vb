@@ -18,11 +18,14 @@ Partial Public Class Plugin
         objHost.PlugInPassFreeSrfCfg(2)
 
 
-        If tbFillRatio.TextLength = 0 Then
+        If Not Double.TryParse(tbFillRatio.Text, Nothing) Then
             objHost.PlugInShowMessage("Please enter a real number for Fill Ratio!", "Prebuilt NPrism")
             Exit Sub
         ElseIf (Convert.ToDouble(tbFillRatio.Text) < 0) Then
             objHost.PlugInShowMessage("Please enter a positive real number for Fill Ratio!", "Prebuilt NPrism")
+            Exit Sub
+        ElseIf rbCLMode.Checked AndAlso model_id = 1 AndAlso prism_mode = 2 AndAlso Not Double.TryParse(tbGAnglePhi.Text, Nothing) Then
+            objHost.PlugInShowMessage("Please enter a real number for Phi!", "Prebuilt NPrism")
             Exit Sub
         Else
             If rbBubbleMode.Checked = True Then
@@ -46,8 +49,9 @@ Partial Public Class Plugin
                 ' flushes the writer before quiet_load reads the file.
                 Using objWriter As System.IO.StreamWriter = System.IO.File.CreateText(FILE_FREESURF)
                     objWriter.WriteLine("")
-                    ' The text is written as typed, not as the parsed value.
-                    objWriter.WriteLine("fill_fraction := " & tbFillRatio.Text)
+                    ' The text is written as typed, not as the parsed value, with a decimal comma
+                    ' as a point.
+                    objWriter.WriteLine("fill_fraction := " & tbFillRatio.Text.Replace(",", "."))
                     objWriter.WriteLine("fill_fraction_old := fill_fraction")
 
                     If model_id = 1 Then

@@ -13,7 +13,7 @@ Partial Public Class Plugin
         model_id = 1
         prism_mode = 1  'n-sided prism
 
-        If tbRadius.TextLength = 0 Then
+        If Not Double.TryParse(tbRadius.Text, Nothing) Then
             objHost.PlugInShowMessage("Please enter an integer number for the radius of the circumcircle!", "Prebuilt NPrism")
         ElseIf tbHeight.TextLength = 0 Then
             objHost.PlugInShowMessage("Please enter a real number for the height of the prism!", "Prebuilt NPrism")
@@ -81,9 +81,9 @@ Partial Public Class Plugin
 
 
                 sw.WriteLine("PARAMETER n_side = " + SideNumber.ToString())
-                sw.WriteLine("PARAMETER h_prism = " + tbHeight.Text)
+                sw.WriteLine("PARAMETER h_prism = " + tbHeight.Text.Replace(",", "."))
                 sw.WriteLine("")
-                sw.WriteLine("PARAMETER rad_circ = " + tbRadius.Text)
+                sw.WriteLine("PARAMETER rad_circ = " + r_base.ToString().Replace(",", "."))
                 sw.WriteLine("PARAMETER fill_fraction = 0.0")
                 sw.WriteLine("PARAMETER area_base = n_side/2*rad_circ^2*sin(2*pi/n_side)")
                 sw.WriteLine("PARAMETER vol_total = area_base*h_prism")

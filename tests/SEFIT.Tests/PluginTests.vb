@@ -509,4 +509,94 @@ Public Class PluginTests
                 win.Hide()
             End Sub)
     End Sub
+
+    <Fact>
+    Public Sub NPrismTextThatIsNoNumberIsReportedAndNothingIsLoaded()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim script As String = CStr(win.GetType().GetField("FILE_FREESURF", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(win))
+                ' Box, the preview made before (or none), button, message; the free-surface script stays as it was.
+                For Each c As String() In {New String() {"tbRadius", "", "btnPrevew", "Please enter an integer number for the radius of the circumcircle!"},
+                                           New String() {"tbFillRatio", "", "btnFreeSurfPrev", "Please enter a real number for Fill Ratio!"},
+                                           New String() {"tbGAnglePhi", "btnIRPrevew", "btnFreeSurfPrev", "Please enter a real number for Phi!"}}
+                    If c(1) <> "" Then Counts(Sub() Click(win, c(1)))
+                    Dim tb As TextBox = CType(win.Controls.Find(c(0), True).Single(), TextBox)
+                    Dim before As String = tb.Text
+                    Dim scriptBefore As String = If(File.Exists(script), File.ReadAllText(script), "")
+                    tb.Text = "one"
+                    Dim text As String = Engine(Sub() Click(win, c(2)))
+                    Dim box As Form = CType(M.G("gfrmMessageBox"), Form)
+                    Assert.Equal(c(3), CStr(UiThread.Member(box, "content")))
+                    Assert.DoesNotContain("load ", text)
+                    Assert.Equal(scriptBefore, If(File.Exists(script), File.ReadAllText(script), ""))
+                    box.Hide()
+                    tb.Text = before
+                Next
+                win.Hide()
+            End Sub)
+    End Sub
+
+    ''' <summary>Runs the steps under a culture whose decimal separator is a comma.</summary>
+    Private Shared Sub InGerman(steps As Action)
+        Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+        Try
+            steps()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = culture
+        End Try
+    End Sub
+
+    ''' <summary>The engine's values of the expressions, as it prints them.</summary>
+    Private Shared Function Values(expressions As String) As String
+        Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_values %g %g\n"", " & expressions, M.G("gSEProcess")}))
+        Return text.Substring(text.IndexOf(vbLf & "vc_values ") + 11).Split(ControlChars.Cr, ControlChars.Lf)(0)
+    End Function
+
+    <Fact>
+    Public Sub NPrismDecimalCommaReachesTheEngineAsAPoint()
+        UiThread.Run(
+            Sub()
+                OpenStarBefore()
+                Dim win As Form = OpenPlugin("N-sided prism setup")
+                Dim tb As Func(Of String, TextBox) = Function(n) CType(win.Controls.Find(n, True).Single(), TextBox)
+                ' The regular prism of radius 1,5 and height 0,5.
+                tb("tbRadius").Text = "1,5"
+                tb("tbHeight").Text = "0,5"
+                Counts(Sub() InGerman(Sub() Click(win, "btnPrevew")))
+                Assert.Equal("1.5 0.5", Values("rad_circ, h_prism"))
+                ' Its free surface at fill ratio 0,25 stands at a quarter of the height.
+                Dim fill As String = tb("tbFillRatio").Text
+                tb("tbFillRatio").Text = "0,25"
+                Counts(Sub() InGerman(Sub() Click(win, "btnFreeSurfPrev")))
+                Assert.Equal("0.25 0.125", Values("fill_fraction, h_freesurf"))
+                tb("tbFillRatio").Text = fill
+                ' The irregular prism, 24 x 3 x 4 mm.
+                Dim boxes As TextBox() = {"tbIRx01", "tbIRy01", "tbIRx02", "tbIRy02", "tbIRx03", "tbIRy03", "tbIRx04", "tbIRy04", "tbIRHeight"}.Select(tb).ToArray()
+                Dim before As String() = boxes.Select(Function(t) t.Text).ToArray()
+                Dim typed As String() = {"-0,012", "0,0015", "-0,012", "-0,0015", "0,012", "-0,0015", "0,012", "0,0015", "0,004"}
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = typed(i)
+                Next
+                Counts(Sub() InGerman(Sub() Click(win, "btnIRPrevew")))
+                Assert.Equal("7.2e-05 0.004", Values("area_base, h_prism"))
+                Assert.Equal("-0.012 0.0015", Values("x_1, y_4"))
+                For i As Integer = 0 To boxes.Length - 1
+                    boxes(i).Text = before(i)
+                Next
+                tb("tbRadius").Text = "1"
+                tb("tbHeight").Text = "1"
+                ' Both pyramids (their Preview is disabled in the window's layout, so its handler is called) with a half angle of 19,5.
+                Dim half As String = tb("tbPYHalfAngle").Text
+                tb("tbPYHalfAngle").Text = "19,5"
+                For Each inverted As Boolean In {True, False}
+                    CType(win.Controls.Find("cbInvertedPyramid", True).Single(), CheckBox).Checked = inverted
+                    Counts(Sub() InGerman(Sub() M.Invoke(win, "btnPyramidPreview_Click", Nothing, EventArgs.Empty)))
+                    Assert.Equal("19.5 0", Values("alpha_base*180/pi, 0"))
+                Next
+                tb("tbPYHalfAngle").Text = half
+                win.Hide()
+            End Sub)
+    End Sub
 End Class
