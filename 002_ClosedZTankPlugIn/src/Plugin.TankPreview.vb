@@ -125,7 +125,9 @@ Partial Public Class Plugin
             objHost.PlugInShowMessage("Please enter a real number for Semimajor Axis (lower)!", "Cylindrical/Spherical container")
             Exit Sub
         End If
-        If Not IsNumeric(tbRad_a.Text) Or Not IsNumeric(tbRad_b.Text) Or Not IsNumeric(tbLength.Text) Or Not IsNumeric(tbSemiMajorUp.Text) Or Not IsNumeric(tbSemiMajorLow.Text) Then
+        ' Parsed as Convert.ToDouble below parses, so "1-" or "(1)" is refused here, not thrown there.
+        Dim dimValue As Double
+        If Not Double.TryParse(tbRad_a.Text, dimValue) Or Not Double.TryParse(tbRad_b.Text, dimValue) Or Not Double.TryParse(tbLength.Text, dimValue) Or Not Double.TryParse(tbSemiMajorUp.Text, dimValue) Or Not Double.TryParse(tbSemiMajorLow.Text, dimValue) Then
             objHost.PlugInShowMessage("Please enter real numbers for Radius, Length and Semimajor Axes!", "Cylindrical/Spherical container")
             Exit Sub
         End If

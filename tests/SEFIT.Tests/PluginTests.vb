@@ -228,6 +228,35 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>A stray symbol after or round a number in a tank box (text the number check took but the conversion
+    ''' refused) is reported as letters are, in each of the five boxes.</summary>
+    <Fact>
+    Public Sub ClosedZTankStraySymbolsInTheTankBoxesAreReported()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_NCTank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Try
+                    For Each name As String In {"tbRad_a", "tbRad_b", "tbLength", "tbSemiMajorUp", "tbSemiMajorLow"}
+                        Dim box As Control = win.Controls.Find(name, True).Single()
+                        Dim kept As String = box.Text
+                        For Each typed As String In {kept & "-", "(" & kept & ")"}
+                            box.Text = typed
+                            Click(win, "btnPrevew")
+                            Dim message As Form = CType(M.G("gfrmMessageBox"), Form)
+                            Assert.Equal("Please enter real numbers for Radius, Length and Semimajor Axes!", CStr(UiThread.Member(message, "content")))
+                            message.Hide()
+                        Next
+                        box.Text = kept
+                    Next
+                Finally
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>Remove with no vane or cylinder added keeps the tank and loads no missing snapshot.</summary>
     <Fact>
     Public Sub ClosedZTankRemoveWithNothingAddedKeepsTheTank()
