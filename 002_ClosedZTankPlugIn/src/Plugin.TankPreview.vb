@@ -296,18 +296,19 @@ Partial Public Class Plugin
             Else
                 ' The junction radius is where the planes z = ±len_cyl/2 cut the sphere. Example:
                 ' rad 2, len_cyl 2 gives sqrt(4 - 1) ≈ 1.732. A len_cyl above 2*rad makes the root
-                ' argument negative.
+                ' argument negative. The volume is two zones of height len_cyl/2 from the equator
+                ' to a junction, pi*h/6*(3*a^2 + 3*b^2 + h^2) each: rad 1, len_cyl 1 give about 2.880.
                 w_file.WriteLine("mid_sect_shape_idx := 2")
                 w_file.WriteLine("rad_junc_a := sqrt(rad^2-(len_cyl/2)^2);")
                 w_file.WriteLine("rad_junc_b := sqrt(rad^2-(len_cyl/2)^2);")
                 w_file.WriteLine("rja := sqrt(rad^2-(len_cyl/2)^2);")
                 w_file.WriteLine("rjb := sqrt(rad^2-(len_cyl/2)^2);")
-                w_file.WriteLine("vol_total := 2*(1/6)*pi*len_cyl*(3*rad*rad + 3*rad_junc_a*rad_junc_b + len_cyl^2);")
+                w_file.WriteLine("vol_total := 2*(1/6)*pi*(len_cyl/2)*(3*rad*rad + 3*rad_junc_a*rad_junc_b + (len_cyl/2)^2);")
                 objHost.PlugInMacroNameAdd("rad_junc_a", "sqrt(rad^2-(len_cyl/2)^2)")
                 objHost.PlugInMacroNameAdd("rad_junc_b", "sqrt(rad^2-(len_cyl/2)^2)")
                 objHost.PlugInMacroNameAdd("rja", "sqrt(rad^2-(len_cyl/2)^2)")
                 objHost.PlugInMacroNameAdd("rjb", "sqrt(rad^2-(len_cyl/2)^2)")
-                objHost.PlugInMacroNameAdd("vol_total", "2*(1/6)*pi*len_cyl*(3*rad*rad + 3*rad_junc_a*rad_junc_b + len_cyl^2)")
+                objHost.PlugInMacroNameAdd("vol_total", "2*(1/6)*pi*(len_cyl/2)*(3*rad*rad + 3*rad_junc_a*rad_junc_b + (len_cyl/2)^2)")
                 w_file.WriteLine("")
                 w_file.WriteLine("{define constraint cylinder_f formula sqrt(x^2 + y^2 + z^2) = rad;};")
                 w_file.WriteLine("{define constraint cylinder formula sqrt(x^2 + y^2 + z^2) = rad;};")

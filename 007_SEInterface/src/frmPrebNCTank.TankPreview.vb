@@ -147,11 +147,13 @@ Partial Public Class frmPrebNCTank
                     ' For the spherical section the caps meet the sphere at a circle of radius
                     ' sqrt(rad² - (len_cyl/2)²). For example, rad 5 and length 6 give 4. The
                     ' length must not exceed twice the radius or the root is of a negative number.
+                    ' The volume is two zones of height len_cyl/2 from the equator to a junction,
+                    ' pi*h/6*(3*a^2 + 3*b^2 + h^2) each: rad 1 and length 1 give about 2.880.
                     SendCommand("rad_junc_a := sqrt(rad^2-(len_cyl/2)^2);", gSEProcess)
                     SendCommand("rad_junc_b := sqrt(rad^2-(len_cyl/2)^2);", gSEProcess)
                     SendCommand("rja := sqrt(rad^2-(len_cyl/2)^2);", gSEProcess)
                     SendCommand("rjb := sqrt(rad^2-(len_cyl/2)^2);", gSEProcess)
-                    SendCommand("vol_total := 2*(1/6)*pi*len_cyl*(3*rad*rad + 3*rad_junc_a*rad_junc_b + len_cyl^2);", gSEProcess)
+                    SendCommand("vol_total := 2*(1/6)*pi*(len_cyl/2)*(3*rad*rad + 3*rad_junc_a*rad_junc_b + (len_cyl/2)^2);", gSEProcess)
 
                     SendCommand("{define constraint cylinder_f formula sqrt(x^2 + y^2 + z^2) = rad;};", gSEProcess)
                     SendCommand("{define constraint cylinder formula sqrt(x^2 + y^2 + z^2) = rad;};", gSEProcess)

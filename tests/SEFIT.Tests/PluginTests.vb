@@ -257,6 +257,38 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>The spherical middle section holds the zone of the sphere between its planes: radius 1, length 1
+    ''' and flat caps give pi*h/6*(3a^2 + 3b^2 + h^2) with a^2 = b^2 = 1 - 0.5^2, 2.8798 (not 6.5450).</summary>
+    <Fact>
+    Public Sub ClosedZTankSphericalSectionHoldsTheZoneVolume()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_NCTank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Dim names As String() = {"tbRad_a", "tbLength", "tbSemiMajorUp", "tbSemiMajorLow"}
+                Dim kept As String() = names.Select(Function(n) win.Controls.Find(n, True).Single().Text).ToArray()
+                Try
+                    Dim values As String() = {"1", "1", "0", "0"}
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = values(i)
+                    Next
+                    CType(win.Controls.Find("rbCentrSph", True).Single(), RadioButton).Checked = True
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    Dim text As String = Engine(Sub() UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf ""vc_vol %.9g\n"", vol_total", M.G("gSEProcess")}))
+                    Dim vol As Double = Double.Parse(text.Substring(text.IndexOf(vbLf & "vc_vol ") + 8).Split(ControlChars.Cr, ControlChars.Lf)(0), Globalization.CultureInfo.InvariantCulture)
+                    Assert.Equal(Math.PI / 6 * (6 * (1 - 0.5 ^ 2) + 1), vol, 6)
+                Finally
+                    CType(win.Controls.Find("rbCentrCyl", True).Single(), RadioButton).Checked = True
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = kept(i)
+                    Next
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>Remove with no vane or cylinder added keeps the tank and loads no missing snapshot.</summary>
     <Fact>
     Public Sub ClosedZTankRemoveWithNothingAddedKeepsTheTank()
