@@ -22,7 +22,7 @@ Partial Public Class Plugin
         sw.WriteLine("for (idx := 1; idx < vane_ct; idx += 1)")
         ' Only the sign of lower_cap_half_z matters here. If it is positive, vertices 1 and 2
         ' start at freesurf_z_ini. If it is zero, they start at -len_cyl/2. A negative value emits
-        ' neither line.
+        ' neither line; sponge2_sanity_check refuses it before Create writes this file.
         If lower_cap_half_z > 0 Then
             ' Vertices 1 and 2 sit at radius disp + freesurf_transv_sc*vane_w and are offset by
             ' ±vane_t/2 at right angles to the vane at angle (idx-1)*beta. Vertices 3 and 4 repeat

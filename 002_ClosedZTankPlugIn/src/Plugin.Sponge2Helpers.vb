@@ -76,6 +76,14 @@ Partial Public Class Plugin
     'Subroutine to check Sanity of the third tab page of Constraints, Sponge Setup 2, parameters:
     Private Sub sponge2_sanity_check(ByRef excFound As Boolean)
 
+        ' The vane scripts define the start height and the lower dome's contact line for a flat
+        ' or convex previewed lower dome alone (lower_cap_half_z > 0 or = 0).
+        If lower_cap_half_z < 0 Then
+            objHost.PlugInShowMessage("The vanes cannot stand on a concave lower dome, please preview a container with a positive real number or zero for Semimajor Axis (lower)", "Cylindrical/Spherical container sponge 2")
+            excFound = True
+            Exit Sub
+        End If
+
         'Check Sanity for Vane Count:
         If (tbVaneCount.TextLength = 0) Then
             ' Each check sets excFound and stops at the first failing field. It is never reset to

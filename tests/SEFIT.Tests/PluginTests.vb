@@ -289,6 +289,46 @@ Public Class PluginTests
             End Sub)
     End Sub
 
+    ''' <summary>The sponge 2 vanes stand on a flat or convex lower dome (their scripts define the start height and
+    ''' the lower dome's contact line for those alone): on a concave one, Create reports it and sends nothing; on a
+    ''' convex one it builds them.
+    ''' (Create is disabled in the window's layout, so its handler is called.)</summary>
+    <Fact>
+    Public Sub ClosedZTankVanesOnAConcaveLowerDomeAreReported()
+        UiThread.Run(
+            Sub()
+                Dim win As Form = OpenPlugin("Cylindrical/Spherical Container Setup")
+                Dim setup As String = CStr(M.G("bwdpath")) & "communication\history\Prebuilt_NCTank.txt"
+                Dim saved As String = If(File.Exists(setup), File.ReadAllText(setup), Nothing)
+                Dim names As String() = {"tbRad_b", "tbSemiMajorUp", "tbSemiMajorLow", "tbVaneLength", "tbVaneWidth", "tbVaneThickness", "tbDisplacement"}
+                Dim kept As String() = names.Select(Function(n) win.Controls.Find(n, True).Single().Text).ToArray()
+                Try
+                    ' Eight vanes 0.1 thick whose faces meet inside 0.1 from the axis: the connected vanes of finite thickness.
+                    Dim values As String() = {"1", "1", "-0.5", "1", "0.5", "0.1", "0.1"}
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = values(i)
+                    Next
+                    Counts(Sub() Click(win, "btnPrevew"))
+                    Dim text As String = Engine(Sub() M.Invoke(win, "btnCryoLADCreate_Click", Nothing, EventArgs.Empty))
+                    Dim message As Form = CType(M.G("gfrmMessageBox"), Form)
+                    Assert.Equal("The vanes cannot stand on a concave lower dome, please preview a container with a positive real number or zero for Semimajor Axis (lower)", CStr(UiThread.Member(message, "content")))
+                    message.Hide()
+                    Assert.DoesNotContain("ERROR", text)
+                    Assert.DoesNotContain("load ", text)
+                    ' On a convex lower dome Create builds the vanes.
+                    win.Controls.Find("tbSemiMajorLow", True).Single().Text = "1"
+                    Dim tank As Integer() = Counts(Sub() Click(win, "btnPrevew"))
+                    Assert.True(Counts(Sub() M.Invoke(win, "btnCryoLADCreate_Click", Nothing, EventArgs.Empty))(0) > tank(0))
+                Finally
+                    For i As Integer = 0 To names.Length - 1
+                        win.Controls.Find(names(i), True).Single().Text = kept(i)
+                    Next
+                    win.Hide()
+                    If saved Is Nothing Then File.Delete(setup) Else File.WriteAllText(setup, saved)
+                End Try
+            End Sub)
+    End Sub
+
     ''' <summary>Remove with no vane or cylinder added keeps the tank and loads no missing snapshot.</summary>
     <Fact>
     Public Sub ClosedZTankRemoveWithNothingAddedKeepsTheTank()
