@@ -142,13 +142,7 @@ Public Class DisplayJobsTests
                 ClearedOutput(f)
                 CType(UiThread.Member(pre, "tbContactAngle"), TextBox).Text = "0"
                 ' Under a culture whose decimal separator is a comma the script is the same.
-                Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                Try
-                    M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty)
-                Finally
-                    Threading.Thread.CurrentThread.CurrentCulture = culture
-                End Try
+                PluginTests.InGerman(Sub() M.Invoke(pre, "btnCreateFreeSurfaceCL_Click", Nothing, EventArgs.Empty))
                 Assert.Equal("0.4 0.4 0.1", EngineValues(f, "vb_cl", "body[1].target, body[1].volume, h_freesurf"))
                 Assert.DoesNotContain("ERROR", M.Output(f))
                 ' Start Initialization, then a Convergence Run from its window with its Get values: at angle 0 the liquid climbs the corners to the
@@ -272,18 +266,15 @@ Public Class DisplayJobsTests
                 Assert.Equal("98.0665 98.0665 1", EngineValues(f, "vb_bond2", "bond, bond_com_x, abs(bond_com_z) < 1e-9"))
 
                 ' Typed with decimal commas under a German locale, the numbers still reach the engine.
-                Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
-                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
-                Try
-                    M.Invoke(CType(M.G("gfrmPreProcessing"), Form), "btnGravEnergy_Click", Nothing, EventArgs.Empty)
-                    For Each box As String In {"tbSurfaceTension|0,02", "tbLength|0,01", "tbGravity|1", "tbOmegaX|3"}
-                        CType(UiThread.Member(setup, box.Split("|"c)(0)), TextBox).Text = box.Split("|"c)(1)
-                    Next
-                    M.Invoke(setup, "btnComputeBond_Click", Nothing, EventArgs.Empty)
-                    M.Invoke(setup, "btnAdd_Click", Nothing, EventArgs.Empty)
-                Finally
-                    Threading.Thread.CurrentThread.CurrentCulture = culture
-                End Try
+                PluginTests.InGerman(
+                    Sub()
+                        M.Invoke(CType(M.G("gfrmPreProcessing"), Form), "btnGravEnergy_Click", Nothing, EventArgs.Empty)
+                        For Each box As String In {"tbSurfaceTension|0,02", "tbLength|0,01", "tbGravity|1", "tbOmegaX|3"}
+                            CType(UiThread.Member(setup, box.Split("|"c)(0)), TextBox).Text = box.Split("|"c)(1)
+                        Next
+                        M.Invoke(setup, "btnComputeBond_Click", Nothing, EventArgs.Empty)
+                        M.Invoke(setup, "btnAdd_Click", Nothing, EventArgs.Empty)
+                    End Sub)
                 Assert.False(setup.Visible)
                 Assert.Equal("49.0333 49.0333 1", EngineValues(f, "vb_bond3", "bond, bond_com_x, abs(bond_com_z) < 1e-9"))
                 Assert.Equal("0.45 0 0", EngineValues(f, "vb_weber3", "weber_x, weber_y, weber_xy"))

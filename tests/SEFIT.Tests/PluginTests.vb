@@ -639,7 +639,7 @@ Public Class PluginTests
     End Sub
 
     ''' <summary>Runs the steps under a culture whose decimal separator is a comma.</summary>
-    Private Shared Sub InGerman(steps As Action)
+    Friend Shared Sub InGerman(steps As Action)
         Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
         Try
