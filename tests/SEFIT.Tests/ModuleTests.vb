@@ -48,8 +48,17 @@ Public Class ModuleTests
                 Dim setup As Form = M.Form("gfrmConvRunSetup")
                 M.Invoke(f, "mnuConvRunSetup_Click", Nothing, EventArgs.Empty)
                 Assert.True(setup.Visible)
-                M.Invoke(setup, "btnRun_Click", Nothing, EventArgs.Empty)
-                WaitEngine(f, "h7_convergence_done", 240)
+                ' The cube's own mesh and tolerance: the window keeps what an earlier test's model (a prism in mm) was run with.
+                Dim restore As Action = SweepJobsTests.KeepConvRunWindow(setup)
+                Try
+                    CType(UiThread.Member(setup, "rbMaxEdgeLen"), RadioButton).Checked = True
+                    CType(UiThread.Member(setup, "tbMaxEdgeLenF"), TextBox).Text = "0.25"
+                    CType(UiThread.Member(setup, "tbCompTolF"), TextBox).Text = "-4"
+                    M.Invoke(setup, "btnRun_Click", Nothing, EventArgs.Empty)
+                    WaitEngine(f, "h7_convergence_done", 240)
+                Finally
+                    restore()
+                End Try
 
                 Dim run As String = M.Output(f)
                 ' The limit settings the setup has just written for this session are read first.
