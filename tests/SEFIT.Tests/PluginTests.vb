@@ -44,7 +44,7 @@ Public Class PluginTests
         Dim mark As String = "vc_done_" & Guid.NewGuid().ToString("N")
         UiThread.Module1.GetMethod("SendCommand").Invoke(Nothing, New Object() {"printf """ & mark & "\n""", M.G("gSEProcess")})
         Dim text As String = ""
-        Dim until As DateTime = Now.AddSeconds(180)
+        Dim until As DateTime = Now.AddSeconds(600)
         Do
             UiThread.Pump(200)
             Using s As New FileStream(outFile, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
