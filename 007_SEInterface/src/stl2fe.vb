@@ -48,6 +48,7 @@ Public Class stl2fe
         ' Stays Cancel unless the whole conversion finishes; the Exit Sub paths below leave it at
         ' Cancel with the button disabled.
         myDialogResult = Windows.Forms.DialogResult.Cancel
+        btnLoadFile.Enabled = False
         vertices = 0
         edges = 0
         facets = 0

@@ -113,9 +113,7 @@ Public Class DisplayJobsTests
                 Assert.Equal("6", M.G("gConstraintNumber"))
                 pre.Hide()
                 ClearedOutput(f)
-                ' File > Import STL: choose the file, then open the converted dump (its Load button, still on from the
-                ' conversion above, is pressed once this conversion has turned it on again).
-                CType(UiThread.Member(M.G("stlform"), "btnLoadFile"), Button).Enabled = False
+                ' File > Import STL: choose the file, then open the converted dump.
                 Choosing(stl, Sub() f.mnuImportSTL_Click(Nothing, EventArgs.Empty))
                 Assert.Equal(Path.Combine(Work, "box.dmp"), M.G("gOriginalFilename"))
                 M.WaitOutput(f, "loadFEDMPComplete")
