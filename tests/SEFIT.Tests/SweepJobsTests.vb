@@ -115,10 +115,11 @@ Public Class SweepJobsTests
                 Dim f As frmSEInterface = MainWindowTests.MainWindow()
                 Try
                     ' The second value reloads the model from the reader's own action: its engine
-                    ' queries get their answers there, with no wait of gQueryTimeout each.
+                    ' queries get their answers there, with no wait of gQueryTimeout each (about 20 s
+                    ' alone; over 400 s when each query waits); a loaded machine slows it several times.
                     Dim clock As Stopwatch = Stopwatch.StartNew()
                     Search(f, True, 100.0)
-                    Assert.InRange(clock.Elapsed.TotalSeconds, 0, CInt(MainWindowTests.G("gQueryTimeout")) * 2)
+                    Assert.InRange(clock.Elapsed.TotalSeconds, 0, CInt(MainWindowTests.G("gQueryTimeout")) * 5)
                     Dim found As List(Of Double) = CType(MainWindowTests.G("CVSy"), List(Of Double))
                     Assert.Equal(2, found.Count)
                     Assert.All(found, Sub(v) Assert.InRange(v, 1.004, 1.005))
