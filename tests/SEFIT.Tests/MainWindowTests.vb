@@ -34,6 +34,9 @@ Public Class MainWindowTests
         Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
         UiThread.Module1.GetField("bwdpath").SetValue(Nothing, Environment.CurrentDirectory & "\")
         UiThread.Module1.GetField("fwdpath").SetValue(Nothing, Environment.CurrentDirectory & "/")
+        ' The command history as a started window has it: under Mono each entry added lays out the
+        ' whole list again, so the thousands that earlier tests leave slow every command sent.
+        CType(UiThread.Member(f, "lstCommandHistory"), ListBox).Items.Clear()
         If CType(G("gSEProcess"), Process).HasExited Then f.tsbReset_Click(Nothing, EventArgs.Empty)
         Sync(f)
         Return f
