@@ -75,7 +75,13 @@ Public Class FormsTests
                 Dim list As CheckedListBox = CType(UiThread.Member(frames, "clbFrames"), CheckedListBox)
                 Assert.Equal({"a.png", "b.png", "c.png"}, list.Items.Cast(Of String)().ToArray())
                 list.SetItemChecked(1, False)
-                M.Invoke(frames, "btnOK_Click", Nothing, EventArgs.Empty)
+                ' OK goes on to the animation window's Create, which moves the process into the frames folder.
+                Dim here As String = Environment.CurrentDirectory
+                Try
+                    M.Invoke(frames, "btnOK_Click", Nothing, EventArgs.Empty)
+                Finally
+                    Environment.CurrentDirectory = here
+                End Try
                 Assert.False(frames.Visible)
                 Assert.Equal({"a.png", "c.png"}, Directory.GetFiles(dir, "*.png").Select(Function(p) Path.GetFileName(p)).OrderBy(Function(p) p).ToArray())
                 Assert.True(File.Exists(Path.Combine(dir, "unselected", "b.png")))

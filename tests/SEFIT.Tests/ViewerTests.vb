@@ -8,12 +8,6 @@ Imports Xunit
 Public Class ViewerTests
     Private Shared ReadOnly Work As String = Path.Combine(Path.GetTempPath(), "sefit-viewer-" & Process.GetCurrentProcess().Id.ToString())
 
-    ''' <summary>Each test starts the viewer in the install folder, as its command does: a test of the
-    ''' main program's animation window leaves the process in the frames folder.</summary>
-    Public Sub New()
-        Environment.CurrentDirectory = AppDomain.CurrentDomain.BaseDirectory
-    End Sub
-
     Private Shared Sub Click(form As Object, item As String)
         CType(UiThread.Member(form, item), ToolStripItem).PerformClick()
         UiThread.Pump(100)
