@@ -48,7 +48,6 @@ Public Class stl2fe
         ' Stays Cancel unless the whole conversion finishes; the Exit Sub paths below leave it at
         ' Cancel with the button disabled.
         myDialogResult = Windows.Forms.DialogResult.Cancel
-        btnLoadFile.Enabled = False
         vertices = 0
         edges = 0
         facets = 0
@@ -379,6 +378,8 @@ Public Class stl2fe
     End Sub
 
     Private Sub stl2fe_Shown(sender As Object, e As EventArgs) Handles MyBase.Shown
+        ' The one window is reused: its Load button, on from the last conversion, stays off until this one has run.
+        btnLoadFile.Enabled = False
         ' Runs the conversion from a timer so the form is visible first.
         Timer1.Enabled = True
     End Sub
